@@ -1,0 +1,125 @@
+Imports modEntities
+Imports modEstilos
+Imports modFunciones
+Imports modPermisos
+Public Class DlgGastos
+
+    Private Cls As New ClsGastos
+    Private bgsGastos As New BindingSource
+
+    Private Sub DlgGastos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
+        dtpDesde.Value = Cls.FirstDay
+        dtpHasta.Value = Cls.LastDay
+        bgsGastos.DataSource = Cls.lstGastos
+        dgvGasto.DataSource = bgsGastos
+    End Sub
+
+    ''' <summary>
+    ''' AutoGenerateColumns must be off before Load sets DataSource, so only the designer columns
+    ''' appear.
+    ''' </summary>
+    Public Sub New()
+
+        ' Llamada necesaria para el diseñador.
+        InitializeComponent()
+
+        ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
+        dgvGasto.AutoGenerateColumns = False
+
+    End Sub
+
+    Private Sub btnListar_Click(sender As Object, e As EventArgs) Handles btnListar.Click
+        If Cls.Proveedor.entidad_id > 0 Then
+            ' The dates go as picker text, in the dd/MM/yyyy custom format.
+            Cls.BuscarGastos(dtpDesde.Text, dtpHasta.Text)
+            bgsGastos.DataSource = Cls.lstGastos
+            bgsGastos.ResetBindings(False)
+        Else : MessageBox.Show("Debe Seleccionar un Proveedor")
+        End If
+    End Sub
+
+    Public Function GastoSeleccionado() As gasto
+        ' Position is -1 when the list is empty.
+        If bgsGastos.Position <> -1 Then Return CType(bgsGastos.Item(bgsGastos.Position), gasto)
+        Return Nothing
+    End Function
+
+    Private Sub btnAnularGasto_Click(sender As Object, e As EventArgs) Handles btnAnularGasto.Click
+        If GastoSeleccionado() Is Nothing Then
+            MessageBox.Show("No se puede anular, debe seleccionar un gasto")
+            Return
+        End If
+        If MessageBox.Show("¿Esta seguro que desea anular el gasto?", "Anular", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            Cls.Gasto = GastoSeleccionado()
+            With Cls.Gasto
+                .anulado = -1
+            End With
+            Cls.IniciarTrn()
+            Try
+                Cls.PersistirGasto()
+                Cls.gettrn.Commit()
+                ' Re-queries with the current dates and supplier so the grid reflects what was
+                ' stored; the handler ignores sender and e.
+                btnListar_Click(Nothing, Nothing)
+                MessageBox.Show("El gasto se ha Anulado satisfactoriamente", "Éxito", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Catch ex As Exception
+                Cls.gettrn.Rollback()
+                MessageBox.Show("Ocurrió un Error: " + ex.Message, "Atencion", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End Try
+
+        End If
+    End Sub
+
+    Private Sub btnNuevoGasto_Click(sender As Object, e As EventArgs) Handles btnNuevoGasto.Click
+        If Cls.Proveedor.entidad_id > 0 Then
+            Dim x As New FrmGastos(Cls.Proveedor, True)
+            With x
+                .MdiParent = Nothing
+                If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    ' The new expense is added in memory without re-querying, so it shows even if
+                    ' its date falls outside the filter until the next Listar.
+                    Cls.lstGastos.Add(DirectCast(x.Tag, gasto))
+                    bgsGastos.ResetBindings(True)
+                End If
+            End With
+        Else : MessageBox.Show("Debe Seleccionar un Proveedor")
+        End If
+
+    End Sub
+
+    Private Sub NuevoGastoPRUEBAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuevoGastoPRUEBAToolStripMenuItem.Click
+        If Cls.Proveedor.entidad_id > 0 Then
+            Dim x As New FrmGastos(Cls.Proveedor, False)
+            With x
+                .MdiParent = Nothing
+                If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Cls.lstGastos.Add(DirectCast(x.Tag, gasto))
+                    bgsGastos.ResetBindings(True)
+                End If
+            End With
+        Else : MessageBox.Show("Debe Seleccionar un Proveedor")
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Every menu item is disabled first and only Anular and Nuevo are turned back on, so the
+    ''' PRUEBA item always stays disabled here.
+    ''' </summary>
+    Private Sub CMTGastoLinea_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cmsGastos.Opening
+        For Each x As ToolStripItem In cmsGastos.Items
+            x.Enabled = False
+        Next
+        If GastoSeleccionado() IsNot Nothing Then btnAnularGasto.Enabled = True
+        btnNuevoGasto.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' KeyPreview lets Escape reach the form even when a child control has focus.
+    ''' </summary>
+    Private Sub Escape_KeyDown(ByVal sender As Object, ByVal e As Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then Me.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class FrmBancoOperaciones
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tbcOperaciones As System.Windows.Forms.TabControl
+    Friend WithEvents tbpDeposito As System.Windows.Forms.TabPage
+    Friend WithEvents tbpExtraccion As System.Windows.Forms.TabPage
+    Friend WithEvents tbpTransferencia As System.Windows.Forms.TabPage
+    Friend WithEvents tbpCobro As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents cbxUsuRealiza As System.Windows.Forms.ComboBox
+    Friend WithEvents txtObservaciones As System.Windows.Forms.TextBox
+    Friend WithEvents chkTranFechaDiferida As System.Windows.Forms.CheckBox
+    Friend WithEvents dtpTranFechaDiferida As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpFechaHora As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtNroReferencia As System.Windows.Forms.TextBox
+    Friend WithEvents btnCancelar As System.Windows.Forms.Button
+    Friend WithEvents btnAceptar As System.Windows.Forms.Button
+    Friend WithEvents pnlDepOrigen As System.Windows.Forms.Panel
+    Friend WithEvents rbtDepEfectivo As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtDepCheques As System.Windows.Forms.RadioButton
+    Friend WithEvents lklDepBilletes As System.Windows.Forms.LinkLabel
+    Friend WithEvents cbxDepCuentaOrigen As System.Windows.Forms.ComboBox
+    Friend WithEvents lblDepSaldoCtaOrigen As System.Windows.Forms.Label
+    Friend WithEvents btnDepBuscarCheques As System.Windows.Forms.Button
+    Friend WithEvents dgvDepCheques As System.Windows.Forms.DataGridView
+    Friend WithEvents txtDepImporte As System.Windows.Forms.TextBox
+    Friend WithEvents pnlDepDestino As System.Windows.Forms.Panel
+    Friend WithEvents lblDepSaldoCtaBancDestino As System.Windows.Forms.Label
+    Friend WithEvents cbxDepBancoCuentaDestino As System.Windows.Forms.ComboBox
+    Friend WithEvents lblDepBancoCuentaDestino As System.Windows.Forms.Label
+    Friend WithEvents lblDepOrigen As System.Windows.Forms.Label
+    Friend WithEvents lblDepDestino As System.Windows.Forms.Label
+    Friend WithEvents lblImporteTotal As System.Windows.Forms.Label
+    Friend WithEvents lblExtOrigen As System.Windows.Forms.Label
+    Friend WithEvents lblExtDestino As System.Windows.Forms.Label
+    Friend WithEvents pnlExtDestino As System.Windows.Forms.Panel
+    Friend WithEvents cbxExtCuentaDestino As System.Windows.Forms.ComboBox
+    Friend WithEvents lblExtEfectivoDestino As System.Windows.Forms.Label
+    Friend WithEvents pnlExtOrigen As System.Windows.Forms.Panel
+    Friend WithEvents txtExtImporte As System.Windows.Forms.TextBox
+    Friend WithEvents lblExtSaldoBancoCuentaOrigen As System.Windows.Forms.Label
+    Friend WithEvents cbxExtBancoCuentaOrigen As System.Windows.Forms.ComboBox
+    Friend WithEvents chkExtDescubierto As System.Windows.Forms.CheckBox
+    Friend WithEvents rbtExtBancoCuentaOrigen As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtExtChequePropio As System.Windows.Forms.RadioButton
+    Friend WithEvents dgvExtCheques As System.Windows.Forms.DataGridView
+    Friend WithEvents lblTranOrigen As System.Windows.Forms.Label
+    Friend WithEvents lblTranDestino As System.Windows.Forms.Label
+    Friend WithEvents pnlTranDestino As System.Windows.Forms.Panel
+    Friend WithEvents lblTranSaldoBancoCuentaDestino As System.Windows.Forms.Label
+End Class

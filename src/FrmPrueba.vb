@@ -1,0 +1,49 @@
+Imports modEntities
+Imports modEntities.ClsEnumerados
+Imports modFunciones
+Imports modFunciones.ModuloFunciones
+
+Public Class FrmPrueba
+	Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
+
+		' An empty grid has no current row.
+		If DataGridView1.CurrentRow Is Nothing Then Exit Sub
+
+		Dim iRowPos As Integer = FindGrid(TextBox1.Text, DataGridView1.CurrentRow.Index)
+
+		DataGridView1.ClearSelection()
+		DataGridView1.Rows(iRowPos).Selected = True
+		DataGridView1.FirstDisplayedScrollingRowIndex = iRowPos
+
+	End Sub
+	Private Function FindGrid(ByVal StrBus As String, ByVal StartIndex As Integer) As Integer
+
+		If StrBus.Length > 0 Then
+			For Each dgvX As DataGridViewRow In _
+				(From f As DataGridViewRow In DataGridView1.Rows Where f.Index > StartIndex).ToList
+
+				For Each cell As DataGridViewCell In _
+					(From c As DataGridViewCell In dgvX.Cells Where c.Value IsNot Nothing And c.Visible()).ToList
+
+					If cell.Value.ToString().ToLower().Contains(StrBus.ToLower()) Then
+						Return dgvX.Index
+					End If
+
+				Next
+
+			Next
+
+			' Rows up to StartIndex are never searched; no later match falls back to row 0.
+			Return 0
+
+		Else
+			' Nothing becomes 0 for an Integer, so an empty search selects the first row.
+			Return Nothing
+		End If
+
+	End Function
+
+	Private Sub FrmPrueba_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+		DataGridView1.DataSource = ClsEnumerados.Instancia.Cuentas
+	End Sub
+End Class
