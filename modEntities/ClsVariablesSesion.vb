@@ -1,0 +1,22 @@
+''' <summary>The program's session: the company, branch and user it works for.</summary>
+Public Class ClsVariablesSesion
+    Inherits ClsMain
+
+    Public Shared Property Instancia As ClsVariablesSesion
+
+    Public Property Empresa As empresa
+    Public Property Sucursal As sucursal
+    Public Property Usuario As usuario
+
+    ''' <summary>Opens the session of that user at that branch.</summary>
+    Public Shared Function Iniciar(usuario_id As Integer, sucursal_id As Integer) As ClsVariablesSesion
+        Dim conn = Conexion()
+        Dim s As New ClsVariablesSesion
+        s.Usuario = usuario.FillById(usuario_id, conn)
+        s.Sucursal = sucursal.FillById(sucursal_id, conn)
+        If s.Usuario Is Nothing OrElse s.Sucursal Is Nothing Then Throw New Exception("No existe el usuario o la sucursal de la sesión")
+        s.Empresa = empresa.FillById(s.Sucursal.empresa_id, conn)
+        Instancia = s
+        Return s
+    End Function
+End Class

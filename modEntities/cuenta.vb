@@ -1,0 +1,6 @@
+''' <summary>An account of the plan de cuentas.</summary>
+Public Class cuenta
+    Inherits ClsEntidadBase(Of cuenta)
+
+    Public Property descripcion As String
+End Class
