@@ -1,0 +1,3 @@
+Public Class ayuda_economica
+    Inherits ClsEntidadBase(Of ayuda_economica)
+End Class

@@ -1,0 +1,3 @@
+Public Class banco
+    Inherits ClsEntidadBase(Of banco)
+End Class

@@ -1,0 +1,3 @@
+Public Class banco_gasto
+    Inherits ClsEntidadBase(Of banco_gasto)
+End Class

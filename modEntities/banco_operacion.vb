@@ -1,0 +1,3 @@
+Public Class banco_operacion
+    Inherits ClsEntidadBase(Of banco_operacion)
+End Class

@@ -1,0 +1,3 @@
+Public Class banco_operacion_comprobante
+    Inherits ClsEntidadBase(Of banco_operacion_comprobante)
+End Class

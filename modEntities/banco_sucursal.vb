@@ -1,0 +1,3 @@
+Public Class banco_sucursal
+    Inherits ClsEntidadBase(Of banco_sucursal)
+End Class

@@ -1,0 +1,3 @@
+Public Class billete
+    Inherits ClsEntidadBase(Of billete)
+End Class

@@ -1,0 +1,3 @@
+Public Class billete_movimiento
+    Inherits ClsEntidadBase(Of billete_movimiento)
+End Class

@@ -1,0 +1,3 @@
+Public Class caja
+    Inherits ClsEntidadBase(Of caja)
+End Class

@@ -1,0 +1,3 @@
+Public Class caja_pto_vta
+    Inherits ClsEntidadBase(Of caja_pto_vta)
+End Class

@@ -1,0 +1,3 @@
+Public Class cheque
+    Inherits ClsEntidadBase(Of cheque)
+End Class

@@ -1,0 +1,3 @@
+Public Class cliente
+    Inherits ClsEntidadBase(Of cliente)
+End Class

@@ -1,0 +1,3 @@
+Public Class comision_devengada
+    Inherits ClsEntidadBase(Of comision_devengada)
+End Class

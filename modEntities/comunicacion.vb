@@ -1,0 +1,3 @@
+Public Class comunicacion
+    Inherits ClsEntidadBase(Of comunicacion)
+End Class

@@ -1,0 +1,3 @@
+Public Class comunicacion_cat
+    Inherits ClsEntidadBase(Of comunicacion_cat)
+End Class

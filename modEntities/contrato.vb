@@ -1,0 +1,3 @@
+Public Class contrato
+    Inherits ClsEntidadBase(Of contrato)
+End Class

@@ -1,0 +1,3 @@
+Public Class convenio
+    Inherits ClsEntidadBase(Of convenio)
+End Class

@@ -1,0 +1,3 @@
+Public Class cred_deb_tipo
+    Inherits ClsEntidadBase(Of cred_deb_tipo)
+End Class

@@ -1,0 +1,3 @@
+Public Class cuenta_digital
+    Inherits ClsEntidadBase(Of cuenta_digital)
+End Class

@@ -1,0 +1,3 @@
+Public Class devengamiento
+    Inherits ClsEntidadBase(Of devengamiento)
+End Class

@@ -1,0 +1,3 @@
+Public Class devengamiento_proceso
+    Inherits ClsEntidadBase(Of devengamiento_proceso)
+End Class

@@ -1,0 +1,3 @@
+Public Class entidad
+    Inherits ClsEntidadBase(Of entidad)
+End Class

@@ -1,0 +1,3 @@
+Public Class factura
+    Inherits ClsEntidadBase(Of factura)
+End Class

@@ -1,0 +1,3 @@
+Public Class factura_impuesto
+    Inherits ClsEntidadBase(Of factura_impuesto)
+End Class

@@ -1,0 +1,3 @@
+Public Class factura_linea
+    Inherits ClsEntidadBase(Of factura_linea)
+End Class

@@ -1,0 +1,3 @@
+Public Class factura_linea_precio
+    Inherits ClsEntidadBase(Of factura_linea_precio)
+End Class

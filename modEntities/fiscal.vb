@@ -1,0 +1,3 @@
+Public Class fiscal
+    Inherits ClsEntidadBase(Of fiscal)
+End Class

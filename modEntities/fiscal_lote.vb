@@ -1,0 +1,3 @@
+Public Class fiscal_lote
+    Inherits ClsEntidadBase(Of fiscal_lote)
+End Class

@@ -1,0 +1,3 @@
+Public Class fiscal_lote_linea
+    Inherits ClsEntidadBase(Of fiscal_lote_linea)
+End Class

@@ -1,0 +1,3 @@
+Public Class forma_pago
+    Inherits ClsEntidadBase(Of forma_pago)
+End Class

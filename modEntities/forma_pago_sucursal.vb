@@ -1,0 +1,3 @@
+Public Class forma_pago_sucursal
+    Inherits ClsEntidadBase(Of forma_pago_sucursal)
+End Class

@@ -1,0 +1,3 @@
+Public Class formulario_configuracion
+    Inherits ClsEntidadBase(Of formulario_configuracion)
+End Class

@@ -1,0 +1,3 @@
+Public Class foto
+    Inherits ClsEntidadBase(Of foto)
+End Class

@@ -1,0 +1,3 @@
+Public Class gasto
+    Inherits ClsEntidadBase(Of gasto)
+End Class

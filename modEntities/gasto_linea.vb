@@ -1,0 +1,3 @@
+Public Class gasto_linea
+    Inherits ClsEntidadBase(Of gasto_linea)
+End Class

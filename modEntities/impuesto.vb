@@ -1,0 +1,3 @@
+Public Class impuesto
+    Inherits ClsEntidadBase(Of impuesto)
+End Class

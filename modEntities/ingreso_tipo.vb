@@ -1,0 +1,3 @@
+Public Class ingreso_tipo
+    Inherits ClsEntidadBase(Of ingreso_tipo)
+End Class

@@ -1,0 +1,3 @@
+Public Class libro_iva
+    Inherits ClsEntidadBase(Of libro_iva)
+End Class

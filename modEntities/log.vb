@@ -1,0 +1,3 @@
+Public Class log
+    Inherits ClsEntidadBase(Of log)
+End Class

@@ -1,0 +1,3 @@
+Public Class lote
+    Inherits ClsEntidadBase(Of lote)
+End Class

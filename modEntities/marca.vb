@@ -1,0 +1,3 @@
+Public Class marca
+    Inherits ClsEntidadBase(Of marca)
+End Class

@@ -1,0 +1,3 @@
+Public Class material
+    Inherits ClsEntidadBase(Of material)
+End Class

@@ -1,0 +1,3 @@
+Public Class material_utilidad
+    Inherits ClsEntidadBase(Of material_utilidad)
+End Class

@@ -1,0 +1,3 @@
+Public Class moneda
+    Inherits ClsEntidadBase(Of moneda)
+End Class

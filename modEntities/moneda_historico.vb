@@ -1,0 +1,3 @@
+Public Class moneda_historico
+    Inherits ClsEntidadBase(Of moneda_historico)
+End Class

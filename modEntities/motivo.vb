@@ -1,0 +1,3 @@
+Public Class motivo
+    Inherits ClsEntidadBase(Of motivo)
+End Class

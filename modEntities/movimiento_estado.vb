@@ -1,0 +1,3 @@
+Public Class movimiento_estado
+    Inherits ClsEntidadBase(Of movimiento_estado)
+End Class

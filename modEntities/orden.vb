@@ -1,0 +1,3 @@
+Public Class orden
+    Inherits ClsEntidadBase(Of orden)
+End Class

@@ -1,0 +1,3 @@
+Public Class orden_material
+    Inherits ClsEntidadBase(Of orden_material)
+End Class

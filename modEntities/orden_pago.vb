@@ -1,0 +1,3 @@
+Public Class orden_pago
+    Inherits ClsEntidadBase(Of orden_pago)
+End Class

@@ -1,0 +1,3 @@
+Public Class orden_pago_linea
+    Inherits ClsEntidadBase(Of orden_pago_linea)
+End Class

@@ -1,0 +1,3 @@
+Public Class ordencompra
+    Inherits ClsEntidadBase(Of ordencompra)
+End Class

@@ -1,0 +1,3 @@
+Public Class ordencompra_linea
+    Inherits ClsEntidadBase(Of ordencompra_linea)
+End Class

@@ -1,0 +1,3 @@
+Public Class pago
+    Inherits ClsEntidadBase(Of pago)
+End Class

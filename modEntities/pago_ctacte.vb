@@ -1,0 +1,3 @@
+Public Class pago_ctacte
+    Inherits ClsEntidadBase(Of pago_ctacte)
+End Class

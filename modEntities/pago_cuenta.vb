@@ -1,0 +1,3 @@
+Public Class pago_cuenta
+    Inherits ClsEntidadBase(Of pago_cuenta)
+End Class

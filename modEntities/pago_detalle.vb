@@ -1,0 +1,3 @@
+Public Class pago_detalle
+    Inherits ClsEntidadBase(Of pago_detalle)
+End Class

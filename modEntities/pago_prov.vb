@@ -1,0 +1,3 @@
+Public Class pago_prov
+    Inherits ClsEntidadBase(Of pago_prov)
+End Class

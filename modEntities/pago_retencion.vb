@@ -1,0 +1,3 @@
+Public Class pago_retencion
+    Inherits ClsEntidadBase(Of pago_retencion)
+End Class

@@ -1,0 +1,3 @@
+Public Class pago_tarjeta
+    Inherits ClsEntidadBase(Of pago_tarjeta)
+End Class

@@ -1,0 +1,3 @@
+Public Class pago_vale
+    Inherits ClsEntidadBase(Of pago_vale)
+End Class

@@ -1,0 +1,3 @@
+Public Class parametro
+    Inherits ClsEntidadBase(Of parametro)
+End Class

@@ -1,0 +1,3 @@
+Public Class planes_financiacion
+    Inherits ClsEntidadBase(Of planes_financiacion)
+End Class

@@ -1,0 +1,3 @@
+Public Class posnet
+    Inherits ClsEntidadBase(Of posnet)
+End Class

@@ -1,0 +1,3 @@
+Public Class prestamo
+    Inherits ClsEntidadBase(Of prestamo)
+End Class

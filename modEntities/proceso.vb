@@ -1,0 +1,3 @@
+Public Class proceso
+    Inherits ClsEntidadBase(Of proceso)
+End Class

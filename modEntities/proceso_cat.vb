@@ -1,0 +1,3 @@
+Public Class proceso_cat
+    Inherits ClsEntidadBase(Of proceso_cat)
+End Class

@@ -1,0 +1,3 @@
+Public Class producto
+    Inherits ClsEntidadBase(Of producto)
+End Class

@@ -1,0 +1,3 @@
+Public Class proveedor
+    Inherits ClsEntidadBase(Of proveedor)
+End Class

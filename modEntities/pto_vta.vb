@@ -1,0 +1,3 @@
+Public Class pto_vta
+    Inherits ClsEntidadBase(Of pto_vta)
+End Class

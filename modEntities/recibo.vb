@@ -1,0 +1,3 @@
+Public Class recibo
+    Inherits ClsEntidadBase(Of recibo)
+End Class

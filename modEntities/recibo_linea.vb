@@ -1,0 +1,3 @@
+Public Class recibo_linea
+    Inherits ClsEntidadBase(Of recibo_linea)
+End Class

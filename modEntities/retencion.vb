@@ -1,0 +1,3 @@
+Public Class retencion
+    Inherits ClsEntidadBase(Of retencion)
+End Class

@@ -1,0 +1,3 @@
+Public Class servicio
+    Inherits ClsEntidadBase(Of servicio)
+End Class

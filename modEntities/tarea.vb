@@ -1,0 +1,3 @@
+Public Class tarea
+    Inherits ClsEntidadBase(Of tarea)
+End Class

@@ -1,0 +1,3 @@
+Public Class tarjeta
+    Inherits ClsEntidadBase(Of tarjeta)
+End Class

@@ -1,0 +1,3 @@
+Public Class tarjeta_cobro
+    Inherits ClsEntidadBase(Of tarjeta_cobro)
+End Class

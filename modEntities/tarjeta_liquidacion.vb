@@ -1,0 +1,3 @@
+Public Class tarjeta_liquidacion
+    Inherits ClsEntidadBase(Of tarjeta_liquidacion)
+End Class

@@ -1,0 +1,3 @@
+Public Class tarjeta_plastico
+    Inherits ClsEntidadBase(Of tarjeta_plastico)
+End Class

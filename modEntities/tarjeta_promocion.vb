@@ -1,0 +1,3 @@
+Public Class tarjeta_promocion
+    Inherits ClsEntidadBase(Of tarjeta_promocion)
+End Class

@@ -1,0 +1,3 @@
+Public Class transferencia
+    Inherits ClsEntidadBase(Of transferencia)
+End Class

@@ -1,0 +1,3 @@
+Public Class transferencia_linea
+    Inherits ClsEntidadBase(Of transferencia_linea)
+End Class

@@ -1,0 +1,3 @@
+Public Class usuario_caja
+    Inherits ClsEntidadBase(Of usuario_caja)
+End Class
