@@ -14,3 +14,5 @@ INSERT INTO cuenta (id, descripcion) VALUES
   (52202, 'PAPELERIA Y UTILES');
 
 INSERT INTO centro_costo (entidad_id, nombre) VALUES (101, 'ADMINISTRACION'), (102, 'VENTAS');
+
+INSERT INTO modelo_imp_fiscal (marca, modelo) VALUES ('EPSON', 'TM-U220AF'), ('EPSON_TICKET', 'TM-T900FA'), ('HASAR', 'SMH/P-441F');

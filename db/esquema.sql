@@ -57,3 +57,150 @@ CREATE TABLE banco_gasto_linea (
   importe DECIMAL(18,2) NOT NULL DEFAULT 0,
   adicionales TEXT
 );
+
+CREATE TABLE caja (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nro INT NOT NULL DEFAULT 0,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  sucursal_id INT NOT NULL DEFAULT 0,
+  baja DATETIME NOT NULL DEFAULT '1900-01-01',
+  adicionales TEXT
+);
+
+CREATE TABLE caja_pto_vta (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  caja_id INT NOT NULL DEFAULT 0,
+  pto_vta_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE usuario_caja (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario_id INT NOT NULL DEFAULT 0,
+  caja_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE pto_vta (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  sucursal_id INT NOT NULL DEFAULT 0,
+  nro INT NOT NULL DEFAULT 0,
+  descripcion VARCHAR(100) NOT NULL DEFAULT '',
+  orden INT NOT NULL DEFAULT 0,
+  fiscal TINYINT(1) NOT NULL DEFAULT 0,
+  baja DATETIME NOT NULL DEFAULT '1900-01-01',
+  conciliado TINYINT(1) NOT NULL DEFAULT 0,
+  pto_vta_grupo_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE caja_operacion (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  caja_id INT NOT NULL DEFAULT 0,
+  usuario_id INT NOT NULL DEFAULT 0,
+  apertura DATETIME NOT NULL DEFAULT '1900-01-01',
+  cierre DATETIME NOT NULL DEFAULT '1900-01-01',
+  nro_caja_operacion VARCHAR(30) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE caja_forma_pago (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  caja_operacion_id INT NOT NULL DEFAULT 0,
+  forma_pago_id INT NOT NULL DEFAULT 0,
+  tipo VARCHAR(20) NOT NULL DEFAULT '',
+  importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+  fechahora DATETIME NOT NULL DEFAULT '1900-01-01',
+  transferencia_linea_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE transferencia (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  proceso_id INT NOT NULL DEFAULT 0,
+  proceso_recibido_id INT NOT NULL DEFAULT 0,
+  sucursal_origen INT NOT NULL DEFAULT 0,
+  sucursal_destino INT NOT NULL DEFAULT 0,
+  caja_destino_id INT NOT NULL DEFAULT 0,
+  nro_transferencia VARCHAR(20) NOT NULL DEFAULT '',
+  fechahora_origen DATETIME NOT NULL DEFAULT '1900-01-01',
+  fechahora_recibido DATETIME NOT NULL DEFAULT '1900-01-01',
+  usuario_registro INT NOT NULL DEFAULT 0,
+  usuario_recibio INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE transferencia_linea (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  transferencia_id INT NOT NULL DEFAULT 0,
+  cuenta_id INT NOT NULL DEFAULT 0,
+  importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+  conciliado TINYINT(1) NOT NULL DEFAULT 0,
+  cheque_id INT NOT NULL DEFAULT 0,
+  pago_tarjeta_id INT NOT NULL DEFAULT 0,
+  pago_vale_id INT NOT NULL DEFAULT 0,
+  pago_cuenta_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE fiscal (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  numero VARCHAR(30) NOT NULL DEFAULT '',
+  pto_vta_id INT NOT NULL DEFAULT 0,
+  baja TINYINT(1) NOT NULL DEFAULT 0,
+  marca VARCHAR(50) NOT NULL DEFAULT '',
+  modelo INT NOT NULL DEFAULT 0,
+  baudios INT NOT NULL DEFAULT 0,
+  puerto INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE fiscal_lote (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  fiscal_id INT NOT NULL DEFAULT 0,
+  nro_lote INT NOT NULL DEFAULT 0,
+  fecha_apertura DATETIME NOT NULL DEFAULT '1900-01-01',
+  fecha_cierre DATETIME NOT NULL DEFAULT '1900-01-01',
+  usuario_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE fiscal_lote_linea (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  fiscal_lote_id INT NOT NULL DEFAULT 0,
+  fechahora DATETIME NOT NULL DEFAULT '1900-01-01',
+  comprobante VARCHAR(30) NOT NULL DEFAULT '',
+  importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE modelo_imp_fiscal (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  marca VARCHAR(50) NOT NULL DEFAULT '',
+  modelo VARCHAR(50) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE prestamo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  tipo VARCHAR(20) NOT NULL DEFAULT '',
+  entidad_id INT NOT NULL DEFAULT 0,
+  sucursal_id INT NOT NULL DEFAULT 0,
+  nro_prestamo VARCHAR(30) NOT NULL DEFAULT '',
+  fecha DATETIME NOT NULL DEFAULT '1900-01-01',
+  vencimiento DATETIME NOT NULL DEFAULT '1900-01-01',
+  cuotas INT NOT NULL DEFAULT 0,
+  interes DECIMAL(18,6) NOT NULL DEFAULT 0,
+  proceso_id INT NOT NULL DEFAULT 0,
+  proceso_recibido_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE prestamo_linea (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  prestamo_id INT NOT NULL DEFAULT 0,
+  forma_pago_id INT NOT NULL DEFAULT 0,
+  importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+  adicionales TEXT
+);

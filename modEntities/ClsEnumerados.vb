@@ -46,4 +46,65 @@ Public Class ClsEnumerados
             _lstCentroCostos = value
         End Set
     End Property
+
+    Private _lstCaja As List(Of caja)
+    Public Property lstCaja As List(Of caja)
+        Get
+            Return Cargar(_lstCaja)
+        End Get
+        Set(value As List(Of caja))
+            _lstCaja = value
+        End Set
+    End Property
+
+    Private _lst_caja_pto_vta As List(Of caja_pto_vta)
+    Public Property lst_caja_pto_vta As List(Of caja_pto_vta)
+        Get
+            Return Cargar(_lst_caja_pto_vta)
+        End Get
+        Set(value As List(Of caja_pto_vta))
+            _lst_caja_pto_vta = value
+        End Set
+    End Property
+
+    Private _lstPtoVta As List(Of pto_vta)
+    Public Property lstPtoVta As List(Of pto_vta)
+        Get
+            Return Cargar(_lstPtoVta)
+        End Get
+        Set(value As List(Of pto_vta))
+            _lstPtoVta = value
+        End Set
+    End Property
+
+    Private _lstPtoVtaSucursal As List(Of pto_vta)
+    Public Property lstPtoVtaSucursal As List(Of pto_vta)
+        Get
+            If _lstPtoVtaSucursal Is Nothing Then _lstPtoVtaSucursal = pto_vta.FillListBySucursal(ClsVariablesSesion.Instancia.Sucursal.id, getConn)
+            Return _lstPtoVtaSucursal
+        End Get
+        Set(value As List(Of pto_vta))
+            _lstPtoVtaSucursal = value
+        End Set
+    End Property
+
+    Private _lst_Fiscal As List(Of fiscal)
+    Public Property lst_Fiscal As List(Of fiscal)
+        Get
+            Return Cargar(_lst_Fiscal)
+        End Get
+        Set(value As List(Of fiscal))
+            _lst_Fiscal = value
+        End Set
+    End Property
+
+    Private _lstModelosImpresorasFiscales As List(Of modelo_imp_fiscal)
+    Public Property lstModelosImpresorasFiscales As List(Of modelo_imp_fiscal)
+        Get
+            Return Cargar(_lstModelosImpresorasFiscales)
+        End Get
+        Set(value As List(Of modelo_imp_fiscal))
+            _lstModelosImpresorasFiscales = value
+        End Set
+    End Property
 End Class

@@ -19,4 +19,20 @@ Public Class ClsVariablesSesion
         Instancia = s
         Return s
     End Function
+
+    ' needed by caja
+    Private _CajaOperacion As caja_operacion
+    ''' <summary>The user's open operation in the branch, or an empty one; Nothing reloads it.</summary>
+    Public Property CajaOperacion As caja_operacion
+        Get
+            If _CajaOperacion Is Nothing Then
+                _CajaOperacion = caja_operacion.FillListByCajasAbiertas(getConn, Sucursal.id).LastOrDefault(Function(x) x.usuario_id = Usuario.id)
+                If _CajaOperacion Is Nothing Then _CajaOperacion = New caja_operacion
+            End If
+            Return _CajaOperacion
+        End Get
+        Set(value As caja_operacion)
+            _CajaOperacion = value
+        End Set
+    End Property
 End Class

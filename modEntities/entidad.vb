@@ -1,3 +1,5 @@
 Public Class entidad
     Inherits ClsEntidadBase(Of entidad)
+    ' needed by caja
+    Public Property AyN As String
 End Class

@@ -1,3 +1,5 @@
 Public Class proceso
     Inherits ClsEntidadBase(Of proceso)
+    ' needed by caja
+    Public Property observacion As String
 End Class
