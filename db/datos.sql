@@ -14,3 +14,24 @@ INSERT INTO cuenta (id, descripcion) VALUES
   (52202, 'PAPELERIA Y UTILES');
 
 INSERT INTO centro_costo (entidad_id, nombre) VALUES (101, 'ADMINISTRACION'), (102, 'VENTAS');
+
+-- issue 3: currencies (pesos is id 1), tax accounts, and a few rows for the maintenance screens.
+INSERT INTO moneda (id, nombre, simbolo, cotizacion, orden, moneda_base_id, moneda_depende_id) VALUES
+  (1, 'PESOS', '$', 1, 1, 0, 0),
+  (2, 'DOLAR', 'U$S', 1000, 2, 0, 0),
+  (3, 'DOLAR BILLETE CHICO', 'U$S', 1000, 3, 2, 2),
+  (4, 'EURO', '€', 1100, 4, 0, 0);
+INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11301, 'IVA CREDITO FISCAL'), (21301, 'IVA DEBITO FISCAL'), (41101, 'INTERESES GANADOS'), (21401, 'RETENCIONES A DEPOSITAR');
+INSERT INTO ingreso_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALUES ('INTERESES PLAZO FIJO', 'INGRESOS BANCARIOS', 41101, 0);
+INSERT INTO impuesto (nombre, tipo, grupo, base_calculo, valor, orden, cuenta_id) VALUES
+  ('IVA 21', 'CREDITO', 'IVA', 'NETO', 21, 1, 11301),
+  ('IVA 10.5', 'CREDITO', 'IVA', 'NETO', 10.5, 2, 11301),
+  ('IVA 21', 'DEBITO', 'IVA', 'NETO', 21, 1, 21301);
+INSERT INTO retencion (nombre, tipo, tributo, porc_inscripto, porc_noinscripto, monto_noretencion, minimo_inscripto, minimo_noinscripto, empresa_id, cuenta_id) VALUES
+  ('GANANCIAS BIENES', 'EFECTUADA', 'GANANCIAS', 2, 10, 224000, 240, 240, 1, 21401);
+INSERT INTO cred_deb_tipo (descripcion, aplicable, tipo_nota, cuenta_id) VALUES ('BONIFICACION', 'CLIENTE', 'CREDITO', 52201);
+INSERT INTO material (material, tipo, moneda_id, codifica) VALUES ('ACEITE 10W40', 'INSUMO', 1, 0);
+INSERT INTO producto (descripcion, codigo, codigo_proveedor, rubro_id) VALUES
+  ('FILTRO DE ACEITE', 'FA-100', 'PRV-55', 3),
+  ('FILTRO DE AIRE', 'FR-200', 'PRV-56', 3),
+  ('LAMPARA H4', 'LH-4', 'PRV-90', 7);

@@ -46,4 +46,80 @@ Public Class ClsEnumerados
             _lstCentroCostos = value
         End Set
     End Property
+
+    ''' <summary>Who may see and change a parametro.</summary>
+    Public Enum Acceso
+        SISTEMA
+        INTERNO
+        PUBLICO
+    End Enum
+
+    Public ReadOnly Property lst_tipo_ingreso_pertenece As New List(Of String) From {"INGRESOS BANCARIOS", "INGRESOS GENERALES"}
+    Public ReadOnly Property lstTipoMaterial As New List(Of String) From {"INSUMO", "REPUESTO", "SERVICIO"}
+    Public ReadOnly Property lst_tipoImpuesto As New List(Of String) From {"CREDITO", "DEBITO"}
+    Public ReadOnly Property lstImpuestoGrupo As New List(Of String) From {"IVA", "SUNTUARIO", "PERCEPCION", "OTROS"}
+    Public ReadOnly Property lst_baseCalculoImpuesto As New List(Of String) From {"NETO", "TOTAL"}
+    Public ReadOnly Property lstRetencionTipo As New List(Of String) From {"EFECTUADA", "SUFRIDA"}
+    Public ReadOnly Property lstRetencionTributo As New List(Of String) From {"GANANCIAS", "IVA", "INGRESOS BRUTOS", "SUSS"}
+    Public ReadOnly Property lst_Cred_Deb_Tipo_Aplicable As New List(Of String) From {"CLIENTE", "PROVEEDOR"}
+
+    Private _lstIngresoTipo As List(Of ingreso_tipo)
+    Public Property lstIngresoTipo As List(Of ingreso_tipo)
+        Get
+            Return Cargar(_lstIngresoTipo)
+        End Get
+        Set(value As List(Of ingreso_tipo))
+            _lstIngresoTipo = value
+        End Set
+    End Property
+
+    Private _lstMaterial As List(Of material)
+    Public Property lstMaterial As List(Of material)
+        Get
+            Return Cargar(_lstMaterial)
+        End Get
+        Set(value As List(Of material))
+            _lstMaterial = value
+        End Set
+    End Property
+
+    Private _lst_Moneda As List(Of moneda)
+    Public Property lst_Moneda As List(Of moneda)
+        Get
+            Return Cargar(_lst_Moneda)
+        End Get
+        Set(value As List(Of moneda))
+            _lst_Moneda = value
+        End Set
+    End Property
+
+    Private _lst_impuesto As List(Of impuesto)
+    Public Property lst_impuesto As List(Of impuesto)
+        Get
+            Return Cargar(_lst_impuesto)
+        End Get
+        Set(value As List(Of impuesto))
+            _lst_impuesto = value
+        End Set
+    End Property
+
+    Private _lst_credDebTipo As List(Of cred_deb_tipo)
+    Public Property lst_credDebTipo As List(Of cred_deb_tipo)
+        Get
+            Return Cargar(_lst_credDebTipo)
+        End Get
+        Set(value As List(Of cred_deb_tipo))
+            _lst_credDebTipo = value
+        End Set
+    End Property
+
+    Private _Empresas As List(Of empresa)
+    Public Property Empresas As List(Of empresa)
+        Get
+            Return Cargar(_Empresas)
+        End Get
+        Set(value As List(Of empresa))
+            _Empresas = value
+        End Set
+    End Property
 End Class

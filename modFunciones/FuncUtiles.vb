@@ -22,4 +22,39 @@ Public Module FuncUtiles
             End Try
         End Using
     End Function
+
+    ''' <summary>
+    ''' A key filter for number boxes: digits, control keys and, unless soloEnteros, one decimal
+    ''' separator ("." or ",", given as the culture's) with at most that many decimals. A rejected key
+    ''' comes back as Nothing (also through c, for callers that ignore the result).
+    ''' </summary>
+    Public Function contDecimal(sender As Object, ByRef c As Char, Optional soloEnteros As Boolean = False, Optional decimales As Integer = 2) As Char
+        If Char.IsControl(c) Then Return c
+        Dim txt = TryCast(sender, TextBoxBase)
+        Dim texto As String = If(txt Is Nothing, "", txt.Text)
+        Dim inicio As Integer = If(txt Is Nothing, texto.Length, txt.SelectionStart)
+        Dim largo As Integer = If(txt Is Nothing, 0, txt.SelectionLength)
+        Dim resto = texto.Remove(inicio, largo)
+        Dim sep = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+        If c = "."c OrElse c = ","c Then
+            If soloEnteros OrElse decimales <= 0 OrElse resto.Contains(sep) Then
+                c = Nothing
+            Else
+                c = sep(0)
+            End If
+        ElseIf Char.IsDigit(c) Then
+            Dim pos = resto.IndexOf(sep)
+            If pos >= 0 AndAlso inicio > pos AndAlso resto.Length - pos - 1 >= decimales Then c = Nothing
+        Else
+            c = Nothing
+        End If
+        Return c
+    End Function
+
+    ''' <summary>The value as text filled with relleno up to largo characters, on the left or on the right.</summary>
+    Public Function CerosAIzq(valor As Object, largo As Integer, relleno As Object, izquierda As Boolean) As String
+        Dim texto = If(valor Is Nothing, "", valor.ToString())
+        Dim car = If(relleno Is Nothing OrElse relleno.ToString() = "", " "c, relleno.ToString()(0))
+        Return If(izquierda, texto.PadLeft(largo, car), texto.PadRight(largo, car))
+    End Function
 End Module

@@ -128,7 +128,7 @@ Public Class FrmImpuesto
     ''' and an empty list (Position -1) sets it to Nothing.
     ''' </summary>
     Private Sub dgvImpuesto_SelectionChanged(sender As Object, e As EventArgs) Handles dgvImpuesto.SelectionChanged
-        If bgsImpuesto.Position > -1 Then
+        If bgsImpuesto.Position > -1 AndAlso bgsImpuesto.Position < bgsImpuesto.Count Then
             Cls.impuesto = bgsImpuesto(bgsImpuesto.Position)
             cargarCampos()
         Else

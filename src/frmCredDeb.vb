@@ -41,7 +41,7 @@ Public Class frmCredDeb
     End Sub
 
     Dim bandera As Boolean = True
-    Private Sub btnBuscar_Click(sender As Object, e As EventArgs)
+    Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
 
 
         Filtrar()
@@ -199,9 +199,9 @@ Public Class frmCredDeb
         cbxTipoNota.DataSource = ClsEnumerados.Instancia.lst_tipoImpuesto
         cbxAplicable.DataSource = ClsEnumerados.Instancia.lst_Cred_Deb_Tipo_Aplicable
 
-        dgvCredDeb.DataSource = bgsCredDeb
-
         bgsCredDeb.DataSource = ClsEnumerados.Instancia.lst_credDebTipo
+
+        dgvCredDeb.DataSource = bgsCredDeb
 
         Habilitar(False)
 
