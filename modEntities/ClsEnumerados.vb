@@ -105,6 +105,9 @@ Public Class ClsEnumerados
         End Get
         Set(value As List(Of modelo_imp_fiscal))
             _lstModelosImpresorasFiscales = value
+        End Set
+    End Property
+
     ''' <summary>Who may see and change a parametro.</summary>
     Public Enum Acceso
         SISTEMA
