@@ -16,6 +16,7 @@ INSERT INTO cuenta (id, descripcion) VALUES
 INSERT INTO centro_costo (entidad_id, nombre) VALUES (101, 'ADMINISTRACION'), (102, 'VENTAS');
 
 INSERT INTO modelo_imp_fiscal (marca, modelo) VALUES ('EPSON', 'TM-U220AF'), ('EPSON_TICKET', 'TM-T900FA'), ('HASAR', 'SMH/P-441F');
+
 -- issue 3: currencies (pesos is id 1), tax accounts, and a few rows for the maintenance screens.
 INSERT INTO moneda (id, nombre, simbolo, cotizacion, orden, moneda_base_id, moneda_depende_id) VALUES
   (1, 'PESOS', '$', 1, 1, 0, 0),

@@ -202,6 +202,9 @@ CREATE TABLE prestamo_linea (
   prestamo_id INT NOT NULL DEFAULT 0,
   forma_pago_id INT NOT NULL DEFAULT 0,
   importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
 -- issue 3: maintenance screens (income types, materials, taxes, withholdings, note types, products).
 CREATE TABLE ingreso_tipo (
   id INT AUTO_INCREMENT PRIMARY KEY,
