@@ -13,13 +13,21 @@ CREATE TABLE sucursal (
   nombre VARCHAR(100) NOT NULL DEFAULT '',
   empresa_id INT NOT NULL DEFAULT 0,
   pic_icon BLOB,
+  entidad_id INT NOT NULL DEFAULT 0,
+  nro INT NOT NULL DEFAULT 0,
+  sucursal_grupo_id INT NOT NULL DEFAULT 0,
+  conciliado TINYINT(1) NOT NULL DEFAULT 0,
+  baja DATETIME NOT NULL DEFAULT '1900-01-01',
   adicionales TEXT
 );
 
 CREATE TABLE usuario (
   id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario VARCHAR(50) NOT NULL DEFAULT '',
+  apellido VARCHAR(100) NOT NULL DEFAULT '',
   nombre VARCHAR(100) NOT NULL DEFAULT '',
   superusuario TINYINT(1) NOT NULL DEFAULT 0,
+  baja DATETIME NOT NULL DEFAULT '1900-01-01',
   adicionales TEXT
 );
 
@@ -55,5 +63,185 @@ CREATE TABLE banco_gasto_linea (
   centro_costo_id INT NOT NULL DEFAULT 0,
   sucursal_id INT NOT NULL DEFAULT 0,
   importe DECIMAL(18,2) NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE entidad (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  apellido VARCHAR(150) NOT NULL DEFAULT '',
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  nro_documento BIGINT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE cliente (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  cupo DECIMAL(18,2) NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE cliente_cat (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE cliente_cliente_cat (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  cliente_id INT NOT NULL DEFAULT 0,
+  cliente_cat_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE proveedor (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  entidad_id INT NOT NULL DEFAULT 0,
+  razon_social VARCHAR(150) NOT NULL DEFAULT '',
+  condimpgan VARCHAR(10) NOT NULL DEFAULT '',
+  baja DATETIME NOT NULL DEFAULT '1900-01-01',
+  adicionales TEXT
+);
+
+CREATE TABLE rol (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE usuario_rol (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario_id INT NOT NULL DEFAULT 0,
+  rol_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE comision (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  tipo VARCHAR(50) NOT NULL DEFAULT '',
+  tipo_valor VARCHAR(20) NOT NULL DEFAULT '',
+  valor DECIMAL(18,6) NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE usuario_comision (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario_id INT NOT NULL DEFAULT 0,
+  comision_id INT NOT NULL DEFAULT 0,
+  baja DATETIME NOT NULL DEFAULT '1900-01-01',
+  adicionales TEXT
+);
+
+CREATE TABLE usuario_sucursal (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  usuario_id INT NOT NULL DEFAULT 0,
+  sucursal_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE sucursal_grupo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE moneda_historico (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  moneda_id INT NOT NULL DEFAULT 0,
+  cotizacion DECIMAL(18,6) NOT NULL DEFAULT 0,
+  usuario_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE motivo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  motivo_id INT NOT NULL DEFAULT 0,
+  pertenece VARCHAR(50) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE marca (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE foto (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  recibo_id INT NOT NULL DEFAULT 0,
+  foto LONGBLOB,
+  adicionales TEXT
+);
+
+CREATE TABLE comunicacion_cat (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  pertenece VARCHAR(50) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE comunicacion_estado (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(50) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE comunicacion (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  comunicacion_cat_id INT NOT NULL DEFAULT 0,
+  comunicacion_estado_id INT NOT NULL DEFAULT 0,
+  entidad_id INT NOT NULL DEFAULT 0,
+  fecha_hora DATETIME NOT NULL DEFAULT '1900-01-01',
+  adicionales TEXT
+);
+
+CREATE TABLE comunicacion_linea (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  comunicacion_id INT NOT NULL DEFAULT 0,
+  entidad_id INT NOT NULL DEFAULT 0,
+  usuario_id INT NOT NULL DEFAULT 0,
+  motivo_id INT NOT NULL DEFAULT 0,
+  sucursal_id INT NOT NULL DEFAULT 0,
+  fechahora DATETIME NOT NULL DEFAULT '1900-01-01',
+  observaciones TEXT,
+  valoracion VARCHAR(50) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE tarea_categoria (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  pertenece VARCHAR(50) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE tarea (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  descripcion VARCHAR(255) NOT NULL DEFAULT '',
+  observaciones TEXT,
+  entidad_id INT NOT NULL DEFAULT 0,
+  estado VARCHAR(50) NOT NULL DEFAULT '',
+  fecha_hora DATETIME NOT NULL DEFAULT '1900-01-01',
+  fecha_hora_tarea DATETIME NOT NULL DEFAULT '1900-01-01',
+  prioridad INT NOT NULL DEFAULT 0,
+  tarea_categoria_id INT NOT NULL DEFAULT 0,
+  usuario_id_registro INT NOT NULL DEFAULT 0,
+  usuario_id_responsable INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE contrato (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  adicionales TEXT
+);
+
+CREATE TABLE servicio (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  tipo VARCHAR(50) NOT NULL DEFAULT '',
+  descripcion VARCHAR(150) NOT NULL DEFAULT '',
+  aplicable VARCHAR(50) NOT NULL DEFAULT '',
+  detalle VARCHAR(255) NOT NULL DEFAULT '',
+  cuenta_id INT NOT NULL DEFAULT 0,
   adicionales TEXT
 );
