@@ -37,3 +37,14 @@ INSERT INTO producto (descripcion, codigo, codigo_proveedor, rubro_id) VALUES
   ('FILTRO DE ACEITE', 'FA-100', 'PRV-55', 3),
   ('FILTRO DE AIRE', 'FR-200', 'PRV-56', 3),
   ('LAMPARA H4', 'LH-4', 'PRV-90', 7);
+
+-- The entidades of the start's user (same id) and of the branches; users allowed per branch.
+INSERT INTO entidad (id, apellido, nombre) VALUES (1, 'ADMINISTRADOR', ''), (201, 'CASA CENTRAL', ''), (202, 'SUCURSAL NORTE', '');
+UPDATE sucursal SET entidad_id = 201, nro = 1 WHERE id = 1;
+UPDATE sucursal SET entidad_id = 202, nro = 2 WHERE id = 2;
+UPDATE usuario SET usuario = 'admin', apellido = 'ADMINISTRADOR', nombre = '' WHERE id = 1;
+INSERT INTO usuario_sucursal (usuario_id, sucursal_id) VALUES (1, 1), (1, 2);
+INSERT INTO comunicacion_estado (id, nombre) VALUES (1, 'INICIADA'), (2, 'FINALIZADA');
+-- The start's user collects for the rendición de cobranzas (rol PERMISOS is a text of rights).
+INSERT INTO rol (id, nombre, adicionales) VALUES (1, 'ADMINISTRADOR', '{"PERMISOS":"COBRADOR RENDICION"}');
+INSERT INTO usuario_rol (usuario_id, rol_id) VALUES (1, 1);

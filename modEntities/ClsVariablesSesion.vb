@@ -20,7 +20,6 @@ Public Class ClsVariablesSesion
         Return s
     End Function
 
-    ' needed by caja
     Private _CajaOperacion As caja_operacion
     ''' <summary>The user's open operation in the branch, or an empty one; Nothing reloads it.</summary>
     Public Property CajaOperacion As caja_operacion
@@ -35,4 +34,20 @@ Public Class ClsVariablesSesion
             _CajaOperacion = value
         End Set
     End Property
+
+    Private _cfg As cfg_Configuracion
+    Public ReadOnly Property cfg As cfg_Configuracion
+        Get
+            If _cfg Is Nothing Then _cfg = New cfg_Configuracion
+            Return _cfg
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The caja or turno changed: the ERP's main window is not part of this module, so there is no
+    ''' status bar here; the cached operation is dropped so that the next read shows the new state.
+    ''' </summary>
+    Public Sub ActualizarBarraDeEstado()
+        CajaOperacion = Nothing
+    End Sub
 End Class
