@@ -3,4 +3,6 @@ Public Class cuenta
     Inherits ClsEntidadBase(Of cuenta)
 
     Public Property descripcion As String
+    ' needed by banco
+    Public Property moneda_id As Integer
 End Class
