@@ -14,3 +14,8 @@ INSERT INTO cuenta (id, descripcion) VALUES
   (52202, 'PAPELERIA Y UTILES');
 
 INSERT INTO centro_costo (entidad_id, nombre) VALUES (101, 'ADMINISTRACION'), (102, 'VENTAS');
+
+-- pagos: the cash payment method (pesos), usable in both branches for clients and suppliers.
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (1, 'EFECTIVO', 'EFECTIVO', 1, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11101);
+INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (1, 1), (1, 2);

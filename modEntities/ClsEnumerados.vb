@@ -46,4 +46,46 @@ Public Class ClsEnumerados
             _lstCentroCostos = value
         End Set
     End Property
+
+    Private _Formas_Pago As List(Of forma_pago)
+    Public Property Formas_Pago As List(Of forma_pago)
+        Get
+            Return Cargar(_Formas_Pago)
+        End Get
+        Set(value As List(Of forma_pago))
+            _Formas_Pago = value
+        End Set
+    End Property
+
+    Private _lstFormasPagoSucursal As List(Of forma_pago_sucursal)
+    Public Property lstFormasPagoSucursal As List(Of forma_pago_sucursal)
+        Get
+            Return Cargar(_lstFormasPagoSucursal)
+        End Get
+        Set(value As List(Of forma_pago_sucursal))
+            _lstFormasPagoSucursal = value
+        End Set
+    End Property
+
+    Private _lst_PlanesFinanciacion As List(Of planes_financiacion)
+    Public Property lst_PlanesFinanciacion As List(Of planes_financiacion)
+        Get
+            Return Cargar(_lst_PlanesFinanciacion)
+        End Get
+        Set(value As List(Of planes_financiacion))
+            _lst_PlanesFinanciacion = value
+        End Set
+    End Property
+
+    Private _lst_cuenta_digital As List(Of cuenta_digital)
+    Public Property lst_cuenta_digital As List(Of cuenta_digital)
+        Get
+            Return Cargar(_lst_cuenta_digital)
+        End Get
+        Set(value As List(Of cuenta_digital))
+            _lst_cuenta_digital = value
+        End Set
+    End Property
+
+    Public ReadOnly Property lst_Recibo_Tipo As New List(Of String) From {"X", "T"}
 End Class

@@ -1,3 +1,5 @@
 Public Class entidad
     Inherits ClsEntidadBase(Of entidad)
+    ' needed by pagos
+    Public Property ApeyNom As String
 End Class
