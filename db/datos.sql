@@ -48,3 +48,8 @@ INSERT INTO comunicacion_estado (id, nombre) VALUES (1, 'INICIADA'), (2, 'FINALI
 -- The start's user collects for the rendición de cobranzas (rol PERMISOS is a text of rights).
 INSERT INTO rol (id, nombre, adicionales) VALUES (1, 'ADMINISTRADOR', '{"PERMISOS":"COBRADOR RENDICION"}');
 INSERT INTO usuario_rol (usuario_id, rol_id) VALUES (1, 1);
+
+-- pagos: the cash payment method (pesos), usable in both branches for clients and suppliers.
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (1, 'EFECTIVO', 'EFECTIVO', 1, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11101);
+INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (1, 1), (1, 2);

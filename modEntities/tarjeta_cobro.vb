@@ -73,4 +73,5 @@ Public Class tarjeta_cobro
     Public Function vImporteCuota(importe As Decimal, conInteres As Boolean) As Decimal
         Return vImporteTotal(importe, conInteres) / If(cuota > 0, cuota, 1)
     End Function
+    Public Property dias_cobro As Integer
 End Class
