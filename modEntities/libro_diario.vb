@@ -1,3 +1,6 @@
 Public Class libro_diario
     Inherits ClsEntidadBase(Of libro_diario)
+
+    ' needed by prov
+    Public Property moneda_id As Integer
 End Class

@@ -4,4 +4,12 @@ Public Class usuario
 
     Public Property nombre As String
     Public Property superusuario As Boolean
+
+    ' needed by prov
+    ' Declaration only: the owner of usuario writes it.
+    Public ReadOnly Property AyN As String
+        Get
+            Throw New NotImplementedException()
+        End Get
+    End Property
 End Class
