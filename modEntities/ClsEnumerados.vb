@@ -46,4 +46,36 @@ Public Class ClsEnumerados
             _lstCentroCostos = value
         End Set
     End Property
+
+    ''' <summary>Who may see or change a parametro.</summary>
+    Public Enum Acceso
+        SISTEMA = 0
+        INTERNO = 1
+        PUBLICO = 2
+        Nivel_3 = 3
+        usuarios = 4
+        Ventas = 5
+        Usuario = 6
+        Administrador = 7
+    End Enum
+
+    Private _lstProcesoCat As List(Of proceso_cat)
+    Public Property lstProcesoCat As List(Of proceso_cat)
+        Get
+            Return Cargar(_lstProcesoCat)
+        End Get
+        Set(value As List(Of proceso_cat))
+            _lstProcesoCat = value
+        End Set
+    End Property
+
+    Private _lstFormularioConfiguracion As List(Of formulario_configuracion)
+    Public Property lstFormularioConfiguracion As List(Of formulario_configuracion)
+        Get
+            Return Cargar(_lstFormularioConfiguracion)
+        End Get
+        Set(value As List(Of formulario_configuracion))
+            _lstFormularioConfiguracion = value
+        End Set
+    End Property
 End Class
