@@ -53,3 +53,25 @@ INSERT INTO usuario_rol (usuario_id, rol_id) VALUES (1, 1);
 INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
   (1, 'EFECTIVO', 'EFECTIVO', 1, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11101);
 INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (1, 1), (1, 2);
+
+INSERT INTO movimiento_estado (nombre, efecto) VALUES
+  ('INGRESO', 'INGRESO'),
+  ('EGRESO', 'EGRESO'),
+  ('TRASLADO', 'NEUTRO'),
+  ('CHEQUE ANULADO', 'EGRESO'),
+  ('EN CARTERA - RECHAZADO BANCO', 'INGRESO');
+
+-- The rights the start's user holds (usuario_autorizado.EstaAutorizado).
+INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
+  (1, 'REPORTE ASIENTO CONTABLE'),
+  (1, 'ELIMINAR OPERACION BANCARIA'),
+  (1, 'OPERACION BANCARIA AL DESCUBIERTO'),
+  (1, 'OPERACION BANCARIA AL DESCUBIERTO EXCEDENTE'),
+  (1, 'DESCONCILIAR MOVIMIENTO BANCARIO'),
+  (1, 'MODIFICAR CONCEPTO GASTO BANCARIO'),
+  (1, 'MODIFICAR CENTRO COSTO GASTO BANCARIO'),
+  (1, 'MODIFICAR IMPORTE GASTO BANCARIO'),
+  (1, 'MODIFICAR COTIZACION GASTO BANCARIO'),
+  (1, 'ELIMINAR GASTO BANCARIO'),
+  (1, 'VENCIMIENTO CTA CTE SUPERIOR AL TOPE'),
+  (1, 'MODIFICAR COBRADOR RECIBO');

@@ -81,6 +81,7 @@ Public MustInherit Class ClsEntidadBase(Of T As {ClsEntidadBase(Of T), New})
 
     ''' <summary>The rows that a SELECT of this table gives; its values go in as @p0, @p1...</summary>
     Protected Shared Function Consulta(sql As String, conn As MySqlConnection, ParamArray valores As Object()) As List(Of T)
+        If conn Is Nothing Then conn = Conexion()
         Dim filas As New List(Of Object())
         Dim nombres As New List(Of String)
         ' The rows are read first and the reader closed, so that filling them may query again.
@@ -194,13 +195,15 @@ Public MustInherit Class ClsEntidadBase(Of T As {ClsEntidadBase(Of T), New})
         Ejecutar("DELETE FROM " & Tabla & " WHERE id = @p0", conn, trn, id)
     End Sub
 
-    Public Sub InsertUpdate(conn As MySqlConnection, trn As MySqlTransaction)
+    ''' <summary>Inserts a new row (id 0) or updates a saved one; gives the id.</summary>
+    Public Function InsertUpdate(conn As MySqlConnection, trn As MySqlTransaction) As Integer
         If id = 0 Then
             Insert(conn, trn)
         Else
             Update(conn, trn)
         End If
-    End Sub
+        Return id
+    End Function
 
     Public Function Clone() As T
         Return CType(MemberwiseClone(), T)

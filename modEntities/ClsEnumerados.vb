@@ -108,13 +108,6 @@ Public Class ClsEnumerados
         End Set
     End Property
 
-    ''' <summary>Who may see and change a parametro.</summary>
-    Public Enum Acceso
-        SISTEMA
-        INTERNO
-        PUBLICO
-    End Enum
-
     Public ReadOnly Property lst_tipo_ingreso_pertenece As New List(Of String) From {"INGRESOS BANCARIOS", "INGRESOS GENERALES"}
     Public ReadOnly Property lstTipoMaterial As New List(Of String) From {"INSUMO", "REPUESTO", "SERVICIO"}
     Public ReadOnly Property lst_tipoImpuesto As New List(Of String) From {"CREDITO", "DEBITO"}
@@ -466,4 +459,35 @@ Public Class ClsEnumerados
     End Property
 
     Public ReadOnly Property lst_Recibo_Tipo As New List(Of String) From {"X", "T"}
+    ''' <summary>Who may see or change a parametro.</summary>
+    Public Enum Acceso
+        SISTEMA = 0
+        INTERNO = 1
+        PUBLICO = 2
+        Nivel_3 = 3
+        usuarios = 4
+        Ventas = 5
+        Usuario = 6
+        Administrador = 7
+    End Enum
+
+    Private _lstProcesoCat As List(Of proceso_cat)
+    Public Property lstProcesoCat As List(Of proceso_cat)
+        Get
+            Return Cargar(_lstProcesoCat)
+        End Get
+        Set(value As List(Of proceso_cat))
+            _lstProcesoCat = value
+        End Set
+    End Property
+
+    Private _lstFormularioConfiguracion As List(Of formulario_configuracion)
+    Public Property lstFormularioConfiguracion As List(Of formulario_configuracion)
+        Get
+            Return Cargar(_lstFormularioConfiguracion)
+        End Get
+        Set(value As List(Of formulario_configuracion))
+            _lstFormularioConfiguracion = value
+        End Set
+    End Property
 End Class

@@ -51,10 +51,4 @@ Public Class banco_gasto
             Return lstBancoGastoLinea.Where(Function(x) x.EstadoFila <> "D"c).Sum(Function(x) x.vImportePesosAdic)
         End Get
     End Property
-
-    ''' <summary>Inserts or updates, and gives the id.</summary>
-    Public Shadows Function InsertUpdate(conn As MySqlConnection, trn As MySqlTransaction) As Integer
-        MyBase.InsertUpdate(conn, trn)
-        Return id
-    End Function
 End Class

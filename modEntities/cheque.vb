@@ -111,11 +111,6 @@ Public Class cheque
         Return If(efecto IsNot Nothing AndAlso CStr(efecto) = "INGRESO", u, Nothing)
     End Function
 
-    ''' <summary>Inserts or updates, and gives the id.</summary>
-    Public Shadows Function InsertUpdate(conn As MySqlConnection, trn As MySqlTransaction) As Integer
-        MyBase.InsertUpdate(conn, trn)
-        Return id
-    End Function
 
     ''' <summary>True when an own cheque of that account already has that number.</summary>
     Public Shared Function nroRepetido(nro As String, banco_sucursal_cuenta_id As Integer) As Boolean

@@ -26,10 +26,4 @@ Public Class comunicacion_linea
             _Comunicacion = value
         End Set
     End Property
-
-    ''' <summary>Inserts or updates, and gives the id (callers store it).</summary>
-    Public Shadows Function InsertUpdate(conn As MySqlConnection, trn As MySqlTransaction) As Integer
-        MyBase.InsertUpdate(conn, trn)
-        Return id
-    End Function
 End Class

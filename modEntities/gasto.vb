@@ -116,10 +116,6 @@ Public Class gasto
         End Get
     End Property
 
-    Public Shadows Function InsertUpdate(conn As MySqlConnection, trn As MySqlTransaction) As Integer
-        MyBase.InsertUpdate(conn, trn)
-        Return id
-    End Function
 
     ''' <summary>The supplier's expenses in force that no payment order pays yet.</summary>
     Public Shared Function FillListByProvNoPay(proveedor_id As Integer, conn As MySqlConnection) As List(Of gasto)
