@@ -678,6 +678,7 @@ CREATE TABLE tarjeta_cobro (
   cuota INT NOT NULL DEFAULT 0,
   recargo DECIMAL(18,6) NOT NULL DEFAULT 0,
   activo TINYINT(1) NOT NULL DEFAULT 0,
+  dias_cobro INT NOT NULL DEFAULT 0,
   adicionales TEXT
 );
 
