@@ -23,4 +23,10 @@ Public Class usuario_autorizado
         Return usuario_id <> 0 AndAlso
             Escalar("SELECT 1 FROM usuario_autorizado WHERE permiso = @p0 AND usuario_id = @p1 LIMIT 1", Conexion(), permiso, usuario_id) IsNot Nothing
     End Function
+
+    ''' <summary>The active users who hold the right.</summary>
+    Public Shared Function FillListUsuarios(permiso As String) As List(Of usuario)
+        Dim ids = Consulta("SELECT * FROM usuario_autorizado WHERE permiso = @p0 AND usuario_id <> 0", Conexion(), permiso).Select(Function(x) x.usuario_id).ToList
+        Return usuario.FillListByIds(ids, Conexion()).Where(Function(u) u.baja <= #1/1/1900#).ToList
+    End Function
 End Class
