@@ -75,3 +75,17 @@ INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'ELIMINAR GASTO BANCARIO'),
   (1, 'VENCIMIENTO CTA CTE SUPERIOR AL TOPE'),
   (1, 'MODIFICAR COBRADOR RECIBO');
+
+-- issue 5 (bank operations): cash in pesos and dollars, third-party cheques, the opening account.
+UPDATE cuenta SET moneda_id = 1 WHERE id = 11101;
+INSERT INTO cuenta (id, descripcion, moneda_id) VALUES
+  (11103, 'CAJA DOLARES', 2),
+  (11104, 'VALORES A DEPOSITAR', 1),
+  (31101, 'INICIO SISTEMA', 1);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (2, 'DOLARES', 'EFECTIVO', 2, 'CLIENTE,PROVEEDOR', 'AMBOS', 2, 11103),
+  (3, 'CHEQUE DE TERCERO', 'CHEQUE TERCERO', 3, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11104);
+INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (2, 1), (2, 2), (3, 1), (3, 2);
+INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES (1, 'VER SALDOS BANCOS');
+-- Currency purchases of cross-currency operations (ClsProcesosContables.PersistirComprarMoneda).
+INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11105, 'MONEDA EXTRANJERA', 1), (51400002, 'DIFERENCIA DE CAMBIO', 1);

@@ -317,6 +317,7 @@ Public Class ClsBancoOperacion
             For Each mon In lstMonedas.GroupBy(Function(m) m.v_Base_o_Moneda.id, Function(id, b) New With {id, .Group = b}).Select(Function(b) b.Group.First.v_Base_o_Moneda).ToList
                 ContableOperacionBancaria(mon)
             Next
+            RegistrarCompraMoneda()
         End With
     End Sub
 
