@@ -196,6 +196,7 @@ Public Class FrmBilletes
     Private Sub btnAceptar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
         If importe - total <> 0 Then
             ErrorProvider1.SetError(lblDiferencia, "Los billetes indicados no coinciden con el importe.")
+            Exit Sub
         End If
         Me.Tag = cls.lstBillete
         Me.DialogResult = Windows.Forms.DialogResult.OK

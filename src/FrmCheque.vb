@@ -37,7 +37,7 @@ Public Class FrmCheque
         With cbxCuenta
             .DisplayMember = "v_Descripcion"
             .ValueMember = "id"
-            .DataSource = ClsEnumerados.Instancia.lst_CuentasBancarias.Where(Function(cb) cb.baja = Nothing And cb.empresa_id = ClsVariablesSesion.Instancia.Empresa.id).ToList
+            .DataSource = ClsEnumerados.Instancia.lst_CuentasBancarias.Where(Function(cb) cb.baja = #1/1/1900# And cb.empresa_id = ClsVariablesSesion.Instancia.Empresa.id).ToList
         End With
 
         CargarCheque()

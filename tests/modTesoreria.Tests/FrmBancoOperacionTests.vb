@@ -1,0 +1,153 @@
+Imports modEntities
+Imports Xunit
+
+''' <summary>The rows the bank-operation tests need: each test makes its own accounts and balances.</summary>
+Friend Module DatosBanco
+    Public Function Unico(prefijo As String) As String
+        Return prefijo & " " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+    End Function
+
+    ''' <summary>A bank account of the company in that currency, with a reconciled opening balance and, with tope, a current agreement.</summary>
+    Public Function CuentaBancaria(moneda_id As Integer, Optional saldo As Decimal = 0, Optional tope As Decimal = 0, Optional topeExcedente As Decimal = 0) As banco_sucursal_cuenta
+        Dim conn = ClsMain.Conexion()
+        Dim nombre = Unico("BANCO")
+        Dim c As New cuenta With {.descripcion = nombre, .moneda_id = moneda_id}
+        c.Insert(conn, Nothing)
+        Dim ent As New entidad With {.apellido = nombre}
+        ent.Insert(conn, Nothing)
+        Dim b As New banco With {.nombre = nombre}
+        b.Insert(conn, Nothing)
+        Dim bs As New banco_sucursal With {.banco_sucursal_id = ent.id, .banco_id = b.id, .numero = "1", .nombre = nombre & " CENTRO"}
+        bs.Insert(conn, Nothing)
+        Dim bsc As New banco_sucursal_cuenta With {.banco_sucursal_id = ent.id, .numero = "CC-" & c.id, .tipo = "CUENTA CORRIENTE",
+                                                   .empresa_id = 1, .cuenta_id = c.id, .moneda_id = moneda_id}
+        bsc.Insert(conn, Nothing)
+        If saldo <> 0 Then Apertura(c.id, moneda_id, saldo)
+        If tope > 0 Then
+            Dim acuerdo As New banco_cuenta_acuerdo With {.banco_sucursal_cuenta_id = bsc.id, .tope = tope, .tope_excedente = topeExcedente,
+                                                          .desde = Date.Today.AddDays(-30), .hasta = Date.Today.AddDays(30)}
+            acuerdo.Insert(conn, Nothing)
+        End If
+        With ClsEnumerados.Instancia
+            .lst_banco_sucursal_cuenta = Nothing
+            .lst_CuentasBancarias = Nothing
+            .Cuentas = Nothing
+            .lst_Banco = Nothing
+        End With
+        Return bsc
+    End Function
+
+    ''' <summary>An opening entry: the account against INICIO SISTEMA, reconciled, dated yesterday, in branch 1.</summary>
+    Public Sub Apertura(cuenta_id As Integer, moneda_id As Integer, importe As Decimal)
+        Dim conn = ClsMain.Conexion()
+        Dim ayer = ClsMain.FechaHoy.AddDays(-1)
+        Dim p As New proceso("APERTURA", "", ayer)
+        p.Insert(conn, Nothing)
+        libro_diario.AsientoContable(New List(Of libro_diario) From {
+            New libro_diario(cuenta_id, importe, 0, True, ayer, p.id, 201, moneda_id, True),
+            New libro_diario(31101, 0, importe, True, ayer, p.id, 201, moneda_id, True)}, conn, Nothing)
+    End Sub
+
+    ''' <summary>The balance of the account in its own currency, all dates.</summary>
+    Public Function Saldo(cuenta_id As Integer) As Decimal
+        Return libro_diario.getSaldoAFecha(ClsMain.Conexion(), cuenta_id)
+    End Function
+
+    ''' <summary>True when the process has entries and debe equals haber in each currency.</summary>
+    Public Function Balanceado(proceso_id As Integer) As Boolean
+        Dim lineas = libro_diario.FillListByProceso(proceso_id, ClsMain.Conexion())
+        Return lineas.Count > 0 AndAlso lineas.GroupBy(Function(l) l.moneda_id).All(Function(g) g.Sum(Function(l) l.debe) = g.Sum(Function(l) l.haber))
+    End Function
+
+    ''' <summary>A third-party cheque registered in cartera (entry and INGRESO movement), as FrmChequeTerecero does.</summary>
+    Public Function ChequeTercero(importe As Decimal) As cheque
+        Dim cls As New modTesoreria.ClsCheque
+        cls.Cheque = New cheque With {.nro_cheque = CStr(New Random().Next(10000000, 99999999)), .importe = importe, .pertenece = "TERCERO",
+                                      .banco = "BANCO PROVINCIA", .titular_cuenta = "CLIENTE SA", .fecha_emision = ClsMain.FechaHoy, .vencimiento = ClsMain.FechaHoy}
+        cls.IniciarTrn()
+        cls.PreservarCheque()
+        cls.gettrn.Commit()
+        Return cls.Cheque
+    End Function
+
+    ''' <summary>Selects the combo item whose id is that.</summary>
+    Public Sub ElegirId(cbx As ComboBox, id As Integer)
+        For i = 0 To cbx.Items.Count - 1
+            If CInt(CallByName(cbx.Items(i), "id", CallType.Get)) = id Then
+                cbx.SelectedIndex = i
+                Return
+            End If
+        Next
+        Throw New Exception("No está el id " & id & " en " & cbx.Name)
+    End Sub
+
+    ''' <summary>Closes the report windows left open and returns the last one's report.</summary>
+    Public Function CerrarReportes() As Telerik.Reporting.Report
+        Dim rpt As Telerik.Reporting.Report = Nothing
+        For Each f In Application.OpenForms.OfType(Of modReportes.FrmConsultaReports).ToList()
+            rpt = f.ReportViewer1.Report
+            f.Close()
+        Next
+        Return rpt
+    End Function
+
+    Public Function UltimaOperacion() As banco_operacion
+        Return banco_operacion.FillById(CInt(ValorDb("SELECT MAX(id) FROM banco_operacion")), ClsMain.Conexion())
+    End Function
+
+    Public Function ValorDb(sql As String, ParamArray valores As Object()) As Object
+        Using cmd As New MySql.Data.MySqlClient.MySqlCommand(sql, ClsMain.Conexion(), ClsMain.TransaccionAbierta())
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            Dim v = cmd.ExecuteScalar()
+            Return If(v Is DBNull.Value, Nothing, v)
+        End Using
+    End Function
+End Module
+
+Public Class FrmBancoOperacionTests
+    Inherits Base
+
+    <Fact>
+    Public Sub DepositoDeEfectivoEnPesos()
+        Dim bsc = CuentaBancaria(1)
+        Apertura(11101, 1, 5000)
+        Dim caja = Saldo(11101)
+        Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
+        ElegirId(frm.cbxCuentaOrigen, 11101)
+        frm.cbxBancoCuentaDestino.SelectedValue = bsc.id
+        frm.txtImporte.Text = "1500"
+        frm.txtNroReferencia.Text = "DEP-EF-1"
+        Using d As New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btnAceptar.PerformClick()
+            Assert.Contains("éxito", d.Mensajes.Last())
+        End Using
+        Dim bo = UltimaOperacion()
+        Assert.Equal("DEPOSITO", bo.tipo)
+        Assert.Equal("DEP-EF-1", bo.nro_referencia)
+        Assert.Equal(1500D, bo.importe)
+        Assert.Equal(11101, bo.cuenta_id)
+        Assert.Equal(bsc.id, bo.banco_sucursal_cuenta_destino_id)
+        Assert.True(Balanceado(bo.proceso_id))
+        Assert.Equal(1500D, Saldo(bsc.cuenta_id))
+        Assert.Equal(caja - 1500D, Saldo(11101))
+        Dim rpt = CerrarReportes()
+        Assert.Contains(rpt.Encabezado, Function(l) l.Contains("DEP-EF-1"))
+    End Sub
+
+    <Fact>
+    Public Sub DepositoSinReferenciaNoSeGuarda()
+        Dim bsc = CuentaBancaria(1)
+        Apertura(11101, 1, 1000)
+        Dim antes = ValorDb("SELECT COUNT(*) FROM banco_operacion")
+        Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
+        ElegirId(frm.cbxCuentaOrigen, 11101)
+        frm.cbxBancoCuentaDestino.SelectedValue = bsc.id
+        frm.txtImporte.Text = "100"
+        frm.btnAceptar.PerformClick()
+        Assert.Equal("Indique el nro de comprobante.", frm.ErrorProvider1.GetError(frm.txtNroReferencia))
+        Assert.Equal(antes, ValorDb("SELECT COUNT(*) FROM banco_operacion"))
+        frm.Close()
+    End Sub
+End Class
