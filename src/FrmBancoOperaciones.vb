@@ -352,7 +352,7 @@ Partial Public Class FrmBancoOperaciones
     Private Sub txtDepImporte_TextChanged(sender As Object, e As EventArgs) Handles txtDepImporte.TextChanged
         Dim imp = Importe(txtDepImporte)
         If cbxDepCuentaOrigen.SelectedItem IsNot Nothing AndAlso rbtDepEfectivo.Checked Then
-            lblDepSaldoCtaOrigen.Text = "Saldo: " & Math.Round(cbxDepCuentaOrigen.SelectedItem.v_saldo - imp, 2).ToString("N2")
+            lblDepSaldoCtaOrigen.Text = "Saldo: " & Math.Round(CDec(cbxDepCuentaOrigen.SelectedItem.v_saldo) - imp, 2).ToString("N2")
         End If
         Dim bsc = TryCast(cbxDepBancoCuentaDestino.SelectedItem, modEntities.banco_sucursal_cuenta)
         If bsc IsNot Nothing AndAlso bsc.id > 0 Then

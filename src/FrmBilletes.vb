@@ -129,6 +129,7 @@ Public Class FrmBilletes
             cls.lstBillete.Add(cls.Billete.Clone)
             btnCancelarBill_Click(Nothing, Nothing)
             bgsBilletes.ResetBindings(False)
+            dgvBilletes_DataBindingComplete(Nothing, Nothing)
         End If
     End Sub
 
@@ -194,6 +195,8 @@ Public Class FrmBilletes
     End Sub
 
     Private Sub btnAceptar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
+        ' Under Mono the grid does not raise DataBindingComplete on ResetBindings: the totals are read again here.
+        dgvBilletes_DataBindingComplete(Nothing, Nothing)
         If importe - total <> 0 Then
             ErrorProvider1.SetError(lblDiferencia, "Los billetes indicados no coinciden con el importe.")
             Exit Sub

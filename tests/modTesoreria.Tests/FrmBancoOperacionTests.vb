@@ -91,6 +91,12 @@ Friend Module DatosBanco
         Return rpt
     End Function
 
+    ''' <summary>Clicks a link as the user does.</summary>
+    Public Sub Clic(lkl As LinkLabel)
+        Dim m = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        m.Invoke(lkl, {New LinkLabelLinkClickedEventArgs(lkl.Links(0))})
+    End Sub
+
     Public Function UltimaOperacion() As banco_operacion
         Return banco_operacion.FillById(CInt(ValorDb("SELECT MAX(id) FROM banco_operacion")), ClsMain.Conexion())
     End Function
