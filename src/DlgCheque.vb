@@ -57,8 +57,9 @@ Public Class DlgCheque
         ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
         dgvCheques.MultiSelect = multiSeleccion
         lblTotal.Visible = Not ocultarTotales
-        dgvCheques.DataSource = bgsCheques
         Buscar()
+        ' Bound once the source has its rows, so that the columns find their properties.
+        dgvCheques.DataSource = bgsCheques
     End Sub
 
     Private Sub Buscar()

@@ -140,12 +140,13 @@ Partial Public Class FrmBancoOperaciones
         dtpFechaHora.Value = modEntities.ClsMain.FechaHora
         dtpFechaHora.MaxDate = modEntities.ClsMain.FechaHora
         chkTranFechaDiferida_CheckedChanged(Nothing, Nothing)
+        ' The sources get their lists before the grids bind, so that the columns find their properties.
+        bgsCheques.DataSource = Cls.BancoOperacion.lst_BancoOperacionCheque
+        bgsTransfARendir.DataSource = lstTransfARendir
         dgvDepCheques.DataSource = bgsCheques
         dgvExtCheques.DataSource = bgsCheques
         dgvCobCheques.DataSource = bgsCheques
-        bgsCheques.DataSource = Cls.BancoOperacion.lst_BancoOperacionCheque
         dgvTransfARendir.DataSource = bgsTransfARendir
-        bgsTransfARendir.DataSource = lstTransfARendir
         rbtDepEfectivo.Checked = True
         rbtExtBancoCuentaOrigen.Checked = True
         rbtDepEfectivo_CheckedChanged(Nothing, Nothing)

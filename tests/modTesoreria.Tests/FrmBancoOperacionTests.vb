@@ -156,4 +156,38 @@ Public Class FrmBancoOperacionTests
         Assert.Equal(antes, ValorDb("SELECT COUNT(*) FROM banco_operacion"))
         frm.Close()
     End Sub
+
+    <Fact>
+    Public Sub DepositoDeChequesDeTerceros()
+        Dim bsc = CuentaBancaria(1)
+        Dim ch1 = ChequeTercero(1500), ch2 = ChequeTercero(2500)
+        Dim valores = Saldo(11104)
+        Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
+        frm.rbtCheques.Checked = True
+        Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                   Dim dlg = CType(f, DlgCheque)
+                                                   For Each r As DataGridViewRow In dlg.dgvCheques.Rows
+                                                       Dim c = CType(r.DataBoundItem, cheque)
+                                                       r.Selected = (c.id = ch1.id OrElse c.id = ch2.id)
+                                                   Next
+                                                   dlg.btnAceptar.PerformClick()
+                                               End Sub))
+            frm.btnBuscarCheques.PerformClick()
+        End Using
+        Assert.Equal(4000D, CDec(frm.txtImporte.Text))
+        frm.cbxBancoCuentaDestino.SelectedValue = bsc.id
+        frm.txtNroReferencia.Text = "DEP-CH-1"
+        Using New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btnAceptar.PerformClick()
+        End Using
+        CerrarReportes()
+        Dim bo = UltimaOperacion()
+        Assert.Equal("DEP-CH-1", bo.nro_referencia)
+        Assert.True(Balanceado(bo.proceso_id))
+        Assert.Equal(4000D, Saldo(bsc.cuenta_id))
+        Assert.Equal(valores - 4000D, Saldo(11104))
+        Assert.Equal(2L, ValorDb("SELECT COUNT(*) FROM banco_operacion_cheque WHERE banco_operacion_id = @p0", bo.id))
+        ' The cheques left the cartera.
+        Assert.False(cheque.FillById(ch1.id, Sesion.getConn).vEnCartera)
+    End Sub
 End Class
