@@ -50,7 +50,9 @@ Public Class ClsMain
         End Get
     End Property
 
-    Public Function get_FirstDay() As Date
-        Return New Date(FechaHoy.Year, FechaHoy.Month, 1)
+    ''' <summary>The first day of fecha's month; of the current month when fecha is empty.</summary>
+    Public Function get_FirstDay(Optional fecha As Date = Nothing) As Date
+        If fecha <= #1/1/1900# Then fecha = FechaHoy
+        Return New Date(fecha.Year, fecha.Month, 1)
     End Function
 End Class

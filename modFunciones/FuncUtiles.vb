@@ -57,4 +57,29 @@ Public Module FuncUtiles
         Dim car = If(relleno Is Nothing OrElse relleno.ToString() = "", " "c, relleno.ToString()(0))
         Return If(izquierda, texto.PadLeft(largo, car), texto.PadRight(largo, car))
     End Function
+
+    ''' <summary>
+    ''' Writes the grid's visible rows and columns, as shown, to a .csv file (";" separated, UTF-8)
+    ''' that the user names, for Excel to open.
+    ''' </summary>
+    Public Sub DataGridView2Excel(dgv As DataGridView)
+        Using dlg As New SaveFileDialog With {.Filter = "Archivo CSV (*.csv)|*.csv", .DefaultExt = "csv", .AddExtension = True,
+                                              .FileName = If(dgv.FindForm() Is Nothing, dgv.Name, dgv.FindForm().Text) & ".csv"}
+            If dlg.ShowDialog() <> DialogResult.OK Then Return
+            Dim columnas = dgv.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso Not TypeOf c Is DataGridViewImageColumn).
+                           OrderBy(Function(c) c.DisplayIndex).ToList()
+            Dim campo = Function(v As Object) As String
+                            Dim t = If(v Is Nothing, "", v.ToString())
+                            If t.IndexOfAny(New Char() {";"c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then t = """" & t.Replace("""", """""") & """"
+                            Return t
+                        End Function
+            Dim sb As New System.Text.StringBuilder
+            sb.AppendLine(String.Join(";", columnas.Select(Function(c) campo(c.HeaderText))))
+            For Each fila As DataGridViewRow In dgv.Rows
+                If fila.IsNewRow OrElse Not fila.Visible Then Continue For
+                sb.AppendLine(String.Join(";", columnas.Select(Function(c) campo(fila.Cells(c.Index).FormattedValue))))
+            Next
+            File.WriteAllText(dlg.FileName, sb.ToString(), New System.Text.UTF8Encoding(True))
+        End Using
+    End Sub
 End Module
