@@ -93,7 +93,8 @@ Public Class libro_diario_av
 
     Public ReadOnly Property v_Usuario As String
         Get
-            Return CStr(If(Escalar("SELECT nombre FROM usuario WHERE id = @p0", getConn, Proceso.usuario_id), ""))
+            If Banco_Conciliacion.usuario_id = 0 Then Return ""
+            Return If(usuario.FillById(Banco_Conciliacion.usuario_id, getConn)?.AyN, "")
         End Get
     End Property
 

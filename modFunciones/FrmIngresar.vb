@@ -65,9 +65,9 @@ Public Class FrmIngresar
         End If
     End Sub
 
-    Public Sub New(mensaje As String, etiqueta As String, lista As IList, valueMember As String, displayMember As String, seleccionado As String)
+    Public Sub New(mensaje As String, etiqueta As String, lista As IList, valueMember As String, displayMember As String, seleccionado As Object)
         Me.New(mensaje, etiqueta)
-        _seleccionado = seleccionado
+        _seleccionado = Convert.ToString(seleccionado)
         cbxValor = New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(110, 56), .Width = 290}
         Controls.Add(cbxValor)
         cbxValor.ValueMember = valueMember

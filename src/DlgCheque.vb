@@ -57,8 +57,8 @@ Public Class DlgCheque
         ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
         dgvCheques.MultiSelect = multiSeleccion
         lblTotal.Visible = Not ocultarTotales
-        dgvCheques.DataSource = bgsCheques
         Buscar()
+        dgvCheques.DataSource = bgsCheques
     End Sub
 
     Private Sub Buscar()

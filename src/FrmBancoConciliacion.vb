@@ -42,8 +42,10 @@ Public Class FrmBancoConciliacion
         ClsEstilo.AplicarPropiedad(lblAConciliar, "ForeColor", "colorResaltado")
 
         dgvMovimientos.AutoGenerateColumns = False
-        dgvMovimientos.DataSource = bgsMovimientos
         bgsMovimientos.DataSource = cls.lstMovimientos.OrderBy(Function(x) x.id).ToList
+        dgvMovimientos.DataSource = bgsMovimientos
+        ' Under Mono the grid raises no DataBindingComplete when its list is reset.
+        AddHandler bgsMovimientos.ListChanged, Sub(s, ev) If ev.ListChangedType = ListChangedType.Reset Then dgvMovimientos_DataBindingComplete(dgvMovimientos, New DataGridViewBindingCompleteEventArgs(ev.ListChangedType))
 
         dtpDesde.Value = cls.get_FirstDay(DateTime.MinValue)
         dtpHasta.Value = ClsMain.FechaHoy
@@ -764,6 +766,8 @@ Public Class FrmBancoConciliacion
             ' Both links act as toggles through LinkVisited. With neither selected the list is
             ' empty.
             Dim lst = cls.lstMovimientos.Where(Function(mov) (lklConciliadas.LinkVisited AndAlso mov.Banco_Conciliacion.usuario_id > 0) OrElse (lklPendientes.LinkVisited AndAlso mov.Banco_Conciliacion.usuario_id = 0)).ToList
+            ' Under Mono a position past the end of the new list breaks the grid's reset.
+            bgsMovimientos.Position = 0
             bgsMovimientos.DataSource = lst.OrderBy(Function(x) x.id).ToList
             lblCantidad.Text = "Cant. Operaciones: " & lst.Count
             btnIniciar.Enabled = lst.Count > 0 And Not gbxBuscar.Enabled
