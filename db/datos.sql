@@ -75,3 +75,10 @@ INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'ELIMINAR GASTO BANCARIO'),
   (1, 'VENCIMIENTO CTA CTE SUPERIOR AL TOPE'),
   (1, 'MODIFICAR COBRADOR RECIBO');
+
+-- issue 4 (banks): bank expense types, and the bank accounts' accounting accounts in pesos and dollars.
+UPDATE cuenta SET moneda_id = 1 WHERE id = 11102;
+INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11120, 'BANCOS CUENTA EN DOLARES', 2);
+INSERT INTO gasto_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALUES
+  ('COMISIONES POR SERVICIOS', 'GASTOS BANCARIOS', 52102, 0),
+  ('GASTOS DE CHEQUERA', 'GASTOS BANCARIOS', 52101, 101);

@@ -1184,6 +1184,7 @@ CREATE TABLE pago_prov_cuenta (
   fechahora DATETIME NOT NULL DEFAULT '1900-01-01',
   usuario_id INT NOT NULL DEFAULT 0,
   nro_referencia VARCHAR(50) NOT NULL DEFAULT '',
+  tarjeta_plastico_id INT NOT NULL DEFAULT 0,
   adicionales TEXT
 );
 
@@ -1460,4 +1461,12 @@ CREATE TABLE formulario_configuracion (
   nombre_form VARCHAR(100) NOT NULL DEFAULT '',
   json TEXT,
   adicionales TEXT
+);
+
+CREATE TABLE telefono (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  entidad_id INT NOT NULL DEFAULT 0,
+  numero VARCHAR(50) NOT NULL DEFAULT '',
+  adicionales TEXT,
+  KEY (entidad_id)
 );

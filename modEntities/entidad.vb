@@ -48,6 +48,16 @@ Public Class entidad
         End Set
     End Property
 
+    Private _lst_Telefono As List(Of telefono)
+    Public Property lst_Telefono As List(Of telefono)
+        Get
+            Return Listar(_lst_Telefono, "entidad_id")
+        End Get
+        Set(value As List(Of telefono))
+            _lst_Telefono = value
+        End Set
+    End Property
+
     Public Shared Function FillListByEntidadIds(ids As List(Of Integer), conn As MySqlConnection) As List(Of entidad)
         Return FillListByIds(ids, conn)
     End Function

@@ -57,4 +57,27 @@ Public Module FuncUtiles
         Dim car = If(relleno Is Nothing OrElse relleno.ToString() = "", " "c, relleno.ToString()(0))
         Return If(izquierda, texto.PadLeft(largo, car), texto.PadRight(largo, car))
     End Function
+
+    ''' <summary>Widens the combo's drop-down list to its longest item.</summary>
+    Public Sub cbxAjustaAncho(cbx As ComboBox)
+        Dim ancho = cbx.Width
+        Using g = cbx.CreateGraphics()
+            For Each item In cbx.Items
+                ancho = Math.Max(ancho, CInt(g.MeasureString(cbx.GetItemText(item), cbx.Font).Width) + SystemInformation.VerticalScrollBarWidth)
+            Next
+        End Using
+        cbx.DropDownWidth = ancho
+    End Sub
+
+    ''' <summary>contDecimal that, when signo, also lets a leading "-" in.</summary>
+    Public Function contDecimalSigno(sender As Object, ByRef c As Char, signo As Boolean, Optional soloEnteros As Boolean = False, Optional decimales As Integer = 2) As Char
+        If c = "-"c Then
+            Dim txt = TryCast(sender, TextBoxBase)
+            Dim inicio As Integer = If(txt Is Nothing, 0, txt.SelectionStart)
+            Dim resto = If(txt Is Nothing, "", txt.Text.Remove(inicio, txt.SelectionLength))
+            If Not signo OrElse inicio <> 0 OrElse resto.Contains("-") Then c = Nothing
+            Return c
+        End If
+        Return contDecimal(sender, c, soloEnteros, decimales)
+    End Function
 End Module

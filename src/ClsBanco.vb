@@ -201,7 +201,7 @@ Public Class ClsBanco
     Public Function CuentaValida()
         Dim cta As banco_sucursal_cuenta = (From x As banco_sucursal_cuenta In Banco_SucursalCuenta.Banco_sucursal.lst_BancoSucursalCuenta _
                                                                                      Where x.EstadoFila <> "D" AndAlso
-                                                                                           x.baja = Nothing AndAlso
+                                                                                           x.baja = #1/1/1900# AndAlso
                                                                                            x.tipo = Banco_SucursalCuenta.tipo AndAlso
                                                                                            x.numero = Banco_SucursalCuenta.numero AndAlso
                                                                                            x.id <> Banco_SucursalCuenta.id).FirstOrDefault
@@ -219,7 +219,7 @@ Public Class ClsBanco
     Public Function SucursalValida()
         Dim suc As banco_sucursal = (From x As banco_sucursal In Banco_Sucursal.Banco.lst_BancoSucursal _
                                                                                      Where x.EstadoFila <> "D" AndAlso
-                                                                                           x.fecha_baja = Nothing AndAlso
+                                                                                           x.fecha_baja = #1/1/1900# AndAlso
                                                                                            x.baja = Nothing AndAlso
                                                                                            x.numero = Banco_Sucursal.numero AndAlso
                                                                                            x.banco_sucursal_id <> Banco_Sucursal.banco_sucursal_id).FirstOrDefault

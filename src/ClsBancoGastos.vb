@@ -157,6 +157,14 @@ Public Class ClsBancoGastos
 
             For Each Bancolinea In BancoGasto.lstBancoGastoLinea
 
+                ' A saved line keeps its proceso: its entries are removed here and posted again
+                ' below (or, for a "D" line, removed with the proceso).
+                If Bancolinea.proceso_id > 0 Then
+                    For Each anterior In Bancolinea.Proceso.lst_libro_diario
+                        anterior.Delete(getConn, gettrn)
+                    Next
+                    Bancolinea.Proceso.lst_libro_diario = Nothing
+                Else
                 If esCredito Then
                     Bancolinea.Proceso = New modEntities.proceso("CREDITO BANCARIOS")
                 Else
@@ -165,9 +173,8 @@ Public Class ClsBancoGastos
 
                 Bancolinea.Proceso.fecha_operacion = BancoGasto.fechahora
                 Bancolinea.Proceso.observacion = Bancolinea.v_tipo_o_impuesto
-                ' A proceso is inserted for every line, including ones marked "D". Those are
-                ' removed again below together with their diary entries.
                 Bancolinea.proceso_id = Bancolinea.Proceso.Insert(getConn, gettrn)
+                End If
                 Bancolinea.banco_gasto_id = .id
 
                 ' The log is written before the delete, so its text still reads the live line and

@@ -33,6 +33,8 @@ Public Class FrmBancoGastos
     Private Sub Init(ByVal CB As Boolean)
         CreditoBancario = CB
         dgvGastoCompraLinea.AutoGenerateColumns = False
+        ' Mono raises DataBindingComplete only when the grid's DataSource is set, not on each rebind.
+        AddHandler bgsGastos.ListChanged, Sub() CalcularTotales()
     End Sub
 
     Private Sub FrmBancoGastos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -81,10 +83,10 @@ Public Class FrmBancoGastos
             cbxAjustaAncho(cbxImpuesto)
         End With
 
-        dgvGastoCompraLinea.DataSource = bgsGastos
-
         InicializarGasto()
         CargarBancoGasto()
+        ' Bound once the lines are in bgsGastos: Mono reads the columns' properties only then.
+        dgvGastoCompraLinea.DataSource = bgsGastos
 
         If CreditoBancario Then
             Me.Text = "Credito Bancario"

@@ -187,11 +187,13 @@ Public Class FrmBancoSucursalCuenta
 
     Private Sub cbxTipo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxTipo.SelectedIndexChanged
         If cbxTipo.Text = "CUENTA TARJETA" Then
-            ' A SplitContainer cannot collapse both panels, so collapsing one shows the other. The
+            ' One panel shows, the other collapses (Mono does not expand the other by itself). The
             ' Visible checks in validation and in btnAceptar_Click depend on which panel is
             ' showing.
+            spcAbajo.Panel1Collapsed = False
             spcAbajo.Panel2Collapsed = True
         Else
+            spcAbajo.Panel2Collapsed = False
             spcAbajo.Panel1Collapsed = True
         End If
     End Sub
@@ -393,7 +395,7 @@ Public Class FrmBancoSucursalCuenta
         ' edited is skipped by reference. The three tests catch an existing end inside the range,
         ' an existing start inside it, or an existing range that covers it. Shared endpoints count
         ' as overlap: an agreement ending 31/3 blocks a new one starting 31/3.
-        Dim vr = Cls.BancoSucursalCuenta.lstBancoCuentaAcuerdo.Find(Function(x) x IsNot Cls.BancoCuentaAcuerdo _
+        Dim vr = Cls.BancoSucursalCuenta.lstBancoCuentaAcuerdo.Find(Function(x) (dgvAcuerdos.Enabled OrElse x IsNot Cls.BancoCuentaAcuerdo) _
                                                                        And x.EstadoFila <> "D" _
                                                                        And (
                                                                            (x.hasta >= dtpDesde.Value And x.hasta <= dtpHasta.Value) Or
