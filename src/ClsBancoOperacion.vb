@@ -627,6 +627,13 @@ Public Class ClsBancoOperacion
                 boc.Delete(getConn, gettrn)
             Next
 
+            For Each boc As banco_operacion_comprobante In .lst_BancoOperacionComprobante
+                boc.Delete(getConn, gettrn)
+            Next
+            For Each mc As movimiento_comprobante In .Proceso.lstMovimientoComprobante
+                mc.Delete(getConn, gettrn)
+            Next
+
             ' The operation row goes before the journal lines and the process, and those in turn
             ' go before the process they belong to.
             .Delete(getConn, gettrn)

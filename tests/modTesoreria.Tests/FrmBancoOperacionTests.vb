@@ -91,6 +91,30 @@ Friend Module DatosBanco
         Return rpt
     End Function
 
+    ''' <summary>A new receivable account for the bank account's transfers to render; its id.</summary>
+    Public Function CuentaACobrar(bsc As banco_sucursal_cuenta) As Integer
+        Dim acobrar As New cuenta With {.descripcion = Unico("A COBRAR"), .moneda_id = 1}
+        acobrar.Insert(ClsMain.Conexion(), Nothing)
+        ValorDb("UPDATE cuenta SET acobrar = @p0 WHERE id = @p1", acobrar.id, bsc.cuenta_id)
+        Return acobrar.id
+    End Function
+
+    ''' <summary>A client's transfer to render into the bank account, in the branch's cartera.</summary>
+    Public Function TransferenciaARendir(bsc As banco_sucursal_cuenta, importe As Decimal) As pago_cuenta
+        If ValorDb("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'") Is Nothing Then
+            ValorDb("INSERT INTO forma_pago (nombre, tipo, aplicable, moneda_id, cuenta_id) VALUES ('TRANSF. A RENDIR', 'TRANSFERENCIA A RENDIR', 'CLIENTE', 1, 11104)")
+            ClsEnumerados.Instancia.Formas_Pago = Nothing
+        End If
+        Dim conn = ClsMain.Conexion()
+        Dim p As New pago With {.forma_pago_id = CInt(ValorDb("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'")), .importe = importe}
+        p.Insert(conn, Nothing)
+        Dim pc As New pago_cuenta With {.pago_id = p.id, .banco_sucursal_cuenta_id = bsc.id, .fechahora = ClsMain.FechaHora, .nro_referencia = Unico("TR")}
+        pc.Insert(conn, Nothing)
+        ValorDb("INSERT INTO movimiento_comprobante (pago_cuenta_id, sucursal_id, usuario_id, movimiento_estado_id, fechahora) VALUES (@p0, 1, 1, @p1, NOW())",
+                pc.id, movimiento_estado.getIdEstado("INGRESO", "INGRESO"))
+        Return pc
+    End Function
+
     ''' <summary>Clicks a link as the user does.</summary>
     Public Sub Clic(lkl As LinkLabel)
         Dim m = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

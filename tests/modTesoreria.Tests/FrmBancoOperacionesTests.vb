@@ -197,22 +197,10 @@ Public Class FrmBancoOperacionesTests
 
     <Fact>
     Public Sub TransferenciaARendirAcreditadaEnElBanco()
-        If ValorDb("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'") Is Nothing Then
-            ValorDb("INSERT INTO forma_pago (nombre, tipo, aplicable, moneda_id, cuenta_id) VALUES ('TRANSF. A RENDIR', 'TRANSFERENCIA A RENDIR', 'CLIENTE', 1, 11104)")
-            ClsEnumerados.Instancia.Formas_Pago = Nothing
-        End If
-        Dim fpId = CInt(ValorDb("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'"))
         Dim bsc = CuentaBancaria(1)
-        Dim acobrar As New cuenta With {.descripcion = Unico("A COBRAR"), .moneda_id = 1}
-        acobrar.Insert(Sesion.getConn, Nothing)
-        ValorDb("UPDATE cuenta SET acobrar = @p0 WHERE id = @p1", acobrar.id, bsc.cuenta_id)
-        Dim ref = Unico("TR")
-        Dim p As New pago With {.forma_pago_id = fpId, .importe = 650}
-        p.Insert(Sesion.getConn, Nothing)
-        Dim pc As New pago_cuenta With {.pago_id = p.id, .banco_sucursal_cuenta_id = bsc.id, .fechahora = ClsMain.FechaHora, .nro_referencia = ref}
-        pc.Insert(Sesion.getConn, Nothing)
-        ValorDb("INSERT INTO movimiento_comprobante (pago_cuenta_id, sucursal_id, usuario_id, movimiento_estado_id, fechahora) VALUES (@p0, 1, 1, @p1, NOW())",
-                pc.id, movimiento_estado.getIdEstado("INGRESO", "INGRESO"))
+        Dim acobrar = CuentaACobrar(bsc)
+        Dim pc = TransferenciaARendir(bsc, 650)
+        Dim ref = pc.nro_referencia
         Dim frm = Abrir("TRANSFERENCIA A RENDIR")
         Using New Dialogos(New Action(Of Form)(Sub(f)
                                                    Dim dlg = CType(f, DlgTransferenciasARendir)
@@ -229,7 +217,7 @@ Public Class FrmBancoOperacionesTests
         Assert.Equal(650D, bo.importe)
         Assert.True(Balanceado(bo.proceso_id))
         Assert.Equal(650D, Saldo(bsc.cuenta_id))
-        Assert.Equal(-650D, Saldo(acobrar.id))
+        Assert.Equal(-650D, Saldo(acobrar))
         Assert.NotNull(ValorDb("SELECT 1 FROM banco_operacion_comprobante WHERE banco_operacion_id = @p0 AND pago_cuenta_id = @p1", bo.id, pc.id))
         Assert.NotNull(ValorDb("SELECT 1 FROM movimiento_comprobante m JOIN movimiento_estado e ON e.id = m.movimiento_estado_id WHERE m.pago_cuenta_id = @p0 AND e.efecto = 'EGRESO' AND m.proceso_id = @p1", pc.id, bo.proceso_id))
     End Sub

@@ -72,4 +72,35 @@ Public Class FrmOperacionesBancariasTests
         Assert.Equal(400D, Saldo(bsc.cuenta_id))
         frm.Close()
     End Sub
+
+    ''' <summary>Deleting a transfer-to-render operation gives the transfer back to the cartera.</summary>
+    <Fact>
+    Public Sub EliminarUnaTransferenciaARendirLaDevuelveALaCartera()
+        Dim bsc = CuentaBancaria(1)
+        CuentaACobrar(bsc)
+        Dim pc = TransferenciaARendir(bsc, 300)
+        Dim cls As New ClsBancoOperacion
+        With cls.BancoOperacion
+            .tipo = "TRANSFERENCIA A RENDIR"
+            .nro_referencia = pc.nro_referencia
+            .fechahora = ClsMain.FechaHora
+            .fecha_diferida = #1/1/1900#
+            .importe = 300
+            .usuario_realiza_id = 1
+            .lst_BancoOperacionComprobante.Add(New banco_operacion_comprobante With {.pago_cuenta_id = pc.id, .Pago_cuenta = pc})
+        End With
+        cls.IniciarTrn()
+        cls.PersistirBancoOperacion()
+        cls.gettrn.Commit()
+        Assert.False(pago_cuenta.FillById(pc.id, Sesion.getConn).vEnCarteraSucursal)
+        Dim frm = Abrir(cls.BancoOperacion)
+        Using New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btnEliminar.PerformClick()
+        End Using
+        Assert.Null(ValorDb("SELECT id FROM banco_operacion WHERE id = @p0", cls.BancoOperacion.id))
+        Assert.Equal(0L, ValorDb("SELECT COUNT(*) FROM banco_operacion_comprobante WHERE pago_cuenta_id = @p0", pc.id))
+        Assert.True(pago_cuenta.FillById(pc.id, Sesion.getConn).vEnCarteraSucursal)
+        Assert.Equal(0D, Saldo(bsc.cuenta_id))
+        frm.Close()
+    End Sub
 End Class
