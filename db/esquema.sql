@@ -1470,3 +1470,11 @@ CREATE TABLE telefono (
   adicionales TEXT,
   KEY (entidad_id)
 );
+
+CREATE TABLE deposito (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  sucursal_id INT NOT NULL DEFAULT 0,
+  sector_tipo VARCHAR(50) NOT NULL DEFAULT '',
+  adicionales TEXT
+);

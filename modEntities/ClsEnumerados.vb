@@ -490,4 +490,40 @@ Public Class ClsEnumerados
             _lstFormularioConfiguracion = value
         End Set
     End Property
+
+    Private _lst_DepositoSucursal As List(Of deposito)
+    ''' <summary>The deposits of the session's branch.</summary>
+    Public Property lst_DepositoSucursal As List(Of deposito)
+        Get
+            If _lst_DepositoSucursal Is Nothing Then _lst_DepositoSucursal = deposito.FillList(getConn).FindAll(Function(d) d.sucursal_id = ClsVariablesSesion.Instancia.Sucursal.id)
+            Return _lst_DepositoSucursal
+        End Get
+        Set(value As List(Of deposito))
+            _lst_DepositoSucursal = value
+        End Set
+    End Property
+
+    ''' <summary>The width of a column of this database (characters, or digits of a number); 0 when it does not exist.</summary>
+    Public Function getPrecisionColumn(tabla As String, columna As String) As Integer
+        Return CInt(If(EsquemaColumna("COALESCE(CHARACTER_MAXIMUM_LENGTH, NUMERIC_PRECISION, 0)", tabla, columna), 0))
+    End Function
+
+    ''' <summary>The largest value an integer column holds.</summary>
+    Public Function getMaxInteger(tabla As String, columna As String) As UInteger
+        Dim tipo = CStr(If(EsquemaColumna("COLUMN_TYPE", tabla, columna), "")).ToLower()
+        Dim sinSigno = tipo.Contains("unsigned")
+        If tipo.StartsWith("tinyint") Then Return If(sinSigno, 255UI, 127UI)
+        If tipo.StartsWith("smallint") Then Return If(sinSigno, 65535UI, 32767UI)
+        If tipo.StartsWith("mediumint") Then Return If(sinSigno, 16777215UI, 8388607UI)
+        Return If(sinSigno, UInteger.MaxValue, CUInt(Integer.MaxValue))
+    End Function
+
+    Private Function EsquemaColumna(campo As String, tabla As String, columna As String) As Object
+        Using cmd As New MySql.Data.MySqlClient.MySqlCommand("SELECT " & campo & " FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @p0 AND COLUMN_NAME = @p1", getConn, gettrn)
+            cmd.Parameters.AddWithValue("@p0", tabla)
+            cmd.Parameters.AddWithValue("@p1", columna)
+            Dim v = cmd.ExecuteScalar()
+            Return If(v Is DBNull.Value, Nothing, v)
+        End Using
+    End Function
 End Class

@@ -77,4 +77,14 @@ Public Class moneda
         If id = 1 OrElse v_cotizacion = 0 Then Return importePeso
         Return importePeso / v_cotizacion
     End Function
+
+    ''' <summary>The banknote values of the currency (adicionales "denominaciones"), each with count 0.</summary>
+    Public ReadOnly Property vLstDenominaciones As npJsonMonedaDenominaciones
+        Get
+            Dim d As New npJsonMonedaDenominaciones
+            Dim valores = CType(getAdicional("denominaciones", GetType(List(Of Decimal))), List(Of Decimal))
+            If valores IsNot Nothing Then d.lstDenominacion.AddRange(valores.OrderByDescending(Function(v) v).Select(Function(v) New npJsonMonedaDenominaciones.Denominacion With {.valor = v}))
+            Return d
+        End Get
+    End Property
 End Class

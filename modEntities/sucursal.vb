@@ -104,4 +104,14 @@ Public Class sucursal
         Return Consulta("SELECT s.* FROM sucursal s WHERE s.empresa_id = @p0 AND s.baja <= '1900-01-01' AND EXISTS " &
                         "(SELECT 1 FROM usuario_sucursal us WHERE us.sucursal_id = s.id AND us.usuario_id = @p1) ORDER BY s.nro, s.id", conn, empresa_id, usuario_id)
     End Function
+
+    Private _lstCaja As List(Of caja)
+    Public Property lstCaja As List(Of caja)
+        Get
+            Return Listar(_lstCaja, "sucursal_id")
+        End Get
+        Set(value As List(Of caja))
+            _lstCaja = value
+        End Set
+    End Property
 End Class

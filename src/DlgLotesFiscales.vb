@@ -308,7 +308,7 @@ Public Class DlgLotesFiscales
     End Sub
 
     Private Sub btnAbrirLote_Click(sender As Object, e As EventArgs) Handles btnAbrirLote.Click
-        Dim DlgLote As New FrmLoteFiscal(Nothing)
+        Dim DlgLote As New FrmLoteFiscal(CType(Nothing, fiscal_lote))
 
         If DlgLote.ShowDialog = Windows.Forms.DialogResult.OK Then
             Cls.FiscalLote = DlgLote.Tag

@@ -3,6 +3,18 @@ Imports modEntities
 Imports modFunciones.FuncUtiles
 
 Public Class FrmFormasPagoCaja
+    ''' <summary>
+    ''' The closing-mode entry of FrmTransferenciaTodo: tipo is CIERRE (the fondo), ARQUEO or
+    ''' TRANSFERENCIA; what it saves stays pending until the shift is closed.
+    ''' </summary>
+    Public Sub New(tipo As String, permitirEnEstaSucursal As Boolean, transferirEfectivo As Boolean, transferirCheques As Boolean,
+                   transferirCupones As Boolean, transferirVales As Boolean, transferirTransARendir As Boolean)
+        MyBase.New(permitirEnEstaSucursal, transferirEfectivo, transferirCheques, transferirCupones, transferirVales, transferirTransARendir)
+        InitializeComponent()
+        tipoOperacion = tipo
+        generarTransferencia = False
+    End Sub
+
     Private Sub FrmTransferencia_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub

@@ -537,7 +537,7 @@ Public Class FrmTransferenciaTodo
                                        l.ToList,
                                        "id", "descripcion", "")
             AplicarEstilo(frm, ClsVariablesSesion.Instancia)
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
             If frm.ShowDialog = DialogResult.OK Then
                 Dim added As New transferencia_linea
                 added.Cuenta = CType(frm.Tag, cuenta)
