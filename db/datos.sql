@@ -95,3 +95,43 @@ INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11120, 'BANCOS CU
 INSERT INTO gasto_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALUES
   ('COMISIONES POR SERVICIOS', 'GASTOS BANCARIOS', 52102, 0),
   ('GASTOS DE CHEQUERA', 'GASTOS BANCARIOS', 52101, 101);
+-- issue 7 (cash registers): a register with its points of sale (one fiscal, with its printer), a
+-- cashier, the accounts and rows the closing differences are booked with, and its configuration.
+UPDATE moneda SET adicionales = '{"denominaciones":[10000,2000,1000,500,200,100,50,20,10]}' WHERE id = 1;
+UPDATE moneda SET adicionales = '{"denominaciones":[100,50,20,10,5,2,1]}' WHERE id = 2;
+INSERT INTO pto_vta (id, sucursal_id, nro, descripcion, orden, fiscal, conciliado) VALUES
+  (701, 1, 1, 'MOSTRADOR', 1, 0, 0),
+  (702, 1, 2, 'MOSTRADOR FISCAL', 2, 1, 1),
+  (703, 2, 1, 'MOSTRADOR NORTE', 1, 0, 0);
+INSERT INTO fiscal (id, nombre, numero, pto_vta_id, marca, modelo, baudios, puerto) VALUES (701, 'FISCAL MOSTRADOR', '1001', 702, 'EPSON', 1, 9600, 1);
+INSERT INTO entidad (id, apellido, nombre) VALUES (702, 'CAJERO', 'JUAN'), (711, 'FALTANTES DE CAJA', ''), (712, 'CONSUMIDOR FINAL', '');
+INSERT INTO usuario (id, usuario, apellido, nombre) VALUES (702, 'cajero', 'CAJERO', 'JUAN');
+INSERT INTO usuario_sucursal (usuario_id, sucursal_id) VALUES (702, 1);
+INSERT INTO caja (id, nro, nombre, sucursal_id) VALUES (701, 1, 'CAJA PRINCIPAL', 1), (703, 1, 'CAJA NORTE', 2);
+INSERT INTO usuario_caja (usuario_id, caja_id) VALUES (1, 701), (702, 701), (1, 703);
+INSERT INTO caja_pto_vta (caja_id, pto_vta_id) VALUES (701, 701), (701, 702), (703, 703);
+INSERT INTO cuenta (id, descripcion, madre_id, imputable, moneda_id) VALUES
+  (21100000, 'PROVEEDORES', 0, 'N', 1),
+  (21101, 'PROVEEDORES EN PESOS', 21100000, 'S', 1),
+  (21102, 'PROVEEDORES EN DOLARES', 21100000, 'S', 2),
+  (11201, 'DEUDORES POR VENTAS', 0, 'S', 1),
+  (11401, 'ANTICIPOS A PROVEEDORES', 0, 'S', 1),
+  (11402, 'ANTICIPOS A PROVEEDORES EN DOLARES', 0, 'S', 2),
+  (11501, 'VALORES EN TRANSITO', 0, 'S', 1),
+  (41201, 'SOBRANTES DE CAJA', 0, 'S', 1),
+  (52203, 'FALTANTES DE CAJA', 0, 'S', 1);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (701, 'ANTICIPO PROVEEDOR', 'ANTICIPO', 20, 'PROVEEDOR', 'AMBOS', 1, 11401),
+  (702, 'ANTICIPO PROVEEDOR DOLARES', 'ANTICIPO', 21, 'PROVEEDOR', 'AMBOS', 2, 11402);
+INSERT INTO proveedor (id, entidad_id, razon_social) VALUES (711, 711, 'FALTANTES DE CAJA'), (702, 702, 'CAJERO JUAN'), (701, 1, 'ADMINISTRADOR');
+INSERT INTO cliente (id) VALUES (712);
+INSERT INTO servicio (id, tipo, descripcion, aplicable, cuenta_id) VALUES (701, 'SERVICIO', 'DIFERENCIA DE CAJA', 'CLIENTE', 41201);
+INSERT INTO gasto_tipo (id, descripcion, pertenece, cuenta_id, centro_costo_id) VALUES (701, 'FALTANTE DE CAJA', 'GASTOS GENERALES', 52203, 101);
+INSERT INTO parametro (nombre, valor, descripcion) VALUES
+  ('USA CONTROL DE CAJA', '1', '1=Las operaciones de efectivo requieren una caja abierta. 0=No se controla la caja.'),
+  ('CUENTA PARA TRANSFERENCIAS', '11501', 'Cuenta de los valores transferidos entre cajas y sucursales.');
+INSERT INTO formulario_configuracion (nombre_form, json) VALUES ('FrmCierreCaja',
+  '{"ver_totales_caja":true,"lstFondoCajaSucursal":[{"sucursal_id":1,"cuenta_id":11101,"valor_fondo":5000}],"DiferenciaFaltante":{"valor_tolerancia":1000,"MenorATolerancia":{"proveedor_id":711,"centro_costos_id":101,"gasto_id":701}},"DiferenciaSobrante":{"cliente_id":712,"servicio_id":701}}');
+INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
+  (1, 'CERRAR TURNO OTRO USUARIO'), (1, 'VER TOTALES CAJA'), (1, 'MODIFICAR CIERRE DE CAJA'), (1, 'OPERACION DE OTRA CAJA'),
+  (1, 'CERRAR LOTE FISCAL SOLO SISTEMA'), (1, 'CERRAR LOTE FISCAL SOLO IMPRESORA'), (1, 'ELIMINAR TRANSFERENCIA');

@@ -58,7 +58,7 @@ Public Class caja
     ''' <summary>The names of the linked users, for the grid.</summary>
     Public ReadOnly Property v_Usuarios As String
         Get
-            Return String.Join(", ", lstUsuarioCaja.Where(Function(uc) uc.EstadoFila <> "D"c).Select(Function(uc) uc.Usuario.nombre))
+            Return String.Join(", ", lstUsuarioCaja.Where(Function(uc) uc.EstadoFila <> "D"c).Select(Function(uc) uc.Usuario.ApeyNom))
         End Get
     End Property
 

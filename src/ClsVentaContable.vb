@@ -5,20 +5,20 @@ Public Class ClsVentaContable
     Inherits ClsMain
 
     ''' <summary>
-    ''' Books, for the currency Mon, the sales invoice (the client's receivable against sales) and
+    ''' Books, for the currency Mon, the sales invoice (the client's receivable against each line's servicio account) and
     ''' its payments in that currency (the payment form's account against the receivable).
     ''' </summary>
     Public Shared Sub VentaContable(Factura As factura, Mon As moneda, ClsVarSes As ClsVariablesSesion, lstPagos As List(Of pago))
         Dim conn = ClsVarSes.getConn
         Dim trn = ClsVarSes.gettrn
         Dim ctaDeudores = CInt(parametro.GetValor("CUENTA DEUDORES POR VENTAS", "11201", "Cuenta contable de los créditos por ventas a clientes."))
-        Dim ctaVentas = CInt(parametro.GetValor("CUENTA VENTAS", "41201", "Cuenta contable de las ventas."))
         Dim comprobante = "FACTURA " & Factura.tipo & " " & Factura.nro_factura
         Dim asiento As New List(Of libro_diario)
         For Each fl In Factura.lst_FacturaLinea.Where(Function(l) New moneda(l.moneda_id).TienenMismaBase(Mon))
+            If fl.Servicio.cuenta_id = 0 Then Throw New Exception("El concepto de la línea """ & fl.descripcion & """ no tiene cuenta contable.")
             Dim importe = fl.precio * fl.cantidad
             asiento.Add(ClsCompraContable.Linea(ctaDeudores, importe, True, Factura.proceso_id, Factura.entidad_id, Mon.id, Factura.conciliado, comprobante))
-            asiento.Add(ClsCompraContable.Linea(ctaVentas, importe, False, Factura.proceso_id, Factura.entidad_id, Mon.id, Factura.conciliado, comprobante))
+            asiento.Add(ClsCompraContable.Linea(fl.Servicio.cuenta_id, importe, False, Factura.proceso_id, Factura.entidad_id, Mon.id, Factura.conciliado, comprobante))
         Next
         Factura.lst_Pago = Nothing
         For Each p In If(lstPagos, Factura.lst_Pago).Where(Function(x) x.Forma_pago.Moneda.TienenMismaBase(Mon))

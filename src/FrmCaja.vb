@@ -53,6 +53,10 @@ Public Class FrmCaja
             .DisplayMember = "vDescripcionNro"
         End With
 
+        ' Under Mono a grid binds its columns only to the item type it sees when bound.
+        bgsCajas.DataSource = GetType(caja)
+        bgsUsuarios.DataSource = GetType(usuario)
+        bgsPtoVta.DataSource = GetType(pto_vta)
         dgvCaja.DataSource = bgsCajas
         dgvUsuario.DataSource = bgsUsuarios
         dgvPto_Vta.DataSource = bgsPtoVta
@@ -171,6 +175,8 @@ Public Class FrmCaja
     ''' itself; the other two bind filtered copies, so this must be re-run after lstCaja changes.
     ''' </summary>
     Public Sub FiltrarCajas()
+        ' Under Mono a position past the end of the new list breaks the grid's reset.
+        bgsCajas.Position = 0
         If flgHabilitado Then
             bgsCajas.DataSource = (From c In Cls.lstCaja Where c.vDadaDeBaja = False).ToList
         ElseIf flgTodos Then
