@@ -246,6 +246,8 @@ Public MustInherit Class ClsEntidadBase(Of T As {ClsEntidadBase(Of T), New})
         If String.IsNullOrEmpty(adicionales) Then Return Nothing
         Dim valor = JObject.Parse(adicionales)(clave)
         If valor Is Nothing Then Return Nothing
+        ' Values kept as text ("1", "0") convert to a simple type the way Visual Basic does.
+        If tipo IsNot Nothing AndAlso TypeOf valor Is JValue AndAlso tipo.IsPrimitive Then Return CompilerServices.Conversions.ChangeType(CType(valor, JValue).Value, tipo)
         If tipo IsNot Nothing Then Return valor.ToObject(tipo)
         Return If(TypeOf valor Is JValue, CType(valor, JValue).Value, valor)
     End Function

@@ -87,7 +87,7 @@ Public Class FrmPuntoVenta
     Private Sub dgvPto_Vta_SelectionChanged(sender As System.Object, e As System.EventArgs) Handles dgvPto_Vta.SelectionChanged
         erpWarning.SetError(chkFiscal, Nothing)
         ' With no rows, CurrentRow is Nothing and there is no item to load.
-        If dgvPto_Vta.RowCount > 0 Then
+        If dgvPto_Vta.RowCount > 0 AndAlso dgvPto_Vta.CurrentRow IsNot Nothing Then
             Cls.pto_Vta = CType(dgvPto_Vta.CurrentRow.DataBoundItem, pto_vta)
             CargamosDatos()
         End If
@@ -203,6 +203,7 @@ Public Class FrmPuntoVenta
             Dim flg As Boolean = False
             Try
                 Cls.PersistirPtoVta()
+                Cls.gettrn.Commit()
                 flg = True
             Catch ex As Exception
                 Cls.gettrn.Rollback()
