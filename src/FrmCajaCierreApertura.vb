@@ -17,6 +17,8 @@ Public Class FrmCajaCierreApertura
         dgvCaja.AutoGenerateColumns = False
         ' With automatic columns off, only the three designer columns bound to nro, nombre and
         ' v_Usuarios appear.
+        ' Under Mono a grid binds its columns only to the item type it sees when bound.
+        bgsCajas.DataSource = GetType(caja)
         dgvCaja.DataSource = bgsCajas
 
     End Sub
