@@ -311,9 +311,8 @@ Public Class FrmFiscal
 
         'Esto está chequeado para modelos que tienen salida a través de COMUNICACIÓN USB,
         'y que normalmente no tiene asociado un puerto
-        If Cls.Fiscal.puerto = 0 AndAlso listaPuertos.Find(Function(x) x.ToUpper.Equals("COM" & Cls.Fiscal.puerto)) Is Nothing AndAlso chkVerSoloPuertosDisponibles.CheckState <> CheckState.Checked Then
-            listaPuertos.Add(Cls.Fiscal.puerto)
-            cbxPuertoSerie.SelectedIndex = listaPuertos.IndexOf(Cls.Fiscal.puerto)
+        If Cls.Fiscal.puerto > 0 AndAlso listaPuertos.Contains("COM" & Cls.Fiscal.puerto) Then
+            cbxPuertoSerie.SelectedIndex = listaPuertos.IndexOf("COM" & Cls.Fiscal.puerto)
 
         Else
             cbxPuertoSerie.SelectedIndex = 0
