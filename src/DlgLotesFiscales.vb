@@ -78,7 +78,7 @@ Public Class DlgLotesFiscales
     Private Sub dgvLotes_SelectionChanged(sender As Object, e As EventArgs) Handles dgvLotes.SelectionChanged
         ' Position is -1 when the filtered list is empty. The current lot and the lines grid are
         ' then cleared.
-        If bgsLotes.Position > -1 Then
+        If bgsLotes.Position > -1 AndAlso bgsLotes.Position < bgsLotes.Count Then
             ' Cls.FiscalLote is the lot that every menu action and close works on.
             Cls.FiscalLote = bgsLotes.Item(bgsLotes.Position)
 
@@ -265,7 +265,6 @@ Public Class DlgLotesFiscales
                 If Cls.FiscalLote.Fiscal.vEsFiscal AndAlso Cls.iFiscal.ControlarSiTieneFiscal(Cls.FiscalLote.Fiscal.Pto_vta.PtoVtaFiscal) Then
                     ' The number shown is the printer's next Z, not the lot's own number.
                     If MessageBox.Show("¿Está seguro de que quiere cerrar el lote Nro " & Cls.iFiscal.getUltimoCierreZ + 1 & ", solo en la impresora?" & vbCrLf & "No se guardaran los datos en el sistema", "Cerrar Lote", MessageBoxButtons.YesNo, MessageBoxIcon.None, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
-                        .fecha_cierre = ClsMain.FechaHora
 
                         Dim bCheck As Boolean = False
 
