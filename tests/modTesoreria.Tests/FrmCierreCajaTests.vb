@@ -1,0 +1,151 @@
+Imports modEntities
+Imports Xunit
+
+Public Class FrmCierreCajaTests
+    Inherits Base
+
+    ''' <summary>
+    ''' Works a FrmFormasPagoCaja that FrmCierreCaja opens: counts the pesos in 100 notes in the
+    ''' denomination detail (FrmCajaFormaPago, the next dialog), picks the destination, then Aceptar.
+    ''' </summary>
+    Private Shared Function Cargar(tipo As String, importe As Decimal) As Object()
+        Dim formas As Action(Of Form) =
+            Sub(f)
+                Dim frm = CType(f, FrmFormasPagoCaja)
+                ' The form loads its cash balances in Shown, pumping messages meanwhile: work it
+                ' once its own Shown (which titles it with the operation) has run.
+                Dim t As New Timer With {.Interval = 50}
+                AddHandler t.Tick, Sub()
+                                       If frm.Text <> tipo OrElse Not Filas(frm).Any(Function(x) x.cuenta_id = 11101) Then Return
+                                       t.Stop()
+                                       t.Dispose()
+                                       Dim fila = frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = 11101)
+                                       Clic(frm.dgvEfectivo, frm.colEfDenominaciones.Index, fila.Index)
+                                       If tipo = "TRANSFERENCIA" Then
+                                           frm.cbxDestino.SelectedValue = 2
+                                           frm.cbxCajaDestino.SelectedValue = 703
+                                       End If
+                                       frm.btoAceptar.PerformClick()
+                                   End Sub
+                t.Start()
+            End Sub
+        Dim contar As Action(Of Form) =
+            Sub(f)
+                Dim frm = CType(f, FrmCajaFormaPago)
+                For Each r As DataGridViewRow In frm.dgvDenominaciones.Rows
+                    Dim d = CType(r.DataBoundItem, npJsonMonedaDenominaciones.Denominacion)
+                    d.cantidad = If(d.valor = 100, CInt(importe / 100), 0)
+                Next
+                frm.btnAceptar.PerformClick()
+            End Sub
+        Return {formas, contar, DialogResult.Yes, DialogResult.OK}
+    End Function
+
+    Private Shared Function Filas(frm As FrmFormasPagoCaja) As IEnumerable(Of transferencia_linea)
+        Return frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, transferencia_linea))
+    End Function
+
+    Friend Shared Sub Clic(dgv As DataGridView, columna As Integer, fila As Integer)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(dgv, {New DataGridViewCellEventArgs(columna, fila)})
+    End Sub
+
+    ''' <summary>A shift with 20000 in cash, its fondo of 5000 and a closing transfer of the amount, closed from the form.</summary>
+    Private Function CerrarCon(transferido As Decimal, ByRef mensajes As List(Of String)) As caja_operacion
+        Dim op = AbrirTurno()
+        IngresarEfectivo(op, 20000)
+        Dim frm = Dialogos.Abrir(New FrmCierreCaja())
+        Using New Dialogos(Cargar("CIERRE", 5000))
+            frm.btnFondoCaja.PerformClick()
+        End Using
+        Assert.Equal(5000D, CDec(Valor("SELECT importe FROM caja_forma_pago WHERE caja_operacion_id = @p0 AND tipo = 'CIERRE'", op.id)))
+        Using New Dialogos(Cargar("TRANSFERENCIA", transferido))
+            frm.btnTransfVal.PerformClick()
+        End Using
+        Using d As New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btnConfirmar.PerformClick()
+            mensajes = d.Mensajes
+        End Using
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "FrmConsultaReports").ToList
+            f.Close()
+        Next
+        Return op
+    End Function
+
+    Private Function Procesos(sql As String, op As caja_operacion) As List(Of Integer)
+        Dim lst As New List(Of Integer)
+        Using cmd As New MySql.Data.MySqlClient.MySqlCommand(sql, ClsMain.Conexion())
+            cmd.Parameters.AddWithValue("@p0", op.id)
+            Using r = cmd.ExecuteReader()
+                While r.Read()
+                    lst.Add(r.GetInt32(0))
+                End While
+            End Using
+        End Using
+        Return lst
+    End Function
+
+    <Fact>
+    Public Sub UnFaltanteMenorALaToleranciaEsUnGastoDelProveedorConfigurado()
+        Dim mensajes As List(Of String) = Nothing
+        Dim op = CerrarCon(14900, mensajes)
+        Assert.Contains(mensajes, Function(m) m.Contains("Cerrar el Turno"))
+        Assert.True(CDate(Valor("SELECT cierre FROM caja_operacion WHERE id = @p0", op.id)).Year > 1900)
+        Assert.Equal(100D, CDec(Valor("SELECT SUM(importe) FROM caja_forma_pago WHERE caja_operacion_id = @p0 AND tipo = 'DIFERENCIA'", op.id)))
+        ' The purchase invoice of the configured supplier, its payment order, and balanced entries.
+        Dim fact = factura.FillById(CInt(Valor("SELECT MAX(id) FROM factura WHERE entidad_id = 711 AND tipo_factura = 'COMPRA'")), Sesion.getConn)
+        Assert.Equal(100D, fact.lst_FacturaLinea.Sum(Function(l) l.precio * l.cantidad))
+        Assert.Equal(701, fact.lst_FacturaLinea.Single().gasto_tipo_id)
+        Dim opId = CInt(Valor("SELECT orden_pago_id FROM orden_pago_linea WHERE factura_id = @p0", fact.id))
+        Assert.Equal(100D, CDec(Valor("SELECT SUM(importe) FROM pago_prov WHERE orden_pago_id = @p0", opId)))
+        Dim procOp = CInt(Valor("SELECT proceso_id FROM orden_pago WHERE id = @p0", opId))
+        Assert.True(AsientosBalanceados({fact.proceso_id}))
+        Assert.True(AsientosBalanceados({procOp}))
+        Assert.Equal(100D, CDec(Valor("SELECT SUM(debe) FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 52203", fact.proceso_id)))
+        ' The shortfall and the transfer left the register: only the fondo remains in its cash.
+        Assert.Equal(5000D, libro_diario.FillListSaldosEfectivo(Sesion.getConn, 1, op.caja_id).Where(Function(l) l.cuenta_id = 11101).Sum(Function(l) l.debe - l.haber))
+    End Sub
+
+    <Fact>
+    Public Sub UnSobranteEsUnaVentaAlClienteConfigurado()
+        Dim mensajes As List(Of String) = Nothing
+        Dim op = CerrarCon(15100, mensajes)
+        Assert.True(CDate(Valor("SELECT cierre FROM caja_operacion WHERE id = @p0", op.id)).Year > 1900)
+        Assert.Equal(-100D, CDec(Valor("SELECT SUM(importe) FROM caja_forma_pago WHERE caja_operacion_id = @p0 AND tipo = 'DIFERENCIA'", op.id)))
+        Dim fact = factura.FillById(CInt(Valor("SELECT MAX(id) FROM factura WHERE entidad_id = 712 AND tipo_factura = 'VENTA'")), Sesion.getConn)
+        Assert.Equal(100D, fact.lst_FacturaLinea.Sum(Function(l) l.precio * l.cantidad))
+        Assert.Equal(100D, fact.lst_Pago.Sum(Function(p) p.importe))
+        Assert.True(AsientosBalanceados({fact.proceso_id}))
+        Assert.Equal(100D, CDec(Valor("SELECT SUM(haber) FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 41201", fact.proceso_id)))
+        Assert.Equal(5000D, libro_diario.FillListSaldosEfectivo(Sesion.getConn, 1, op.caja_id).Where(Function(l) l.cuenta_id = 11101).Sum(Function(l) l.debe - l.haber))
+    End Sub
+
+    <Fact>
+    Public Sub UnFaltanteDesdeLaToleranciaEsUnAnticipoDelUsuario()
+        Dim mensajes As List(Of String) = Nothing
+        Dim op = CerrarCon(13000, mensajes)
+        Assert.True(CDate(Valor("SELECT cierre FROM caja_operacion WHERE id = @p0", op.id)).Year > 1900)
+        ' The order of the user's supplier (proveedor 701 of entidad 1) advances the 2000 short.
+        Dim opId = CInt(Valor("SELECT MAX(id) FROM orden_pago WHERE proveedor_id = 701"))
+        Assert.Equal(2000D, CDec(Valor("SELECT SUM(importe) FROM pago_prov WHERE orden_pago_id = @p0", opId)))
+        Assert.Equal(11401, CInt(Valor("SELECT ppp.cuenta_id FROM pago_prov_proceso ppp JOIN pago_prov pp ON pp.id = ppp.pago_prov_id WHERE pp.orden_pago_id = @p0", opId)))
+        Dim procOp = CInt(Valor("SELECT proceso_id FROM orden_pago WHERE id = @p0", opId))
+        Assert.True(AsientosBalanceados({procOp}))
+        Assert.Equal(2000D, CDec(Valor("SELECT SUM(debe) FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11401", procOp)))
+        Assert.True(CDate(Valor("SELECT confirmado FROM orden_pago WHERE id = @p0", opId)).Year > 1900)
+    End Sub
+
+    <Fact>
+    Public Sub SinFondoDeCajaNoSeCierraSinAutorizacion()
+        Dim op = AbrirTurno()
+        IngresarEfectivo(op, 1000)
+        Dim frm = Dialogos.Abrir(New FrmCierreCaja())
+        Using d As New Dialogos(DialogResult.No, DialogResult.OK)
+            frm.btnConfirmar.PerformClick()
+            Assert.Contains("No se puede cerrar el turno", d.Mensajes.Last())
+        End Using
+        Assert.Equal(#1/1/1900#, CDate(Valor("SELECT cierre FROM caja_operacion WHERE id = @p0", op.id)))
+        frm.Close()
+        CerrarTurnosAbiertos()
+    End Sub
+End Class
