@@ -10,6 +10,8 @@ Friend Module DatosBanco
     ''' <summary>A bank account of the company in that currency, with a reconciled opening balance and, with tope, a current agreement.</summary>
     Public Function CuentaBancaria(moneda_id As Integer, Optional saldo As Decimal = 0, Optional tope As Decimal = 0, Optional topeExcedente As Decimal = 0) As banco_sucursal_cuenta
         Dim conn = ClsMain.Conexion()
+        ' Cash and cheques of these tests are outside any shift: the user's shifts are closed.
+        CerrarTurnosAbiertos()
         Dim nombre = Unico("BANCO")
         Dim c As New cuenta With {.descripcion = nombre, .moneda_id = moneda_id}
         c.Insert(conn, Nothing)

@@ -201,6 +201,8 @@ Public Class FrmBancoOperacionesTests
         Dim acobrar = CuentaACobrar(bsc)
         Dim pc = TransferenciaARendir(bsc, 650)
         Dim ref = pc.nro_referencia
+        ' The dialog asks for an open shift when cash control is on.
+        AbrirTurno()
         Dim frm = Abrir("TRANSFERENCIA A RENDIR")
         Using New Dialogos(New Action(Of Form)(Sub(f)
                                                    Dim dlg = CType(f, DlgTransferenciasARendir)
