@@ -6,10 +6,10 @@ Imports modFunciones
 Public Class DlgUsuarios
     Inherits Form
 
-    Friend WithEvents txtBuscar As New TextBox With {.Dock = DockStyle.Top}
-    Friend WithEvents dgvUsuarios As New DataGridView
-    Friend WithEvents btnAceptar As New Button With {.Text = "Aceptar", .Width = 90}
-    Friend WithEvents btnCancelar As New Button With {.Text = "Cancelar", .Width = 90, .DialogResult = DialogResult.Cancel}
+    Public WithEvents txtBuscar As New TextBox With {.Dock = DockStyle.Top}
+    Public WithEvents dgvUsuarios As New DataGridView
+    Public WithEvents btnAceptar As New Button With {.Text = "Aceptar", .Width = 90}
+    Public WithEvents btnCancelar As New Button With {.Text = "Cancelar", .Width = 90, .DialogResult = DialogResult.Cancel}
 
     Public Sub New(clsVarSes As ClsVariablesSesion)
         If clsVarSes IsNot Nothing Then ClsVariablesSesion.Instancia = clsVarSes

@@ -5,10 +5,10 @@
 Public Class FrmGrillaConBuscador
     Inherits Form
 
-    Friend WithEvents txtBuscar As New TextBox With {.Dock = DockStyle.Top}
-    Friend WithEvents dgvGrilla As New DataGridView
-    Friend WithEvents btnAceptar As New Button With {.Text = "Aceptar", .Width = 90}
-    Friend WithEvents btnCerrar As New Button With {.Text = "Cerrar", .Width = 90, .DialogResult = DialogResult.Cancel}
+    Public WithEvents txtBuscar As New TextBox With {.Dock = DockStyle.Top}
+    Public WithEvents dgvGrilla As New DataGridView
+    Public WithEvents btnAceptar As New Button With {.Text = "Aceptar", .Width = 90}
+    Public WithEvents btnCerrar As New Button With {.Text = "Cerrar", .Width = 90, .DialogResult = DialogResult.Cancel}
 
     Private ReadOnly lista As IList
     Private ReadOnly seleccionar As Boolean

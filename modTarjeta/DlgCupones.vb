@@ -10,12 +10,12 @@ Imports modFunciones
 Public Class DlgCupones
     Inherits Form
 
-    Friend WithEvents txtBuscar As New TextBox With {.Width = 260}
-    Friend WithEvents chkOtrasCajas As New CheckBox With {.Text = "Ver cupones de toda la sucursal", .AutoSize = True, .Margin = New Padding(10, 5, 3, 0)}
-    Friend WithEvents dgvCupones As New DataGridView
-    Friend WithEvents lblTotal As New Label With {.AutoSize = True, .Margin = New Padding(3, 10, 20, 0)}
-    Friend WithEvents btnAceptar As New Button With {.Text = "Aceptar", .Width = 90}
-    Friend WithEvents btnCancelar As New Button With {.Text = "Cancelar", .Width = 90, .DialogResult = DialogResult.Cancel}
+    Public WithEvents txtBuscar As New TextBox With {.Width = 260}
+    Public WithEvents chkOtrasCajas As New CheckBox With {.Text = "Ver cupones de toda la sucursal", .AutoSize = True, .Margin = New Padding(10, 5, 3, 0)}
+    Public WithEvents dgvCupones As New DataGridView
+    Public WithEvents lblTotal As New Label With {.AutoSize = True, .Margin = New Padding(3, 10, 20, 0)}
+    Public WithEvents btnAceptar As New Button With {.Text = "Aceptar", .Width = 90}
+    Public WithEvents btnCancelar As New Button With {.Text = "Cancelar", .Width = 90, .DialogResult = DialogResult.Cancel}
 
     Private ReadOnly soloConciliados As Boolean
     Private ReadOnly noTransferidos As Boolean

@@ -8,12 +8,12 @@ Imports modEstilos
 Public Class DlgLotes
     Inherits Form
 
-    Friend WithEvents cbxPosnet As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 220}
-    Friend WithEvents cbxEstado As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 110}
-    Friend WithEvents dgvLotes As New DataGridView
-    Friend WithEvents dgvCupones As New DataGridView
-    Friend WithEvents btnCerrarLote As New Button With {.Text = "Cerrar Lote", .Width = 100}
-    Friend WithEvents btnCerrar As New Button With {.Text = "Cerrar", .Width = 90, .DialogResult = DialogResult.Cancel}
+    Public WithEvents cbxPosnet As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 220}
+    Public WithEvents cbxEstado As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 110}
+    Public WithEvents dgvLotes As New DataGridView
+    Public WithEvents dgvCupones As New DataGridView
+    Public WithEvents btnCerrarLote As New Button With {.Text = "Cerrar Lote", .Width = 100}
+    Public WithEvents btnCerrar As New Button With {.Text = "Cerrar", .Width = 90, .DialogResult = DialogResult.Cancel}
 
     Private ReadOnly permitirCerrar As Boolean
     Private ReadOnly ocultarTotales As Boolean
