@@ -133,11 +133,11 @@ Public Class caja_operacion
     End Property
 
     Private _vLstLotePosnetAbiertos As List(Of lote)
-    ''' <summary>The posnet lots not closed yet.</summary>
+    ''' <summary>The posnet lots of the register's branch not closed yet.</summary>
     Public ReadOnly Property vLstLotePosnetAbiertos As List(Of lote)
         Get
             If _vLstLotePosnetAbiertos Is Nothing Then
-                _vLstLotePosnetAbiertos = lote.FillList(getConn).FindAll(Function(l) l.fecha_cierre <= #1/1/1900#)
+                _vLstLotePosnetAbiertos = lote.FillList(getConn).FindAll(Function(l) l.fecha_cierre <= #1/1/1900# AndAlso l.Posnet.sucursal_id = Caja.sucursal_id)
             End If
             Return _vLstLotePosnetAbiertos
         End Get

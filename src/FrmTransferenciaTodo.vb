@@ -93,6 +93,9 @@ Public Class FrmTransferenciaTodo
         ' Turned off before binding, so only the designer columns appear.
         dgvEfectivo.AutoGenerateColumns = False
         dgvLineas.AutoGenerateColumns = False
+        ' Under Mono a grid binds its columns only to the item type it sees when bound.
+        bgsEfectivo.DataSource = GetType(transferencia_linea)
+        bgsLineas.DataSource = GetType(transferencia_linea)
         dgvEfectivo.DataSource = bgsEfectivo
         dgvLineas.DataSource = bgsLineas
 

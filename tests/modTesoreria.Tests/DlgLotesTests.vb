@@ -29,5 +29,7 @@ Public Class DlgLotesTests
         dlg.dgvLotes.CurrentCell = dlg.dgvLotes.Rows(0).Cells(0)
         Assert.False(dlg.btnCerrarLote.Enabled)
         dlg.Close()
+        ' The open lot would hold up the closing of the branch's shifts.
+        Valor("UPDATE lote SET fecha_cierre = NOW() WHERE id = @p0", l1.id)
     End Sub
 End Class
