@@ -135,3 +135,12 @@ INSERT INTO formulario_configuracion (nombre_form, json) VALUES ('FrmCierreCaja'
 INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'CERRAR TURNO OTRO USUARIO'), (1, 'VER TOTALES CAJA'), (1, 'MODIFICAR CIERRE DE CAJA'), (1, 'OPERACION DE OTRA CAJA'),
   (1, 'CERRAR LOTE FISCAL SOLO SISTEMA'), (1, 'CERRAR LOTE FISCAL SOLO IMPRESORA'), (1, 'ELIMINAR TRANSFERENCIA');
+-- Documents a register holds: card coupons and agreement vouchers, and their accounts.
+INSERT INTO cuenta (id, descripcion, moneda_id) VALUES (11601, 'TARJETAS A COBRAR', 1), (11701, 'VALES DE CONVENIOS A COBRAR', 1);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (703, 'TARJETA', 'TARJETA', 22, 'CLIENTE', 'AMBOS', 1, 11601),
+  (704, 'VALE CONVENIO', 'VALE', 23, 'CLIENTE', 'AMBOS', 1, 11701);
+INSERT INTO tarjeta (id, nombre, tipo, activo, cuenta_id) VALUES (701, 'VISA', 'CREDITO', 1, 11601);
+INSERT INTO tarjeta_cobro (id, tarjeta_id, cuota, activo) VALUES (701, 701, 1, 1);
+INSERT INTO entidad (id, apellido) VALUES (713, 'MUTUAL DE PRUEBA');
+INSERT INTO convenio (id, entidad_id, nombre, cuenta_id) VALUES (701, 713, 'MUTUAL DE PRUEBA', 11701);

@@ -170,7 +170,7 @@ Public Class pago_tarjeta
                   "JOIN tarjeta_cobro tc ON tc.id = pt.tarjeta_cobro_id " &
                   "WHERE (@p0 IS NULL OR pt.fecha >= @p0) AND (@p1 IS NULL OR pt.fecha < DATE_ADD(@p1, INTERVAL 1 DAY)) " &
                   "AND (@p2 = 0 OR tc.tarjeta_id = @p2) " &
-                  "AND (@p3 = 0 OR tc.tarjeta_comercio_id = @p3) " &
+                  "AND (@p3 = 0 OR EXISTS (SELECT 1 FROM lote lo JOIN tarjeta_comercio_posnet tcp ON tcp.posnet_id = lo.posnet_id WHERE lo.id = pt.lote_id AND tcp.tarjeta_comercio_id = @p3)) " &
                   "AND (@p4 = 0 OR COALESCE(r.conciliado, f.conciliado, 0) = 0) " &
                   "AND (@p5 = 0 OR COALESCE(r.conciliado, f.conciliado, 0) = 1) " &
                   "AND (@p6 = 0 OR NOT EXISTS (SELECT 1 FROM transferencia_linea tl WHERE tl.pago_tarjeta_id = pt.id)) " &
