@@ -140,12 +140,13 @@ Partial Public Class FrmBancoOperaciones
         dtpFechaHora.Value = modEntities.ClsMain.FechaHora
         dtpFechaHora.MaxDate = modEntities.ClsMain.FechaHora
         chkTranFechaDiferida_CheckedChanged(Nothing, Nothing)
+        ' The sources get their lists before the grids bind, so that the columns find their properties.
+        bgsCheques.DataSource = Cls.BancoOperacion.lst_BancoOperacionCheque
+        bgsTransfARendir.DataSource = lstTransfARendir
         dgvDepCheques.DataSource = bgsCheques
         dgvExtCheques.DataSource = bgsCheques
         dgvCobCheques.DataSource = bgsCheques
-        bgsCheques.DataSource = Cls.BancoOperacion.lst_BancoOperacionCheque
         dgvTransfARendir.DataSource = bgsTransfARendir
-        bgsTransfARendir.DataSource = lstTransfARendir
         rbtDepEfectivo.Checked = True
         rbtExtBancoCuentaOrigen.Checked = True
         rbtDepEfectivo_CheckedChanged(Nothing, Nothing)
@@ -352,7 +353,7 @@ Partial Public Class FrmBancoOperaciones
     Private Sub txtDepImporte_TextChanged(sender As Object, e As EventArgs) Handles txtDepImporte.TextChanged
         Dim imp = Importe(txtDepImporte)
         If cbxDepCuentaOrigen.SelectedItem IsNot Nothing AndAlso rbtDepEfectivo.Checked Then
-            lblDepSaldoCtaOrigen.Text = "Saldo: " & Math.Round(cbxDepCuentaOrigen.SelectedItem.v_saldo - imp, 2).ToString("N2")
+            lblDepSaldoCtaOrigen.Text = "Saldo: " & Math.Round(CDec(cbxDepCuentaOrigen.SelectedItem.v_saldo) - imp, 2).ToString("N2")
         End If
         Dim bsc = TryCast(cbxDepBancoCuentaDestino.SelectedItem, modEntities.banco_sucursal_cuenta)
         If bsc IsNot Nothing AndAlso bsc.id > 0 Then

@@ -91,6 +91,36 @@ Friend Module DatosBanco
         Return rpt
     End Function
 
+    ''' <summary>A new receivable account for the bank account's transfers to render; its id.</summary>
+    Public Function CuentaACobrar(bsc As banco_sucursal_cuenta) As Integer
+        Dim acobrar As New cuenta With {.descripcion = Unico("A COBRAR"), .moneda_id = 1}
+        acobrar.Insert(ClsMain.Conexion(), Nothing)
+        ValorDb("UPDATE cuenta SET acobrar = @p0 WHERE id = @p1", acobrar.id, bsc.cuenta_id)
+        Return acobrar.id
+    End Function
+
+    ''' <summary>A client's transfer to render into the bank account, in the branch's cartera.</summary>
+    Public Function TransferenciaARendir(bsc As banco_sucursal_cuenta, importe As Decimal) As pago_cuenta
+        If ValorDb("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'") Is Nothing Then
+            ValorDb("INSERT INTO forma_pago (nombre, tipo, aplicable, moneda_id, cuenta_id) VALUES ('TRANSF. A RENDIR', 'TRANSFERENCIA A RENDIR', 'CLIENTE', 1, 11104)")
+            ClsEnumerados.Instancia.Formas_Pago = Nothing
+        End If
+        Dim conn = ClsMain.Conexion()
+        Dim p As New pago With {.forma_pago_id = CInt(ValorDb("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'")), .importe = importe}
+        p.Insert(conn, Nothing)
+        Dim pc As New pago_cuenta With {.pago_id = p.id, .banco_sucursal_cuenta_id = bsc.id, .fechahora = ClsMain.FechaHora, .nro_referencia = Unico("TR")}
+        pc.Insert(conn, Nothing)
+        ValorDb("INSERT INTO movimiento_comprobante (pago_cuenta_id, sucursal_id, usuario_id, movimiento_estado_id, fechahora) VALUES (@p0, 1, 1, @p1, NOW())",
+                pc.id, movimiento_estado.getIdEstado("INGRESO", "INGRESO"))
+        Return pc
+    End Function
+
+    ''' <summary>Clicks a link as the user does.</summary>
+    Public Sub Clic(lkl As LinkLabel)
+        Dim m = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        m.Invoke(lkl, {New LinkLabelLinkClickedEventArgs(lkl.Links(0))})
+    End Sub
+
     Public Function UltimaOperacion() As banco_operacion
         Return banco_operacion.FillById(CInt(ValorDb("SELECT MAX(id) FROM banco_operacion")), ClsMain.Conexion())
     End Function
@@ -149,5 +179,39 @@ Public Class FrmBancoOperacionTests
         Assert.Equal("Indique el nro de comprobante.", frm.ErrorProvider1.GetError(frm.txtNroReferencia))
         Assert.Equal(antes, ValorDb("SELECT COUNT(*) FROM banco_operacion"))
         frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DepositoDeChequesDeTerceros()
+        Dim bsc = CuentaBancaria(1)
+        Dim ch1 = ChequeTercero(1500), ch2 = ChequeTercero(2500)
+        Dim valores = Saldo(11104)
+        Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
+        frm.rbtCheques.Checked = True
+        Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                   Dim dlg = CType(f, DlgCheque)
+                                                   For Each r As DataGridViewRow In dlg.dgvCheques.Rows
+                                                       Dim c = CType(r.DataBoundItem, cheque)
+                                                       r.Selected = (c.id = ch1.id OrElse c.id = ch2.id)
+                                                   Next
+                                                   dlg.btnAceptar.PerformClick()
+                                               End Sub))
+            frm.btnBuscarCheques.PerformClick()
+        End Using
+        Assert.Equal(4000D, CDec(frm.txtImporte.Text))
+        frm.cbxBancoCuentaDestino.SelectedValue = bsc.id
+        frm.txtNroReferencia.Text = "DEP-CH-1"
+        Using New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btnAceptar.PerformClick()
+        End Using
+        CerrarReportes()
+        Dim bo = UltimaOperacion()
+        Assert.Equal("DEP-CH-1", bo.nro_referencia)
+        Assert.True(Balanceado(bo.proceso_id))
+        Assert.Equal(4000D, Saldo(bsc.cuenta_id))
+        Assert.Equal(valores - 4000D, Saldo(11104))
+        Assert.Equal(2L, ValorDb("SELECT COUNT(*) FROM banco_operacion_cheque WHERE banco_operacion_id = @p0", bo.id))
+        ' The cheques left the cartera.
+        Assert.False(cheque.FillById(ch1.id, Sesion.getConn).vEnCartera)
     End Sub
 End Class
