@@ -128,7 +128,7 @@ INSERT INTO cliente (id) VALUES (712);
 INSERT INTO servicio (id, tipo, descripcion, aplicable, cuenta_id) VALUES (701, 'SERVICIO', 'DIFERENCIA DE CAJA', 'CLIENTE', 41201);
 INSERT INTO gasto_tipo (id, descripcion, pertenece, cuenta_id, centro_costo_id) VALUES (701, 'FALTANTE DE CAJA', 'GASTOS GENERALES', 52203, 101);
 INSERT INTO parametro (nombre, valor, descripcion) VALUES
-  ('USA CONTROL DE CAJA', '1', '1=Las operaciones de efectivo requieren una caja abierta. 0=No se controla la caja.'),
+  ('USA CONTROL DE CAJA', '0', '1=Las operaciones de efectivo requieren una caja abierta. 0=No se controla la caja.'),
   ('CUENTA PARA TRANSFERENCIAS', '11501', 'Cuenta de los valores transferidos entre cajas y sucursales.');
 INSERT INTO formulario_configuracion (nombre_form, json) VALUES ('FrmCierreCaja',
   '{"ver_totales_caja":true,"lstFondoCajaSucursal":[{"sucursal_id":1,"cuenta_id":11101,"valor_fondo":5000}],"DiferenciaFaltante":{"valor_tolerancia":1000,"MenorATolerancia":{"proveedor_id":711,"centro_costos_id":101,"gasto_id":701}},"DiferenciaSobrante":{"cliente_id":712,"servicio_id":701}}');

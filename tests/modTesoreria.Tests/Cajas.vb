@@ -2,6 +2,14 @@ Imports modEntities
 
 ''' <summary>Rows the register tests share: a register of their own and a shift of the start's user.</summary>
 Public Module Cajas
+    ''' <summary>Turns the register control (parameter USA CONTROL DE CAJA) on or off; the base rows leave it off.</summary>
+    Public Sub ControlDeCaja(activo As Boolean)
+        Using cmd As New MySql.Data.MySqlClient.MySqlCommand("UPDATE parametro SET valor = @p0 WHERE nombre = 'USA CONTROL DE CAJA' AND sucursal_id = 0", ClsMain.Conexion())
+            cmd.Parameters.AddWithValue("@p0", If(activo, "1", "0"))
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
     ''' <summary>A new register of branch 1 for the start's user, with the two points of sale of the base rows.</summary>
     Public Function NuevaCaja(Optional usuario_id As Integer = 1) As caja
         Dim c As New caja With {.nro = 90, .nombre = "CAJA " & Guid.NewGuid.ToString("N").Substring(0, 6), .sucursal_id = 1}

@@ -3,6 +3,16 @@ Imports Xunit
 
 Public Class FrmCajaOperacionTests
     Inherits Base
+    Implements IDisposable
+
+    ''' <summary>These jobs run under register control.</summary>
+    Public Sub New()
+        ControlDeCaja(True)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ControlDeCaja(False)
+    End Sub
 
     ''' <summary>An open shift of the cashier (702) with 3000 in cash and that fondo counted in 100 notes.</summary>
     Private Function TurnoDelCajero() As caja_operacion

@@ -3,6 +3,16 @@ Imports Xunit
 
 Public Class FrmCierreCajaTests
     Inherits Base
+    Implements IDisposable
+
+    ''' <summary>These jobs run under register control.</summary>
+    Public Sub New()
+        ControlDeCaja(True)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ControlDeCaja(False)
+    End Sub
 
     ''' <summary>
     ''' Works a FrmFormasPagoCaja that FrmCierreCaja opens: counts the pesos in 100 notes in the

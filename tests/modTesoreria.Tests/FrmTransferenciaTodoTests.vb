@@ -3,6 +3,16 @@ Imports Xunit
 
 Public Class FrmTransferenciaTodoTests
     Inherits Base
+    Implements IDisposable
+
+    ''' <summary>These jobs run under register control.</summary>
+    Public Sub New()
+        ControlDeCaja(True)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ControlDeCaja(False)
+    End Sub
 
     ''' <summary>The form as FrmCierreCaja's partial transfer opens it, on a shift with that cash.</summary>
     Friend Shared Function Abrir(efectivo As Decimal, ByRef op As caja_operacion) As FrmTransferenciaTodo
