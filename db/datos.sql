@@ -75,3 +75,26 @@ INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'ELIMINAR GASTO BANCARIO'),
   (1, 'VENCIMIENTO CTA CTE SUPERIOR AL TOPE'),
   (1, 'MODIFICAR COBRADOR RECIBO');
+
+-- issue 8 (transfers, loans): cash in pesos, third-party and own cheques, the client current
+-- account (loan receivables), the loan-debt accounts (parent 21100000) and the interest accounts.
+UPDATE cuenta SET moneda_id = 1 WHERE id IN (11101, 11102);
+INSERT INTO cuenta (id, descripcion, madre_id, moneda_id) VALUES
+  (11103, 'VALORES A DEPOSITAR', 0, 1),
+  (11401, 'DEUDORES POR PRESTAMOS', 11400, 1),
+  (11402, 'INTERESES A COBRAR', 0, 1),
+  (21100001, 'PRESTAMOS A PAGAR', 21100000, 1),
+  (21201, 'INTERESES A PAGAR', 0, 1),
+  (52301, 'INTERESES PERDIDOS', 0, 1),
+  (11950, 'TRANSFERENCIAS ENTRE SUCURSALES', 0, 1);
+INSERT INTO forma_pago (nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  ('CHEQUE DE TERCERO', 'CHEQUE TERCERO', 2, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11103),
+  ('CHEQUE PROPIO', 'CHEQUE PROPIO', 3, 'PROVEEDOR', 'AMBOS', 1, 11102),
+  ('CUENTA CORRIENTE', 'CTA CTE', 4, 'CLIENTE', 'AMBOS', 1, 11401);
+INSERT IGNORE INTO parametro (nombre, valor, descripcion) VALUES
+  ('CUENTA PARA TRANSFERENCIAS', '11950', 'Cuenta puente de las transferencias entre sucursales'),
+  ('CUENTA INTERESES A PAGAR', '21201', 'Cuenta de los intereses de préstamos solicitados'),
+  ('CUENTA INTERESES PERDIDOS', '52301', 'Cuenta del costo de los intereses de préstamos solicitados'),
+  ('CUENTA INTERESES A COBRAR', '11402', 'Cuenta de los intereses de préstamos otorgados'),
+  ('CUENTA INTERESES GANADOS', '41101', 'Cuenta de la ganancia por intereses de préstamos otorgados');
+INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES (1, 'ELIMINAR TRANSFERENCIA');

@@ -53,4 +53,10 @@ Public Class ClsMain
     Public Function get_FirstDay() As Date
         Return New Date(FechaHoy.Year, FechaHoy.Month, 1)
     End Function
+
+    ''' <summary>The first day of the month of fecha; Date.MinValue (Nothing) means this month.</summary>
+    Public Function get_FirstDay(fecha As Date) As Date
+        If fecha = Date.MinValue Then Return get_FirstDay()
+        Return New Date(fecha.Year, fecha.Month, 1)
+    End Function
 End Class

@@ -9,16 +9,16 @@ Imports modFunciones
 Public Class FrmCheque
     Inherits Form
 
-    Friend WithEvents txtImporte As New TextBox With {.Width = 110, .TextAlign = HorizontalAlignment.Right}
-    Friend WithEvents dtpEmision As New DateTimePicker With {.Format = DateTimePickerFormat.Short, .Width = 110}
-    Friend WithEvents dtpVencimiento As New DateTimePicker With {.Format = DateTimePickerFormat.Short, .Width = 110}
-    Friend WithEvents txtNroCheque As New TextBox With {.Width = 140}
-    Friend WithEvents txtBanco As New TextBox With {.Width = 240}
-    Friend WithEvents txtTitular As New TextBox With {.Width = 240}
-    Friend WithEvents txtPagueseA As New TextBox With {.Width = 240}
-    Friend WithEvents chkECheq As New CheckBox With {.Text = "E-Cheq", .AutoSize = True}
-    Friend WithEvents btnAceptar As New Button With {.Text = "Aceptar"}
-    Friend WithEvents btnCancelar As New Button With {.Text = "Cancelar", .DialogResult = DialogResult.Cancel, .CausesValidation = False}
+    Friend WithEvents txtImporte As New TextBox With {.Name = "txtImporte", .Width = 110, .TextAlign = HorizontalAlignment.Right}
+    Friend WithEvents dtpEmision As New DateTimePicker With {.Name = "dtpEmision", .Format = DateTimePickerFormat.Short, .Width = 110}
+    Friend WithEvents dtpVencimiento As New DateTimePicker With {.Name = "dtpVencimiento", .Format = DateTimePickerFormat.Short, .Width = 110}
+    Friend WithEvents txtNroCheque As New TextBox With {.Name = "txtNroCheque", .Width = 140}
+    Friend WithEvents txtBanco As New TextBox With {.Name = "txtBanco", .Width = 240}
+    Friend WithEvents txtTitular As New TextBox With {.Name = "txtTitular", .Width = 240}
+    Friend WithEvents txtPagueseA As New TextBox With {.Name = "txtPagueseA", .Width = 240}
+    Friend WithEvents chkECheq As New CheckBox With {.Name = "chkECheq", .Text = "E-Cheq", .AutoSize = True}
+    Friend WithEvents btnAceptar As New Button With {.Name = "btnAceptar", .Text = "Aceptar"}
+    Friend WithEvents btnCancelar As New Button With {.Name = "btnCancelar", .Text = "Cancelar", .DialogResult = DialogResult.Cancel, .CausesValidation = False}
     Friend erpError As New ErrorProvider With {.BlinkStyle = ErrorBlinkStyle.NeverBlink}
 
     Private Cheque As cheque

@@ -173,6 +173,7 @@ Public Class ClsPrestamos
                 .movimiento_estado_id = movimiento_estado.getIdEstado("INGRESO", "INGRESO")
                 .sucursal_id = ClsVariablesSesion.Instancia.Sucursal.id
             End If
+            .fechahora = FechaHora
             .prestamo_linea_id = l.id
             .prestamo_id = l.prestamo_id
             ' The movement is also added to the cheque's own list, so the in-memory cheque
@@ -301,6 +302,8 @@ Public Class ClsPrestamos
                 Else
                     lista.Add((asiento))
                 End If
+                ' The interest's counterpart: what the loan costs.
+                lista.Add(New libro_diario(CInt(parametro.GetValor("CUENTA INTERESES PERDIDOS")), tot, 0, Prestamo.v_conciliado, Prestamo.vencimiento, Prestamo.proceso_recibido_id, e.id, M.id, True))
             End If
         Next
         ' Entries must be saved before the cheque movements below, because each movement takes its
@@ -343,9 +346,9 @@ Public Class ClsPrestamos
             If Prestamo.cuotas > 1 Then
                 For C As Integer = 1 To Prestamo.cuotas
                     If C = 1 Then
-                        asiento.haber = IIf(M.TienenMismaBase(M1), Prestamo.v_PrimerCuota(M1), Prestamo.v_PrimerCuotaPeso(M1))
+                        asiento.debe = IIf(M.TienenMismaBase(M1), Prestamo.v_PrimerCuota(M1), Prestamo.v_PrimerCuotaPeso(M1))
                     Else
-                        asiento.haber = IIf(M.TienenMismaBase(M1), Prestamo.v_ImporteCuota(M1), Prestamo.v_ImporteCuotaPeso(M1))
+                        asiento.debe = IIf(M.TienenMismaBase(M1), Prestamo.v_ImporteCuota(M1), Prestamo.v_ImporteCuotaPeso(M1))
                     End If
                     asiento.cuota = C
                     asiento.cuotas = Prestamo.cuotas
@@ -358,7 +361,7 @@ Public Class ClsPrestamos
             ' *******************************************
 
             If Prestamo.interes > 0 Then
-                icc = 0
+                icc = CInt(parametro.GetValor("CUENTA INTERESES A COBRAR"))
                 If M.TienenMismaBase(M1) Then
                     tot = Prestamo.v_Interes(M1)
                 Else
@@ -380,6 +383,8 @@ Public Class ClsPrestamos
                 Else
                     lista.Add((asiento))
                 End If
+                ' The interest's counterpart: what the loan earns.
+                lista.Add(New libro_diario(CInt(parametro.GetValor("CUENTA INTERESES GANADOS")), 0, tot, Prestamo.v_conciliado, Prestamo.vencimiento, Prestamo.proceso_id, Prestamo.entidad_id, M.id, True))
             End If
         Next
         For Each l As prestamo_linea In Prestamo.lst_PrestamoLinea.FindAll(Function(pl) M.id = 1 OrElse pl.Forma_pago.Moneda.TienenMismaBase(M))

@@ -9,8 +9,8 @@ Imports modTarjeta
 
 Public Class DlgTransferencias
     Private cls As New ClsProcesosContables
-    Private bgsTransferencias As New BindingSource
-    Private bgsLineas As New BindingSource
+    Private bgsTransferencias As New BindingSource With {.DataSource = GetType(transferencia)}
+    Private bgsLineas As New BindingSource With {.DataSource = GetType(TransferenciaLineaAgrupada)}
     Dim fuenteSel As Font = New Font("Verdana", 10, FontStyle.Bold)
     Dim fuenteNoSel As Font = New Font("Verdana", 9, FontStyle.Regular)
     Protected verSoloCajaLogueda As Boolean
@@ -109,8 +109,8 @@ Public Class DlgTransferencias
     End Sub
 
     Private Sub dgvTransferencias_SelectionChanged(sender As Object, e As EventArgs) Handles dgvTransferencias.SelectionChanged
-        ' Position is -1 when the filtered list is empty.
-        If bgsTransferencias.Position > -1 Then
+        ' Position is -1 when the filtered list is empty; under Mono it can still point past a list just emptied.
+        If bgsTransferencias.Position > -1 AndAlso bgsTransferencias.Position < bgsTransferencias.Count Then
             cls.Transferencia = DirectCast(bgsTransferencias(bgsTransferencias.Position), transferencia)
             Dim lst = vLstTransfLinea
             bgsLineas.DataSource = lst

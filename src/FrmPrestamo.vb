@@ -234,7 +234,7 @@ Public Class FrmPrestamo
             If Cls.PrestamoLinea.forma_pago_id > 0 Then
                 cbxFormaPago.SelectedValue = Cls.PrestamoLinea.forma_pago_id
             Else
-                cbxFormaPago.SelectedValue = cbxFormaPago.Items(1).value
+                cbxFormaPago.SelectedValue = cbxFormaPago.Items(1).id
             End If
         End If
     End Sub
@@ -253,7 +253,7 @@ Public Class FrmPrestamo
             If Cls.PrestamoLinea.forma_pago_id > 0 Then
                 cbxFormaPago.SelectedValue = Cls.PrestamoLinea.forma_pago_id
             Else
-                cbxFormaPago.SelectedValue = cbxFormaPago.Items(1).value
+                cbxFormaPago.SelectedValue = cbxFormaPago.Items(1).id
             End If
         End If
     End Sub

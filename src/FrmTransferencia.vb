@@ -7,9 +7,9 @@ Imports modTarjeta
 Public Class FrmTransferencia
 
     Private Cls As New ClsProcesosContables
-    Private bgsEfectivo As New BindingSource
-    Private bgsCheques As New BindingSource
-    Private bgsCupones As New BindingSource
+    Private bgsEfectivo As New BindingSource With {.DataSource = GetType(transferencia_linea)}
+    Private bgsCheques As New BindingSource With {.DataSource = GetType(transferencia_linea)}
+    Private bgsCupones As New BindingSource With {.DataSource = GetType(transferencia_linea)}
 
     Sub New()
 

@@ -1,0 +1,135 @@
+Imports modEntities
+Imports Xunit
+
+Public Class FrmTransferenciaTests
+    Inherits Base
+
+    ''' <summary>Cash into the branch's CAJA (an entry against interest earned).</summary>
+    Friend Shared Sub IngresarEfectivo(sucursal_id As Integer, importe As Decimal)
+        Dim p As New proceso("INGRESO PRUEBA", "", ClsMain.FechaHoy, "")
+        p.sucursal_id = sucursal_id
+        p.Insert(ClsMain.Conexion(), Nothing)
+        For Each l In {New libro_diario(11101, importe, 0, True, ClsMain.FechaHoy, p.id, 0, 1, True),
+                       New libro_diario(41101, 0, importe, True, ClsMain.FechaHoy, p.id, 0, 1, True)}
+            l.sucursal_id = sucursal_id
+            l.Insert(ClsMain.Conexion(), Nothing)
+        Next
+    End Sub
+
+    ''' <summary>A third-party cheque that came into the session's branch.</summary>
+    Friend Shared Function ChequeEnCartera(nro As String, importe As Decimal) As cheque
+        Dim c As New cheque With {.nro_cheque = nro, .importe = importe, .pertenece = "TERCERO", .banco = "BANCO PRUEBA",
+                                  .titular_cuenta = "CLIENTE " & nro, .fecha_emision = ClsMain.FechaHoy, .vencimiento = ClsMain.FechaHoy.AddDays(30)}
+        c.Insert(ClsMain.Conexion(), Nothing)
+        Dim m As New cheque_movimiento With {.cheque_id = c.id, .sucursal_id = ClsVariablesSesion.Instancia.Sucursal.id,
+                                             .movimiento_estado_id = movimiento_estado.getIdEstado("INGRESO", "INGRESO"), .fechahora = ClsMain.FechaHora.AddMinutes(-5)}
+        m.Insert(ClsMain.Conexion(), Nothing)
+        Return c
+    End Function
+
+    Friend Shared Function Saldo(cuenta_id As Integer, sucursal_id As Integer) As Decimal
+        Return CDec(Valor("SELECT COALESCE(SUM(debe - haber), 0) FROM libro_diario WHERE cuenta_id = @p0 AND sucursal_id = @p1", cuenta_id, sucursal_id))
+    End Function
+
+    Friend Shared Sub Balancea(proceso_id As Integer)
+        Assert.True(CLng(Valor("SELECT COUNT(*) FROM libro_diario WHERE proceso_id = @p0", proceso_id)) > 0)
+        Assert.Equal(CDec(Valor("SELECT SUM(debe) FROM libro_diario WHERE proceso_id = @p0", proceso_id)),
+                     CDec(Valor("SELECT SUM(haber) FROM libro_diario WHERE proceso_id = @p0", proceso_id)))
+    End Sub
+
+    Private Shared Sub Transferir(frm As FrmTransferencia, cuenta_id As Integer, importe As String)
+        Dim fila = frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = cuenta_id)
+        frm.dgvEfectivo.CurrentCell = fila.Cells(frm.colEfImporte.Index)
+        frm.dgvEfectivo.BeginEdit(True)
+        frm.dgvEfectivo.EditingControl.Text = importe
+        frm.dgvEfectivo.EndEdit()
+    End Sub
+
+    ''' <summary>In DlgCheque, selects the cheque of that number, then clicks Aceptar.</summary>
+    Friend Shared Function ElegirCheque(nro As String) As Action(Of Form)
+        Return Sub(frm)
+                   Dim dgv = Buscar(Of DataGridView)(frm)
+                   Dim fila = dgv.Rows.Cast(Of DataGridViewRow).Last(Function(r) CType(r.DataBoundItem, cheque).nro_cheque = nro)
+                   dgv.CurrentCell = fila.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                   fila.Selected = True
+                   Buscar(Of Button)(frm, "Aceptar").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Sends cash and a cheque from branch 1 to branch 2; gives the transfer.</summary>
+    Friend Shared Function Enviar(sesion As ClsVariablesSesion, efectivo As String, nroCheque As String) As transferencia
+        Dim frm = Dialogos.Abrir(New FrmTransferencia(sesion))
+        frm.cbxDestino.SelectedValue = 2
+        Transferir(frm, 11101, efectivo)
+        If nroCheque <> "" Then
+            Using dlg As New Dialogos(ElegirCheque(nroCheque))
+                frm.btnBuscarCheques.PerformClick()
+            End Using
+        End If
+        Using dlg As New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btoAceptar.PerformClick()
+            Assert.Contains("La transferencia se ha realizado con éxito", dlg.Mensajes)
+        End Using
+        Assert.True(frm.IsDisposed)
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "FrmConsultaReports").ToList
+            f.Close()
+        Next
+        Return transferencia.FillList(ClsMain.Conexion()).Last()
+    End Function
+
+    <Fact>
+    Public Sub EnviaEfectivoYChequeAOtraSucursal()
+        IngresarEfectivo(1, 5000)
+        Dim chq = ChequeEnCartera("T-8001", 750)
+        Dim caja = Saldo(11101, 1)
+        Dim puente = Saldo(11950, 1)
+        Dim cheques = Saldo(11103, 1)
+
+        Dim frm = Dialogos.Abrir(New FrmTransferencia(Sesion))
+        Assert.Equal(caja, CDec(frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = 11101).Cells(frm.colEfSaldo.Index).Value))
+        frm.Close()
+
+        Dim t = Enviar(Sesion, "1500", "T-8001")
+        Assert.Equal(1, t.sucursal_origen)
+        Assert.Equal(2, t.sucursal_destino)
+        Assert.Equal(0, t.usuario_recibio)
+        Assert.Equal(CDec(2250), t.v_total_transferencia)
+        Assert.Equal(2, t.lst_TransferenciaLinea.Count)
+        Balancea(t.proceso_id)
+        ' the values left the branch through the transfers account
+        Assert.Equal(caja - 1500, Saldo(11101, 1))
+        Assert.Equal(puente + 2250, Saldo(11950, 1))
+        Assert.Equal(cheques - 750, Saldo(11103, 1))
+        ' the cheque moved out (TRASLADO) and is no longer in cartera here
+        chq.lstChequeMovimiento = Nothing
+        Assert.Equal("TRASLADO", chq.vUltimoMovimiento.Movimiento_estado.nombre)
+        Assert.False(chq.vEnCartera)
+    End Sub
+
+    <Fact>
+    Public Sub DolaresSinBilletesNoSeEnvian()
+        ' a dollar cash account of the branch, with its cash payment method and a balance
+        If Valor("SELECT id FROM cuenta WHERE id = 11199") Is Nothing Then
+            Dim c As New cuenta With {.id = 11199, .descripcion = "CAJA DOLARES", .moneda_id = 2}
+            c.Insert(ClsMain.Conexion(), Nothing)
+            Dim fp As New forma_pago With {.nombre = "EFECTIVO DOLARES", .tipo = "EFECTIVO", .aplicable = "CLIENTE", .moneda_id = 2, .cuenta_id = 11199, .orden = 9}
+            fp.Insert(ClsMain.Conexion(), Nothing)
+            ClsEnumerados.Instancia.Formas_Pago = Nothing
+            ClsEnumerados.Instancia.Cuentas = Nothing
+        End If
+        Dim antes = CLng(Valor("SELECT COUNT(*) FROM transferencia"))
+        Dim frm = Dialogos.Abrir(New FrmTransferencia(Sesion))
+        frm.cbxDestino.SelectedValue = 2
+        Transferir(frm, 11199, "100")
+        Dim fila = frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = 11199)
+        Assert.Equal("Billetes", CStr(fila.Cells(frm.colEfBilletes.Index).Value))
+        Assert.Equal("Indique los billetes", fila.Cells(frm.colEfBilletes.Index).ErrorText)
+        Using dlg As New Dialogos()
+            frm.btoAceptar.PerformClick()
+            Assert.Empty(dlg.Mensajes)
+        End Using
+        Assert.False(frm.IsDisposed)
+        Assert.Equal(antes, CLng(Valor("SELECT COUNT(*) FROM transferencia")))
+        frm.Close()
+    End Sub
+End Class
