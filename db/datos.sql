@@ -76,21 +76,27 @@ INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'VENCIMIENTO CTA CTE SUPERIOR AL TOPE'),
   (1, 'MODIFICAR COBRADOR RECIBO');
 
--- issue 8 (transfers, loans): cash in pesos, third-party and own cheques, the client current
--- account (loan receivables), the loan-debt accounts (parent 21100000) and the interest accounts.
+-- issue 4 (banks): bank expense types, and the bank accounts' accounting accounts in pesos and dollars.
+UPDATE cuenta SET moneda_id = 1 WHERE id = 11102;
+INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11120, 'BANCOS CUENTA EN DOLARES', 2);
+INSERT INTO gasto_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALUES
+  ('COMISIONES POR SERVICIOS', 'GASTOS BANCARIOS', 52102, 0),
+  ('GASTOS DE CHEQUERA', 'GASTOS BANCARIOS', 52101, 101);
+
+-- issue 8 (transfers, loans): own cheques, the client current account (loan receivables), the
+-- loan-debt accounts (parent 21100000), the interest accounts and the transfers account. Third-party
+-- cheques use issue 5's CHEQUE TERCERO payment method.
 UPDATE cuenta SET moneda_id = 1 WHERE id IN (11101, 11102);
 INSERT INTO cuenta (id, descripcion, madre_id, moneda_id) VALUES
-  (11103, 'VALORES A DEPOSITAR', 0, 1),
   (11401, 'DEUDORES POR PRESTAMOS', 11400, 1),
   (11402, 'INTERESES A COBRAR', 0, 1),
   (21100001, 'PRESTAMOS A PAGAR', 21100000, 1),
   (21201, 'INTERESES A PAGAR', 0, 1),
   (52301, 'INTERESES PERDIDOS', 0, 1),
   (11950, 'TRANSFERENCIAS ENTRE SUCURSALES', 0, 1);
-INSERT INTO forma_pago (nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
-  ('CHEQUE DE TERCERO', 'CHEQUE TERCERO', 2, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11103),
-  ('CHEQUE PROPIO', 'CHEQUE PROPIO', 3, 'PROVEEDOR', 'AMBOS', 1, 11102),
-  ('CUENTA CORRIENTE', 'CTA CTE', 4, 'CLIENTE', 'AMBOS', 1, 11401);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (81, 'CHEQUE PROPIO', 'CHEQUE PROPIO', 81, 'PROVEEDOR', 'AMBOS', 1, 11102),
+  (82, 'CUENTA CORRIENTE', 'CTA CTE', 82, 'CLIENTE', 'AMBOS', 1, 11401);
 INSERT IGNORE INTO parametro (nombre, valor, descripcion) VALUES
   ('CUENTA PARA TRANSFERENCIAS', '11950', 'Cuenta puente de las transferencias entre sucursales'),
   ('CUENTA INTERESES A PAGAR', '21201', 'Cuenta de los intereses de préstamos solicitados'),

@@ -30,7 +30,7 @@ Public Class DlgTransferenciasTests
         Dim chq = FrmTransferenciaTests.ChequeEnCartera("T-8101", 750)
         Dim t = FrmTransferenciaTests.Enviar(Sesion, "800", "T-8101")
         Dim cajaDestino = FrmTransferenciaTests.Saldo(11101, 2)
-        Dim chequesDestino = FrmTransferenciaTests.Saldo(11103, 2)
+        Dim chequesDestino = FrmTransferenciaTests.Saldo(11104, 2)
         Dim puente = FrmTransferenciaTests.Saldo(11950, 1)
 
         Dim otra = ClsVariablesSesion.Iniciar(1, 2)
@@ -61,14 +61,14 @@ Public Class DlgTransferenciasTests
         Assert.Equal(1, t.usuario_recibio)
         FrmTransferenciaTests.Balancea(t.proceso_recibido_id)
         Assert.Equal(cajaDestino + 800, FrmTransferenciaTests.Saldo(11101, 2))
-        Assert.Equal(chequesDestino + 750, FrmTransferenciaTests.Saldo(11103, 2))
+        Assert.Equal(chequesDestino + 750, FrmTransferenciaTests.Saldo(11104, 2))
         Assert.Equal(puente - 1550, FrmTransferenciaTests.Saldo(11950, 1))
         ' the cheque came into the receiving branch, tied to its entry
         chq.lstChequeMovimiento = Nothing
         Dim ultimo = chq.vUltimoMovimiento
         Assert.Equal("INGRESO", ultimo.Movimiento_estado.nombre)
         Assert.Equal(2, ultimo.sucursal_id)
-        Assert.Equal(11103, ultimo.LibroDiario.cuenta_id)
+        Assert.Equal(11104, ultimo.LibroDiario.cuenta_id)
     End Sub
 
     <Fact>

@@ -90,7 +90,7 @@ Public Class FrmAdministrarPrestamosTests
         Assert.Contains(Tuple.Create(11402, CDec(120), CDec(0), 3), a)
         Assert.Contains(Tuple.Create(41101, CDec(0), CDec(120), 1), a)
         Assert.Contains(Tuple.Create(11101, CDec(0), CDec(1000), 1), a)
-        Assert.Contains(Tuple.Create(11103, CDec(0), CDec(200), 1), a)
+        Assert.Contains(Tuple.Create(11104, CDec(0), CDec(200), 1), a)
         ' the cheque left the branch to the borrower
         chq.lstChequeMovimiento = Nothing
         Assert.Equal("EGRESO", chq.vUltimoMovimiento.Movimiento_estado.nombre)
@@ -140,14 +140,14 @@ Public Class FrmAdministrarPrestamosTests
         Dim a = Asiento(p.proceso_id)
         Assert.Contains(Tuple.Create(21100001, CDec(0), CDec(800), 2), a)
         Assert.Contains(Tuple.Create(11101, CDec(300), CDec(0), 1), a)
-        Assert.Contains(Tuple.Create(11103, CDec(500), CDec(0), 1), a)
+        Assert.Contains(Tuple.Create(11104, CDec(500), CDec(0), 1), a)
         ' the cheque is saved once, with an INGRESO movement tied to its journal line
         Dim chq = cheque.FillList(ClsMain.Conexion()).Last(Function(c) c.nro_cheque = "777001")
         Assert.Equal("TERCERO", chq.pertenece)
         Dim mov = chq.lstChequeMovimiento.Single()
         Assert.Equal("INGRESO", mov.Movimiento_estado.nombre)
         Assert.Equal(p.id, mov.prestamo_id)
-        Assert.Equal(11103, mov.LibroDiario.cuenta_id)
+        Assert.Equal(11104, mov.LibroDiario.cuenta_id)
         ' listed green as received; it cannot be received again
         Dim fila = adm.dgvPrestamos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(adm.conNroPrestamo.Index).Value) = "SO-1")
         Assert.Equal(Color.Green, fila.DefaultCellStyle.BackColor)

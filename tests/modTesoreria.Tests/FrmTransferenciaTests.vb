@@ -83,7 +83,7 @@ Public Class FrmTransferenciaTests
         Dim chq = ChequeEnCartera("T-8001", 750)
         Dim caja = Saldo(11101, 1)
         Dim puente = Saldo(11950, 1)
-        Dim cheques = Saldo(11103, 1)
+        Dim cheques = Saldo(11104, 1)
 
         Dim frm = Dialogos.Abrir(New FrmTransferencia(Sesion))
         Assert.Equal(caja, CDec(frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = 11101).Cells(frm.colEfSaldo.Index).Value))
@@ -99,7 +99,7 @@ Public Class FrmTransferenciaTests
         ' the values left the branch through the transfers account
         Assert.Equal(caja - 1500, Saldo(11101, 1))
         Assert.Equal(puente + 2250, Saldo(11950, 1))
-        Assert.Equal(cheques - 750, Saldo(11103, 1))
+        Assert.Equal(cheques - 750, Saldo(11104, 1))
         ' the cheque moved out (TRASLADO) and is no longer in cartera here
         chq.lstChequeMovimiento = Nothing
         Assert.Equal("TRASLADO", chq.vUltimoMovimiento.Movimiento_estado.nombre)
@@ -108,20 +108,12 @@ Public Class FrmTransferenciaTests
 
     <Fact>
     Public Sub DolaresSinBilletesNoSeEnvian()
-        ' a dollar cash account of the branch, with its cash payment method and a balance
-        If Valor("SELECT id FROM cuenta WHERE id = 11199") Is Nothing Then
-            Dim c As New cuenta With {.id = 11199, .descripcion = "CAJA DOLARES", .moneda_id = 2}
-            c.Insert(ClsMain.Conexion(), Nothing)
-            Dim fp As New forma_pago With {.nombre = "EFECTIVO DOLARES", .tipo = "EFECTIVO", .aplicable = "CLIENTE", .moneda_id = 2, .cuenta_id = 11199, .orden = 9}
-            fp.Insert(ClsMain.Conexion(), Nothing)
-            ClsEnumerados.Instancia.Formas_Pago = Nothing
-            ClsEnumerados.Instancia.Cuentas = Nothing
-        End If
+        ' CAJA DOLARES, the branch's dollar cash account (its cash payment method is for clients)
         Dim antes = CLng(Valor("SELECT COUNT(*) FROM transferencia"))
         Dim frm = Dialogos.Abrir(New FrmTransferencia(Sesion))
         frm.cbxDestino.SelectedValue = 2
-        Transferir(frm, 11199, "100")
-        Dim fila = frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = 11199)
+        Transferir(frm, 11103, "100")
+        Dim fila = frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = 11103)
         Assert.Equal("Billetes", CStr(fila.Cells(frm.colEfBilletes.Index).Value))
         Assert.Equal("Indique los billetes", fila.Cells(frm.colEfBilletes.Index).ErrorText)
         Using dlg As New Dialogos()
