@@ -50,13 +50,9 @@ Public Class ClsMain
         End Get
     End Property
 
-    Public Function get_FirstDay() As Date
-        Return New Date(FechaHoy.Year, FechaHoy.Month, 1)
-    End Function
-
-    ''' <summary>The first day of the month of fecha; Date.MinValue (Nothing) means this month.</summary>
-    Public Function get_FirstDay(fecha As Date) As Date
-        If fecha = Date.MinValue Then Return get_FirstDay()
+    ''' <summary>The first day of fecha's month; of the current month when fecha is empty.</summary>
+    Public Function get_FirstDay(Optional fecha As Date = Nothing) As Date
+        If fecha <= #1/1/1900# Then fecha = FechaHoy
         Return New Date(fecha.Year, fecha.Month, 1)
     End Function
 End Class
