@@ -218,6 +218,6 @@ Public Class FrmAdministrarPrestamosTests
         frm.btnConfirmar.PerformClick()
         Assert.Equal("Indique la entidad", frm.ErrorProvider1.GetError(frm.btnBuscarEntidad))
         Assert.Equal(antes, CInt(Valor("SELECT COUNT(*) FROM prestamo")))
-        frm.Close()
+        frm.Dispose()
     End Sub
 End Class

@@ -37,6 +37,15 @@ Public Class FrmTransferenciaTests
                      CDec(Valor("SELECT SUM(haber) FROM libro_diario WHERE proceso_id = @p0", proceso_id)))
     End Sub
 
+    ''' <summary>
+    ''' Opens the form as the start does. Its Load reads the cash balances on another thread over the
+    ''' program's one connection while it pumps messages: the other windows' pending paints are done first.
+    ''' </summary>
+    Private Shared Function Abrir(sesion As ClsVariablesSesion) As FrmTransferencia
+        Application.DoEvents()
+        Return Dialogos.Abrir(New FrmTransferencia(sesion))
+    End Function
+
     Private Shared Sub Transferir(frm As FrmTransferencia, cuenta_id As Integer, importe As String)
         Dim fila = frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = cuenta_id)
         frm.dgvEfectivo.CurrentCell = fila.Cells(frm.colEfImporte.Index)
@@ -47,18 +56,19 @@ Public Class FrmTransferenciaTests
 
     ''' <summary>In DlgCheque, selects the cheque of that number, then clicks Aceptar.</summary>
     Friend Shared Function ElegirCheque(nro As String) As Action(Of Form)
-        Return Sub(frm)
-                   Dim dgv = Buscar(Of DataGridView)(frm)
-                   Dim fila = dgv.Rows.Cast(Of DataGridViewRow).Last(Function(r) CType(r.DataBoundItem, cheque).nro_cheque = nro)
-                   dgv.CurrentCell = fila.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-                   fila.Selected = True
-                   Buscar(Of Button)(frm, "Aceptar").PerformClick()
-               End Sub
+        Return Sub(frm) frm.BeginInvoke(New MethodInvoker(
+            Sub()
+                Dim dgv = Buscar(Of DataGridView)(frm)
+                Dim fila = dgv.Rows.Cast(Of DataGridViewRow).Last(Function(r) CType(r.DataBoundItem, cheque).nro_cheque = nro)
+                dgv.CurrentCell = fila.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                fila.Selected = True
+                Buscar(Of Button)(frm, "Aceptar").PerformClick()
+            End Sub))
     End Function
 
     ''' <summary>Sends cash and a cheque from branch 1 to branch 2; gives the transfer.</summary>
     Friend Shared Function Enviar(sesion As ClsVariablesSesion, efectivo As String, nroCheque As String) As transferencia
-        Dim frm = Dialogos.Abrir(New FrmTransferencia(sesion))
+        Dim frm = Abrir(sesion)
         frm.cbxDestino.SelectedValue = 2
         Transferir(frm, 11101, efectivo)
         If nroCheque <> "" Then
@@ -85,7 +95,7 @@ Public Class FrmTransferenciaTests
         Dim puente = Saldo(11950, 1)
         Dim cheques = Saldo(11104, 1)
 
-        Dim frm = Dialogos.Abrir(New FrmTransferencia(Sesion))
+        Dim frm = Abrir(Sesion)
         Assert.Equal(caja, CDec(frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = 11101).Cells(frm.colEfSaldo.Index).Value))
         frm.Close()
 
@@ -110,7 +120,7 @@ Public Class FrmTransferenciaTests
     Public Sub DolaresSinBilletesNoSeEnvian()
         ' CAJA DOLARES, the branch's dollar cash account (its cash payment method is for clients)
         Dim antes = CLng(Valor("SELECT COUNT(*) FROM transferencia"))
-        Dim frm = Dialogos.Abrir(New FrmTransferencia(Sesion))
+        Dim frm = Abrir(Sesion)
         frm.cbxDestino.SelectedValue = 2
         Transferir(frm, 11103, "100")
         Dim fila = frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = 11103)
@@ -122,6 +132,7 @@ Public Class FrmTransferenciaTests
         End Using
         Assert.False(frm.IsDisposed)
         Assert.Equal(antes, CLng(Valor("SELECT COUNT(*) FROM transferencia")))
-        frm.Close()
+        ' Close would validate the rejected line again and stay open
+        frm.Dispose()
     End Sub
 End Class
