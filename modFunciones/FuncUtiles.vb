@@ -58,6 +58,14 @@ Public Module FuncUtiles
         Return If(izquierda, texto.PadLeft(largo, car), texto.PadRight(largo, car))
     End Function
 
+    Public Function getPrimerDiaDelMes(fecha As Date) As Date
+        Return New Date(fecha.Year, fecha.Month, 1)
+    End Function
+
+    Public Function getUltimoDiaDelMes(fecha As Date) As Date
+        Return New Date(fecha.Year, fecha.Month, Date.DaysInMonth(fecha.Year, fecha.Month))
+    End Function
+
     ''' <summary>Widens the combo's drop-down list to its longest item.</summary>
     Public Sub cbxAjustaAncho(cbx As ComboBox)
         Dim ancho = cbx.Width

@@ -27,6 +27,27 @@ Public Class FrmTransferenciaTests
         Return c
     End Function
 
+    ''' <summary>A card coupon that came into the session's branch (tarjeta on account 11170).</summary>
+    Friend Shared Function CuponEnCartera(cupon As Integer, importe As Decimal) As pago_tarjeta
+        Dim conn = ClsMain.Conexion()
+        If Valor("SELECT id FROM cuenta WHERE id = 11170") Is Nothing Then
+            Dim c As New cuenta With {.id = 11170, .descripcion = "TARJETAS A COBRAR", .moneda_id = 1}
+            c.Insert(conn, Nothing)
+        End If
+        Dim t As New tarjeta With {.nombre = "VISA PRUEBA", .tipo = "CREDITO", .activo = True, .cuenta_id = 11170}
+        t.Insert(conn, Nothing)
+        Dim tc As New tarjeta_cobro With {.tarjeta_id = t.id, .cuota = 1, .activo = True}
+        tc.Insert(conn, Nothing)
+        Dim p As New pago With {.importe = importe, .forma_pago_id = 1}
+        p.Insert(conn, Nothing)
+        Dim pt As New pago_tarjeta With {.pago_id = p.id, .fecha = ClsMain.FechaHoy, .cupon = cupon, .cuotas = 1, .tarjeta_cobro_id = tc.id}
+        pt.Insert(conn, Nothing)
+        Dim m As New movimiento_comprobante With {.pago_tarjeta_id = pt.id, .sucursal_id = ClsVariablesSesion.Instancia.Sucursal.id, .usuario_id = 1,
+                                                  .movimiento_estado_id = movimiento_estado.getIdEstado("INGRESO", "INGRESO")}
+        m.Insert(conn, Nothing)
+        Return pt
+    End Function
+
     Friend Shared Function Saldo(cuenta_id As Integer, sucursal_id As Integer) As Decimal
         Return CDec(Valor("SELECT COALESCE(SUM(debe - haber), 0) FROM libro_diario WHERE cuenta_id = @p0 AND sucursal_id = @p1", cuenta_id, sucursal_id))
     End Function
@@ -66,14 +87,32 @@ Public Class FrmTransferenciaTests
             End Sub))
     End Function
 
+    ''' <summary>In DlgCupones, selects the coupon of that number, then clicks Aceptar.</summary>
+    Private Shared Function ElegirCupon(cupon As Integer) As Action(Of Form)
+        ' Deferred to the dialog's own message loop: X11 may tick the timer while the window maps.
+        Return Sub(frm) frm.BeginInvoke(New MethodInvoker(
+            Sub()
+                Dim dgv = Buscar(Of DataGridView)(frm)
+                Dim fila = dgv.Rows.Cast(Of DataGridViewRow).Last(Function(r) CInt(r.Cells("Cupon").Value) = cupon)
+                dgv.CurrentCell = fila.Cells(0)
+                fila.Selected = True
+                Buscar(Of Button)(frm, "Aceptar").PerformClick()
+            End Sub))
+    End Function
+
     ''' <summary>Sends cash and a cheque from branch 1 to branch 2; gives the transfer.</summary>
-    Friend Shared Function Enviar(sesion As ClsVariablesSesion, efectivo As String, nroCheque As String) As transferencia
+    Friend Shared Function Enviar(sesion As ClsVariablesSesion, efectivo As String, nroCheque As String, Optional cupon As Integer = 0) As transferencia
         Dim frm = Abrir(sesion)
         frm.cbxDestino.SelectedValue = 2
         Transferir(frm, 11101, efectivo)
         If nroCheque <> "" Then
             Using dlg As New Dialogos(ElegirCheque(nroCheque))
                 frm.btnBuscarCheques.PerformClick()
+            End Using
+        End If
+        If cupon <> 0 Then
+            Using dlg As New Dialogos(ElegirCupon(cupon))
+                frm.btnBuscarCupones.PerformClick()
             End Using
         End If
         Using dlg As New Dialogos(DialogResult.Yes, DialogResult.OK)
@@ -88,9 +127,10 @@ Public Class FrmTransferenciaTests
     End Function
 
     <Fact>
-    Public Sub EnviaEfectivoYChequeAOtraSucursal()
+    Public Sub EnviaEfectivoChequeYCuponAOtraSucursal()
         IngresarEfectivo(1, 5000)
         Dim chq = ChequeEnCartera("T-8001", 750)
+        Dim cup = CuponEnCartera(55501, 120)
         Dim caja = Saldo(11101, 1)
         Dim puente = Saldo(11950, 1)
         Dim cheques = Saldo(11104, 1)
@@ -99,16 +139,19 @@ Public Class FrmTransferenciaTests
         Assert.Equal(caja, CDec(frm.dgvEfectivo.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, transferencia_linea).cuenta_id = 11101).Cells(frm.colEfSaldo.Index).Value))
         frm.Close()
 
-        Dim t = Enviar(Sesion, "1500", "T-8001")
+        Dim t = Enviar(Sesion, "1500", "T-8001", 55501)
         Assert.Equal(1, t.sucursal_origen)
         Assert.Equal(2, t.sucursal_destino)
         Assert.Equal(0, t.usuario_recibio)
-        Assert.Equal(CDec(2250), t.v_total_transferencia)
-        Assert.Equal(2, t.lst_TransferenciaLinea.Count)
+        Assert.Equal(CDec(2370), t.v_total_transferencia)
+        Assert.Equal(CDec(120), t.v_total_Cupones)
+        Assert.Equal(3, t.lst_TransferenciaLinea.Count)
         Balancea(t.proceso_id)
         ' the values left the branch through the transfers account
         Assert.Equal(caja - 1500, Saldo(11101, 1))
-        Assert.Equal(puente + 2250, Saldo(11950, 1))
+        Assert.Equal(puente + 2370, Saldo(11950, 1))
+        ' the coupon moved out too
+        Assert.False(cup.v_EnSucursal)
         Assert.Equal(cheques - 750, Saldo(11104, 1))
         ' the cheque moved out (TRASLADO) and is no longer in cartera here
         chq.lstChequeMovimiento = Nothing
