@@ -75,3 +75,38 @@ INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'ELIMINAR GASTO BANCARIO'),
   (1, 'VENCIMIENTO CTA CTE SUPERIOR AL TOPE'),
   (1, 'MODIFICAR COBRADOR RECIBO');
+
+-- issue 9 (payments): one method of each kind a payment takes, the default financing plans, a card
+-- with its plans on a posnet of the branch (with an open lot), a company bank account, a withholding
+-- suffered, and a client with credit and a receipt to pay (FrmPagos 1 from the start).
+INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (11401, 'RETENCIONES SUFRIDAS'), (21201, 'ANTICIPOS DE CLIENTES'), (41201, 'VENTAS');
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (21, 'CHEQUE TERCERO', 'CHEQUE TERCERO', 2, 'CLIENTE', 'AMBOS', 1, 11101),
+  (22, 'TARJETA', 'TARJETA', 3, 'CLIENTE', 'AMBOS', 1, 11101),
+  (23, 'CTA CTE', 'CTA CTE', 4, 'CLIENTE', 'AMBOS', 1, 11201),
+  (24, 'TRANSFERENCIA', 'TRANSFERENCIA', 5, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11102),
+  (25, 'ANTICIPO', 'ANTICIPO', 6, 'CLIENTE', 'AMBOS', 1, 21201),
+  (26, 'RETENCION', 'RETENCION', 7, 'CLIENTE', 'AMBOS', 1, 11401);
+-- The documents each method may pay (FrmPago/FrmPagos filter by ComprobanteFormaPago).
+UPDATE forma_pago SET adicionales = '{"comprobante":"FACTURA,NOTA DE DEBITO,COBRANZA,PREFACTURA"}' WHERE id BETWEEN 21 AND 26 OR (id = 1 AND adicionales IS NULL);
+INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (21, 1), (22, 1), (23, 1), (24, 1), (25, 1), (26, 1), (21, 2), (22, 2), (23, 2), (24, 2), (25, 2), (26, 2);
+INSERT INTO planes_financiacion (empresa_id, forma_pago_id, cuota, interes, dias_vencimiento) VALUES (1, 0, 1, 0, 30), (1, 0, 3, 10, 30), (1, 0, 6, 20, 30);
+INSERT INTO tarjeta (id, nombre, tipo, activo) VALUES (1, 'VISA', 'CREDITO', 1);
+INSERT INTO tarjeta_cobro (tarjeta_id, cuota, recargo, activo, dias_cobro) VALUES (1, 1, 0, 1, 18), (1, 3, 10, 1, 18);
+INSERT INTO tarjeta_comercio (id, tarjeta_id, nro_comercio) VALUES (1, 1, '0012345');
+INSERT INTO posnet (id, descripcion, sucursal_id) VALUES (1, 'POSNET CAJA 1', 1);
+INSERT INTO tarjeta_comercio_posnet (tarjeta_comercio_id, posnet_id) VALUES (1, 1);
+INSERT INTO lote (nro_lote, posnet_id, usuario_id) VALUES (1, 1, 1);
+INSERT INTO banco (id, nombre, orden, nro_banco) VALUES (1, 'BANCO DE LA NACION ARGENTINA', 1, 11);
+INSERT INTO banco_sucursal (id, banco_id, numero, nombre) VALUES (1, 1, '001', 'CENTRO');
+INSERT INTO banco_sucursal_cuenta (banco_sucursal_id, numero, tipo, empresa_id, cuenta_id, moneda_id) VALUES (1, '0010-123456/7', 'CUENTA CORRIENTE', 1, 11102, 1);
+INSERT INTO retencion (nombre, tipo, tributo, empresa_id, cuenta_id) VALUES ('INGRESOS BRUTOS SUFRIDA', 'SUFRIDA', 'INGRESOS BRUTOS', 1, 11401);
+INSERT INTO entidad (id, apellido, nombre, nro_documento) VALUES (301, 'GOMEZ', 'ANA', 20111222);
+INSERT INTO cliente (id, cupo) VALUES (301, 50000);
+INSERT INTO recibo (id, nro_recibo, fechahora, cliente_id, sucursal_id, usuario_id, tipo) VALUES (1, '0001-00000001', '2026-01-05', 301, 1, 1, 'X');
+INSERT INTO recibo_linea (recibo_id, comprobante, cuenta_id, moneda_id, importe, descripcion) VALUES (1, 'FACTURA 0001-00000001', 11201, 1, 12000, 'CUOTA 1');
+-- A supplier's expense to split into instalments (FrmPagoDetalle 301 from the start).
+INSERT INTO entidad (id, apellido, nombre) VALUES (302, 'DISTRIBUIDORA DEL SUR S.R.L.', '');
+INSERT INTO proveedor (id, entidad_id, razon_social, condimpgan) VALUES (302, 302, 'DISTRIBUIDORA DEL SUR S.R.L.', 'RI');
+INSERT INTO gasto (id, proveedor_id, tipo, comprobante, descripcion, fecha, vencimiento) VALUES (301, 302, 'A', '0004-00001520', 'INSUMOS DE OFICINA', '2026-01-10', '2026-02-10');
+INSERT INTO gasto_linea (gasto_id, sucursal_id, moneda_id, descripcion, cantidad, importe) VALUES (301, 1, 1, 'RESMAS A4', 40, 150);

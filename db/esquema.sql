@@ -1461,3 +1461,11 @@ CREATE TABLE formulario_configuracion (
   json TEXT,
   adicionales TEXT
 );
+
+CREATE TABLE caracteristica (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  tipo VARCHAR(100) NOT NULL DEFAULT '',
+  activo TINYINT(1) NOT NULL DEFAULT 1,
+  adicionales TEXT
+);

@@ -490,4 +490,24 @@ Public Class ClsEnumerados
             _lstFormularioConfiguracion = value
         End Set
     End Property
+
+    Private _lstRetencion As List(Of retencion)
+    Public Property lstRetencion As List(Of retencion)
+        Get
+            Return Cargar(_lstRetencion)
+        End Get
+        Set(value As List(Of retencion))
+            _lstRetencion = value
+        End Set
+    End Property
+
+    Private _lstCaracteristicaActivas As List(Of caracteristica)
+    Public Property lstCaracteristicaActivas As List(Of caracteristica)
+        Get
+            Return Cargar(_lstCaracteristicaActivas, Function(x) x.activo)
+        End Get
+        Set(value As List(Of caracteristica))
+            _lstCaracteristicaActivas = value
+        End Set
+    End Property
 End Class

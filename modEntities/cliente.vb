@@ -83,6 +83,11 @@ Public Class cliente
         Return ids Is Nothing OrElse ids.Count = 0 OrElse ids.Contains(fp.id)
     End Function
 
+    ''' <summary>The same "CLIENTE.OPERA CON" filter, under the name FrmPago uses.</summary>
+    Public Function EsCubrimientoVisible(fp As forma_pago) As Boolean
+        Return EsFormaPagoAceptada(fp)
+    End Function
+
     ''' <summary>The client's current-account debt: debe - haber on the CTA CTE accounts.</summary>
     Public Function Saldo() As Decimal
         Return CDec(If(Escalar("SELECT COALESCE(SUM(debe - haber), 0) FROM libro_diario WHERE entidad_id = @p0 " &

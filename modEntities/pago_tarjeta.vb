@@ -70,10 +70,13 @@ Public Class pago_tarjeta
         End Set
     End Property
 
-    Public ReadOnly Property v_Promocion As tarjeta_promocion
+    Public Property v_Promocion As tarjeta_promocion
         Get
             Return Tarjeta_Promocion
         End Get
+        Set(value As tarjeta_promocion)
+            Tarjeta_Promocion = value
+        End Set
     End Property
 
     Private _Lote_ As lote
@@ -86,11 +89,13 @@ Public Class pago_tarjeta
         End Set
     End Property
 
-    ''' <summary>The lot number.</summary>
-    Public ReadOnly Property lote As Integer
+    ''' <summary>The lot number (it follows Lote_, so setting it changes nothing).</summary>
+    Public Property lote As Integer
         Get
             Return Lote_.nro_lote
         End Get
+        Set(value As Integer)
+        End Set
     End Property
 
     Private _lst_MovimientoComprobante As List(Of movimiento_comprobante)

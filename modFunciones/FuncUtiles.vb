@@ -52,9 +52,28 @@ Public Module FuncUtiles
     End Function
 
     ''' <summary>The value as text filled with relleno up to largo characters, on the left or on the right.</summary>
-    Public Function CerosAIzq(valor As Object, largo As Integer, relleno As Object, izquierda As Boolean) As String
+    Public Function CerosAIzq(valor As Object, largo As Integer, relleno As Object, Optional izquierda As Boolean = True) As String
         Dim texto = If(valor Is Nothing, "", valor.ToString())
         Dim car = If(relleno Is Nothing OrElse relleno.ToString() = "", " "c, relleno.ToString()(0))
         Return If(izquierda, texto.PadLeft(largo, car), texto.PadRight(largo, car))
     End Function
+
+    Public Function getPrimerDiaDelMes(fecha As Date) As Date
+        Return New Date(fecha.Year, fecha.Month, 1)
+    End Function
+
+    Public Function getUltimoDiaDelMes(fecha As Date) As Date
+        Return New Date(fecha.Year, fecha.Month, Date.DaysInMonth(fecha.Year, fecha.Month))
+    End Function
+
+    ''' <summary>Widens the combo's drop-down list to its longest item.</summary>
+    Public Sub cbxAjustaAncho(cbx As ComboBox)
+        Dim ancho = cbx.Width
+        Using g = cbx.CreateGraphics()
+            For Each item In cbx.Items
+                ancho = Math.Max(ancho, CInt(g.MeasureString(cbx.GetItemText(item), cbx.Font).Width) + SystemInformation.VerticalScrollBarWidth)
+            Next
+        End Using
+        cbx.DropDownWidth = ancho
+    End Sub
 End Module

@@ -453,4 +453,10 @@ Public Class ClsPago
         Return DateSerial(f.Year, f.Month + 1, 0)
     End Function
 
+    ''' <summary>True when the agreement works in this branch (adicional "sucursales"; none listed: every branch).</summary>
+    Public Shared Function EstaEnSucursal(c As convenio) As Boolean
+        Dim ids = CType(c.getAdicional("sucursales", GetType(List(Of Integer))), List(Of Integer))
+        Return ids Is Nothing OrElse ids.Count = 0 OrElse ids.Contains(ClsVariablesSesion.Instancia.Sucursal.id)
+    End Function
+
 End Class

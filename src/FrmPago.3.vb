@@ -19,9 +19,6 @@ Partial Public Class FrmPago
     Private cuotasCCxDef As Integer = 0
     Private visualizarMensajeCtaCte As Boolean = True
 
-    Public Property Conciliado As Boolean? = Nothing
-    Public Property ComprobanteFormaPago As String = ""
-
     Public Sub New(ClsVarSession As modEntities.ClsVariablesSesion, ByRef P As pago,
                    Optional PreFc As Boolean = False, Optional Importe As Decimal = 0,
                    Optional ByVal lst_Pago As List(Of modEntities.pago) = Nothing,

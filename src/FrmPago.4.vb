@@ -148,7 +148,7 @@ Partial Public Class FrmPago
             End If
 
 
-            Dim ctacte_muchos As Boolean = Convert.ToBoolean(parametro.GetValor("PERMITIR VARIOS PAGOS CTA CTE", "0", "1=Permite cargar varios pagos de tipo Cta Cte en factura de cliente. 0=Permite un solo pago Cta Cte."))
+            Dim ctacte_muchos As Boolean = CBool(parametro.GetValor("PERMITIR VARIOS PAGOS CTA CTE", "0", "1=Permite cargar varios pagos de tipo Cta Cte en factura de cliente. 0=Permite un solo pago Cta Cte."))
             ' Rows marked "D" are not counted. When the payment being edited is the only
             ' current-account one, the option stays available so it can be kept.
             Dim nroCtaCte As Integer = Cls.lstPagos.FindAll(Function(x) x.Forma_pago.tipo.Trim.ToUpper = "CTA CTE" And Not x.EstadoFila = "D").Count

@@ -195,7 +195,7 @@ Public Class FrmPagoDetalle
     Private Sub btnQuitarDetalle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnQuitarDetalle.Click
         For Each ROW As DataGridViewRow In dgvPagoDetalle.SelectedRows
             Cls.PagoDetalle = ROW.DataBoundItem
-            Cls.lstPagoDetalle.Remove(Cls.PagoDetalle)
+            bgsPagoDetalle.Remove(Cls.PagoDetalle)
         Next
         Limpiar()
 
@@ -211,7 +211,7 @@ Public Class FrmPagoDetalle
             If tipo = "FACTURA" Then
                 deudaM = Cls.Factura.getDeudaReal(fp.Moneda)
             Else
-                deudaM = Cls.Gasto.get_v_Total(fp.Moneda)
+                deudaM = Cls.Gasto.v_Total(fp.Moneda)
             End If
             ' This sum includes the instalment being edited. ValidarAgregar adds its amount back
             ' for that reason.

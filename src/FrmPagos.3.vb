@@ -102,6 +102,8 @@ Partial Public Class FrmPagos
     Private Sub AdecuarEstilos()
 
         Call ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
+        dgvPago.AutoGenerateColumns = False
+        dgvPlanesFinanciacion.AutoGenerateColumns = False
 
         Me.btnAgregarPago.Image = My.Resources.Resources.add
         Me.btnCancelarPago.Image = My.Resources.Resources.cross

@@ -87,14 +87,6 @@ Partial Public Class FrmPagos
 
 #End Region
 
-#Region "Propiedades Locales"
-    ''' <summary>
-    ''' Nothing is a third state, separate from False. An If test treats Nothing as False, so check
-    ''' HasValue wherever the two cases must differ.
-    ''' </summary>
-    Public Property Conciliado As Boolean?
-    Public Property ComprobanteFormaPago As String
-#End Region
 
 #Region "Variables Auxiliares"
     Private SeEstaModificandoPagos As Boolean
@@ -105,5 +97,26 @@ Partial Public Class FrmPagos
 #End Region
 
     Private modif As Boolean
+
+    ''' <summary>The company's bank accounts a transfer may go to (card accounts left out).</summary>
+    Private Sub InicializarControlesTransferencia()
+        With cbxCuentaDestino
+            .DisplayMember = "v_Descripcion"
+            .ValueMember = "id"
+            .DataSource = ClsEnumerados.Instancia.lstBancoSucursalCuentaActivas.Where(Function(c) c.tipo <> "CUENTA TARJETA").ToList()
+        End With
+        FuncUtiles.cbxAjustaAncho(cbxCuentaDestino)
+        dtpFechahoraPagoCuenta.Value = ClsMain.FechaHora
+    End Sub
+
+    ''' <summary>The coupon is checked against the chosen lot.</summary>
+    Private Sub cbxLote_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxLote.SelectedIndexChanged
+        If cbxLote.SelectedItem IsNot Nothing Then Cls.Lote = CType(cbxLote.SelectedItem, lote)
+    End Sub
+
+    ''' <summary>A repeated coupon stops the payment before it is added to the list.</summary>
+    Private Sub txtCupon_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtCupon.Validating
+        If txtCupon.Visible AndAlso IsNumeric(txtCupon.Text) AndAlso CuponInvalido() Then e.Cancel = True
+    End Sub
 
 End Class

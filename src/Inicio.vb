@@ -57,6 +57,7 @@ Public Module Inicio
         Try
             Dim fillById = tipo.GetMethod("FillById", BindingFlags.Public Or BindingFlags.Static Or BindingFlags.FlattenHierarchy)
             If fillById IsNot Nothing Then Return fillById.Invoke(Nothing, New Object() {CInt(argumento), ClsMain.Conexion()})
+            If tipo Is GetType(List(Of Integer)) Then Return argumento.Split(","c).Where(Function(s) s.Trim() <> "").Select(Function(s) CInt(s)).ToList()
             If tipo Is GetType(Boolean) Then Return Boolean.Parse(argumento)
             If tipo Is GetType(Date) Then Return Date.Parse(argumento)
             If tipo.IsPrimitive OrElse tipo Is GetType(Decimal) OrElse tipo Is GetType(String) Then Return Convert.ChangeType(argumento, tipo, Globalization.CultureInfo.InvariantCulture)
