@@ -117,6 +117,18 @@ Public Class FrmPagosTests
             frm.btnAgregarPago.PerformClick()
             Assert.Equal(1, frm.dgvPago.Rows.Count)
             Assert.StartsWith("Cupón repetido (usado en recibo nro", frm.erpError.GetError(frm.txtCupon))
+
+            ' a lot closed and removed since it was listed
+            Valor("INSERT INTO lote (nro_lote, posnet_id) VALUES (@p0, 1)", 500 + New Random().Next(400))
+            Dim loteId = CInt(Valor("SELECT LAST_INSERT_ID()"))
+            Elegir(frm, "EFECTIVO")
+            Elegir(frm, "TARJETA")
+            frm.cbxLote.SelectedValue = loteId
+            Valor("DELETE FROM lote WHERE id = @p0", loteId)
+            frm.txtCupon.Text = "4321"
+            frm.btnAgregarPago.PerformClick()
+            Assert.Equal(1, frm.dgvPago.Rows.Count)
+            Assert.Equal("El lote indicado no existe.", frm.erpError.GetError(frm.cbxLote))
             frm.btnCancelar.PerformClick()
             Assert.Null(frm.Tag)
         End Using
