@@ -58,14 +58,6 @@ Public Module FuncUtiles
         Return If(izquierda, texto.PadLeft(largo, car), texto.PadRight(largo, car))
     End Function
 
-    Public Function getPrimerDiaDelMes(fecha As Date) As Date
-        Return New Date(fecha.Year, fecha.Month, 1)
-    End Function
-
-    Public Function getUltimoDiaDelMes(fecha As Date) As Date
-        Return New Date(fecha.Year, fecha.Month, Date.DaysInMonth(fecha.Year, fecha.Month))
-    End Function
-
     ''' <summary>Widens the combo's drop-down list to its longest item.</summary>
     Public Sub cbxAjustaAncho(cbx As ComboBox)
         Dim ancho = cbx.Width
@@ -76,4 +68,16 @@ Public Module FuncUtiles
         End Using
         cbx.DropDownWidth = ancho
     End Sub
+
+    ''' <summary>contDecimal that, when signo, also lets a leading "-" in.</summary>
+    Public Function contDecimalSigno(sender As Object, ByRef c As Char, signo As Boolean, Optional soloEnteros As Boolean = False, Optional decimales As Integer = 2) As Char
+        If c = "-"c Then
+            Dim txt = TryCast(sender, TextBoxBase)
+            Dim inicio As Integer = If(txt Is Nothing, 0, txt.SelectionStart)
+            Dim resto = If(txt Is Nothing, "", txt.Text.Remove(inicio, txt.SelectionLength))
+            If Not signo OrElse inicio <> 0 OrElse resto.Contains("-") Then c = Nothing
+            Return c
+        End If
+        Return contDecimal(sender, c, soloEnteros, decimales)
+    End Function
 End Module
