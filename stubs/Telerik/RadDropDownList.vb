@@ -1,0 +1,61 @@
+' Stand-in for Telerik.WinControls.UI.RadDropDownList, which is not served here: a ComboBox with the
+' members the code calls (its DropDownListElement and that element's auto-complete helper).
+Imports System.ComponentModel
+
+Namespace Telerik.WinControls.UI
+
+    Public Enum SuggestMode
+        StartsWith
+        Contains
+    End Enum
+
+    Public Class AutoCompleteSuggestHelper
+        Public ReadOnly Property Owner As RadDropDownListElement
+        Public Property SuggestMode As SuggestMode = SuggestMode.StartsWith
+
+        Public Sub New(owner As RadDropDownListElement)
+            Me.Owner = owner
+        End Sub
+    End Class
+
+    ''' <summary>The list part of the control: holds the auto-complete helper.</summary>
+    Public Class RadDropDownListElement
+        Public ReadOnly Property Owner As RadDropDownList
+        Public Property AutoCompleteSuggest As AutoCompleteSuggestHelper
+
+        Public Sub New(owner As RadDropDownList)
+            Me.Owner = owner
+        End Sub
+    End Class
+
+    ''' <summary>A row of the list (RadDropDownList.SelectedItem).</summary>
+    Public Class RadListDataItem
+        Public Property DataBoundItem As Object
+    End Class
+
+    Public Class RadDropDownList
+        Inherits ComboBox
+        Implements ISupportInitialize
+
+        Public ReadOnly Property DropDownListElement As RadDropDownListElement
+
+        Public Sub New()
+            DropDownListElement = New RadDropDownListElement(Me)
+            DropDownStyle = ComboBoxStyle.DropDownList
+        End Sub
+
+        ''' <summary>The chosen row as Telerik gives it: its DataBoundItem is the bound object.</summary>
+        Public Shadows ReadOnly Property SelectedItem As RadListDataItem
+            Get
+                If MyBase.SelectedItem Is Nothing Then Return Nothing
+                Return New RadListDataItem With {.DataBoundItem = MyBase.SelectedItem}
+            End Get
+        End Property
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+End Namespace
