@@ -91,7 +91,7 @@ INSERT INTO cuenta (id, descripcion, moneda_id) VALUES
   (31101, 'INICIO SISTEMA', 1);
 INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
   (2, 'DOLARES', 'EFECTIVO', 2, 'CLIENTE,PROVEEDOR', 'AMBOS', 2, 11103),
-  (3, 'CHEQUE DE TERCERO', 'CHEQUE TERCERO', 3, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11104);
+  (3, 'CHEQUE TERCERO', 'CHEQUE TERCERO', 3, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11104);
 INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (2, 1), (2, 2), (3, 1), (3, 2);
 INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES (1, 'VER SALDOS BANCOS');
 -- Currency purchases of cross-currency operations (ClsProcesosContables.PersistirComprarMoneda).
@@ -163,9 +163,40 @@ INSERT INTO cuenta (id, descripcion, madre_id, moneda_id) VALUES
   (52301, 'INTERESES PERDIDOS', 0, 1);
 INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
   (81, 'CHEQUE PROPIO', 'CHEQUE PROPIO', 81, 'PROVEEDOR', 'AMBOS', 1, 11102),
-  (82, 'CUENTA CORRIENTE', 'CTA CTE', 82, 'CLIENTE', 'AMBOS', 1, 11411);
+  (82, 'CTA CTE', 'CTA CTE', 82, 'CLIENTE', 'AMBOS', 1, 11411);
 INSERT IGNORE INTO parametro (nombre, valor, descripcion) VALUES
   ('CUENTA INTERESES A PAGAR', '21201', 'Cuenta de los intereses de préstamos solicitados'),
   ('CUENTA INTERESES PERDIDOS', '52301', 'Cuenta del costo de los intereses de préstamos solicitados'),
   ('CUENTA INTERESES A COBRAR', '11412', 'Cuenta de los intereses de préstamos otorgados'),
   ('CUENTA INTERESES GANADOS', '41101', 'Cuenta de la ganancia por intereses de préstamos otorgados');
+-- issue 9 (payments): the methods a payment takes besides the ones above (cheque 3, card 703, current
+-- account 82), the default financing plans, the card's plans on a posnet of the branch (with an open lot),
+-- a company bank account, a withholding suffered, and a client with credit and a receipt to pay
+-- (FrmPagos 1 from the start).
+INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (11421, 'RETENCIONES SUFRIDAS'), (21211, 'ANTICIPOS DE CLIENTES'), (41211, 'VENTAS');
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (24, 'TRANSFERENCIA', 'TRANSFERENCIA', 5, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11102),
+  (25, 'ANTICIPO', 'ANTICIPO', 6, 'CLIENTE', 'AMBOS', 1, 21211),
+  (26, 'RETENCION', 'RETENCION', 7, 'CLIENTE', 'AMBOS', 1, 11421);
+-- The documents each method may pay (FrmPago/FrmPagos filter by ComprobanteFormaPago).
+UPDATE forma_pago SET adicionales = '{"comprobante":"FACTURA,NOTA DE DEBITO,COBRANZA,PREFACTURA"}' WHERE id IN (3, 24, 25, 26, 82, 703) OR (id = 1 AND adicionales IS NULL);
+INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (703, 1), (82, 1), (24, 1), (25, 1), (26, 1), (703, 2), (82, 2), (24, 2), (25, 2), (26, 2);
+INSERT INTO planes_financiacion (empresa_id, forma_pago_id, cuota, interes, dias_vencimiento) VALUES (1, 0, 1, 0, 30), (1, 0, 3, 10, 30), (1, 0, 6, 20, 30);
+INSERT INTO tarjeta_cobro (tarjeta_id, cuota, recargo, activo, dias_cobro) VALUES (701, 3, 10, 1, 18);
+INSERT INTO tarjeta_comercio (id, tarjeta_id, nro_comercio) VALUES (1, 701, '0012345');
+INSERT INTO posnet (id, descripcion, sucursal_id) VALUES (1, 'POSNET CAJA 1', 1);
+INSERT INTO tarjeta_comercio_posnet (tarjeta_comercio_id, posnet_id) VALUES (1, 1);
+INSERT INTO lote (nro_lote, posnet_id, usuario_id) VALUES (1, 1, 1);
+INSERT INTO banco (id, nombre, orden, nro_banco) VALUES (1, 'BANCO DE LA NACION ARGENTINA', 1, 11);
+INSERT INTO banco_sucursal (id, banco_id, numero, nombre) VALUES (1, 1, '001', 'CENTRO');
+INSERT INTO banco_sucursal_cuenta (banco_sucursal_id, numero, tipo, empresa_id, cuenta_id, moneda_id) VALUES (1, '0010-123456/7', 'CUENTA CORRIENTE', 1, 11102, 1);
+INSERT INTO retencion (nombre, tipo, tributo, empresa_id, cuenta_id) VALUES ('INGRESOS BRUTOS SUFRIDA', 'SUFRIDA', 'INGRESOS BRUTOS', 1, 11421);
+INSERT INTO entidad (id, apellido, nombre, nro_documento) VALUES (301, 'GOMEZ', 'ANA', 20111222);
+INSERT INTO cliente (id, cupo) VALUES (301, 50000);
+INSERT INTO recibo (id, nro_recibo, fechahora, cliente_id, sucursal_id, usuario_id, tipo) VALUES (1, '0001-00000001', '2026-01-05', 301, 1, 1, 'X');
+INSERT INTO recibo_linea (recibo_id, comprobante, cuenta_id, moneda_id, importe, descripcion) VALUES (1, 'FACTURA 0001-00000001', 11201, 1, 12000, 'CUOTA 1');
+-- A supplier's expense to split into instalments (FrmPagoDetalle 301 from the start).
+INSERT INTO entidad (id, apellido, nombre) VALUES (302, 'DISTRIBUIDORA DEL SUR S.R.L.', '');
+INSERT INTO proveedor (id, entidad_id, razon_social, condimpgan) VALUES (302, 302, 'DISTRIBUIDORA DEL SUR S.R.L.', 'RI');
+INSERT INTO gasto (id, proveedor_id, tipo, comprobante, descripcion, fecha, vencimiento) VALUES (301, 302, 'A', '0004-00001520', 'INSUMOS DE OFICINA', '2026-01-10', '2026-02-10');
+INSERT INTO gasto_linea (gasto_id, sucursal_id, moneda_id, descripcion, cantidad, importe) VALUES (301, 1, 1, 'RESMAS A4', 40, 150);

@@ -28,6 +28,11 @@ Namespace Telerik.WinControls.UI
         End Sub
     End Class
 
+    ''' <summary>A row of the list (RadDropDownList.SelectedItem).</summary>
+    Public Class RadListDataItem
+        Public Property DataBoundItem As Object
+    End Class
+
     Public Class RadDropDownList
         Inherits ComboBox
         Implements ISupportInitialize
@@ -38,6 +43,14 @@ Namespace Telerik.WinControls.UI
             DropDownListElement = New RadDropDownListElement(Me)
             DropDownStyle = ComboBoxStyle.DropDownList
         End Sub
+
+        ''' <summary>The chosen row as Telerik gives it: its DataBoundItem is the bound object.</summary>
+        Public Shadows ReadOnly Property SelectedItem As RadListDataItem
+            Get
+                If MyBase.SelectedItem Is Nothing Then Return Nothing
+                Return New RadListDataItem With {.DataBoundItem = MyBase.SelectedItem}
+            End Get
+        End Property
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

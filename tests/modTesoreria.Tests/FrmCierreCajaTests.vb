@@ -62,6 +62,8 @@ Public Class FrmCierreCajaTests
 
     ''' <summary>A shift with 20000 in cash, its fondo of 5000 and a closing transfer of the amount, closed from the form.</summary>
     Private Function CerrarCon(transferido As Decimal, ByRef mensajes As List(Of String)) As caja_operacion
+        ' The branch's posnet lots closed (the payment jobs leave lots open).
+        Valor("UPDATE lote l JOIN posnet p ON p.id = l.posnet_id SET l.fecha_cierre = NOW() WHERE p.sucursal_id = 1 AND l.fecha_cierre <= '1900-01-01'")
         Dim op = AbrirTurno()
         IngresarEfectivo(op, 20000)
         Dim frm = Dialogos.Abrir(New FrmCierreCaja())
