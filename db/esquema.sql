@@ -1456,6 +1456,12 @@ CREATE TABLE usuario_autorizado (
   UNIQUE KEY (permiso, usuario_id)
 );
 
+CREATE TABLE formulario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre_form VARCHAR(100) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
 CREATE TABLE formulario_configuracion (
   id INT AUTO_INCREMENT PRIMARY KEY,
   nombre_form VARCHAR(100) NOT NULL DEFAULT '',

@@ -490,4 +490,14 @@ Public Class ClsEnumerados
             _lstFormularioConfiguracion = value
         End Set
     End Property
+
+    Private _Formularios As List(Of formulario)
+    Public Property Formularios As List(Of formulario)
+        Get
+            Return Cargar(_Formularios)
+        End Get
+        Set(value As List(Of formulario))
+            _Formularios = value
+        End Set
+    End Property
 End Class

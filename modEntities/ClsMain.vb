@@ -55,4 +55,13 @@ Public Class ClsMain
         If fecha <= #1/1/1900# Then fecha = FechaHoy
         Return New Date(fecha.Year, fecha.Month, 1)
     End Function
+
+    Public Function FirstDay(Optional fecha As Date = Nothing) As Date
+        Return get_FirstDay(fecha)
+    End Function
+
+    ''' <summary>The last day of fecha's month; of the current month when fecha is empty.</summary>
+    Public Function LastDay(Optional fecha As Date = Nothing) As Date
+        Return get_FirstDay(fecha).AddMonths(1).AddDays(-1)
+    End Function
 End Class

@@ -24,4 +24,11 @@ Public Class libro_iva_linea
         Return Consulta("SELECT lil.* FROM libro_iva_linea lil JOIN libro_diario ld ON ld.id = lil.libro_diario_id" &
                         " WHERE ld.vencimiento >= @p0 AND ld.vencimiento <= @p1", conn, desde, hasta)
     End Function
+
+    ''' <summary>A journal line is reconciled in the VAT book once it has its book line.</summary>
+    Public ReadOnly Property conciliado As Boolean
+        Get
+            Return id > 0 AndAlso libro_iva_id > 0
+        End Get
+    End Property
 End Class

@@ -105,4 +105,15 @@ Public Module FuncUtiles
             File.WriteAllText(dlg.FileName, sb.ToString(), New System.Text.UTF8Encoding(True))
         End Using
     End Sub
+
+    ''' <summary>A small window with a progress bar and a label; the caller shows it and moves the bar.</summary>
+    Public Function FormularioProgreso(pb As ProgressBar, la As Label) As Form
+        Dim frm As New Form With {.Text = "Procesando...", .FormBorderStyle = FormBorderStyle.FixedDialog, .ControlBox = False,
+                                  .StartPosition = FormStartPosition.CenterScreen, .ClientSize = New Size(360, 70), .ShowInTaskbar = False}
+        la.SetBounds(10, 8, 340, 20)
+        pb.SetBounds(10, 34, 340, 22)
+        frm.Controls.Add(la)
+        frm.Controls.Add(pb)
+        Return frm
+    End Function
 End Module

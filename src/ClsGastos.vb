@@ -1,6 +1,5 @@
 Option Compare Text
 
-Imports MySql.Data.MySqlClient
 Imports System.Data
 Imports System.Windows.Forms
 Imports modEntities

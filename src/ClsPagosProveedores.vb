@@ -2,8 +2,6 @@ Option Compare Text
 Imports modEntities
 Imports System.Drawing
 Imports System.Windows.Forms
-Imports MySql.Data
-Imports MySql.Data.MySqlClient
 ''' <summary>
 ''' Builds, liquidates, posts and deletes supplier payment orders on the shared connection and
 ''' transaction.

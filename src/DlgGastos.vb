@@ -122,4 +122,56 @@ Public Class DlgGastos
         If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
+    ''' <summary>Enter on the supplier's number (legajo: its id) loads it.</summary>
+    Private Sub txtProveedor_KeyDown(sender As Object, e As KeyEventArgs) Handles txtProveedor.KeyDown
+        If e.KeyCode <> Keys.Enter Then Return
+        e.SuppressKeyPress = True
+        Dim id As Integer
+        Dim p As proveedor = Nothing
+        If Integer.TryParse(txtProveedor.Text.Trim, id) Then p = proveedor.FillById(id, Cls.getConn)
+        If p Is Nothing Then
+            MessageBox.Show("No existe el proveedor " & txtProveedor.Text, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End If
+        SeleccionarProveedor(p)
+    End Sub
+
+    ''' <summary>Picks a supplier from the list of suppliers in force, searched by name.</summary>
+    Private Sub btnBuscarProveedor_Click(sender As Object, e As EventArgs) Handles btnBuscarProveedor.Click
+        Dim proveedores = proveedor.FillList(Cls.getConn).FindAll(Function(x) Not x.vBaja).OrderBy(Function(x) x.razon_social).ToList
+        Using dlg As New Form With {.Text = "Seleccionar Proveedor", .Size = New Size(460, 420), .StartPosition = FormStartPosition.CenterParent,
+                                    .FormBorderStyle = FormBorderStyle.FixedDialog, .MinimizeBox = False, .MaximizeBox = False}
+            Dim txtBuscar As New TextBox With {.Dock = DockStyle.Top}
+            Dim dgv As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .RowHeadersVisible = False,
+                                              .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = False, .AutoGenerateColumns = False}
+            dgv.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = "id", .HeaderText = "Legajo", .Width = 60})
+            dgv.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = "razon_social", .HeaderText = "Razón Social", .Width = 340})
+            Dim btnAceptar As New Button With {.Text = "Aceptar", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.OK}
+            dgv.DataSource = proveedores
+            AddHandler txtBuscar.TextChanged, Sub() dgv.DataSource = proveedores.FindAll(Function(x) FuncUtiles.ContienePalabras(x.razon_social, txtBuscar.Text))
+            AddHandler dgv.CellDoubleClick, Sub() btnAceptar.PerformClick()
+            dlg.Controls.Add(dgv)
+            dlg.Controls.Add(txtBuscar)
+            dlg.Controls.Add(btnAceptar)
+            dlg.AcceptButton = btnAceptar
+            If dlg.ShowDialog(Me) = DialogResult.OK AndAlso dgv.CurrentRow IsNot Nothing Then
+                SeleccionarProveedor(CType(dgv.CurrentRow.DataBoundItem, proveedor))
+            End If
+        End Using
+    End Sub
+
+    Private Sub SeleccionarProveedor(p As proveedor)
+        Cls.Proveedor = p
+        Cls.lstGastos = Nothing
+        If p IsNot Nothing Then
+            txtProveedor.Text = p.id.ToString
+            lblRazonSocial.Text = p.razon_social
+            lblCuit.Text = If(p.Entidad.nro_documento > 0, p.Entidad.nro_documento.ToString, "")
+            btnListar_Click(Nothing, Nothing)
+        Else
+            lblRazonSocial.Text = ""
+            lblCuit.Text = ""
+            bgsGastos.DataSource = Cls.lstGastos
+        End If
+    End Sub
+
 End Class
