@@ -462,7 +462,8 @@ Public Class libro_diario
         If procesoIds Is Nothing OrElse procesoIds.Count = 0 Then Return New List(Of libro_diario)
         Dim valores As New List(Of Object)
         Dim sql = "SELECT * FROM libro_diario WHERE proceso_id IN (" & Marcas(valores, procesoIds) & ")"
-        If Not conIva Then sql &= " AND cuenta_id NOT IN (" & CuentasIvaCompra & ")"
+        ' The net is the debit side: the payable's credit is not part of it.
+        If Not conIva Then sql &= " AND cuenta_id NOT IN (" & CuentasIvaCompra & ") AND debe <> 0"
         Return Consulta(sql, conn, valores.ToArray())
     End Function
 #End Region
