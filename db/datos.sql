@@ -82,3 +82,28 @@ INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11120, 'BANCOS CU
 INSERT INTO gasto_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALUES
   ('COMISIONES POR SERVICIOS', 'GASTOS BANCARIOS', 52102, 0),
   ('GASTOS DE CHEQUERA', 'GASTOS BANCARIOS', 52101, 101);
+
+-- issue 10 (suppliers): the payables accounts (children of 21100000, parameter MADRE CUENTAS A PAGAR)
+-- in pesos and dollars, advances to suppliers, the supplier-only payment methods (advance, own e-cheq),
+-- and a supplier with an expense posted and unpaid (FrmOrdenPagoLiquidacion 310 from the start).
+INSERT IGNORE INTO cuenta (id, descripcion, madre_id, imputable, moneda_id) VALUES
+  (21100000, 'CUENTAS A PAGAR', 0, 'N', 1),
+  (21101, 'PROVEEDORES', 21100000, 'S', 1),
+  (21102, 'PROVEEDORES EN DOLARES', 21100000, 'S', 2),
+  (11501, 'ANTICIPOS A PROVEEDORES', 0, 'S', 1);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (101, 'ANTICIPO A PROVEEDOR', 'ANTICIPO', 101, 'PROVEEDOR', 'AMBOS', 1, 11501),
+  (102, 'E-CHEQ PROPIO', 'E-CHEQ CHEQUE PROPIO', 102, 'PROVEEDOR', 'AMBOS', 1, 11102);
+INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (101, 1), (101, 2), (102, 1), (102, 2);
+INSERT INTO entidad (id, apellido, nombre, nro_documento) VALUES (310, 'FERRETERIA INDUSTRIAL S.A.', '', 30712222333);
+INSERT INTO proveedor (id, entidad_id, razon_social, condimpgan) VALUES (310, 310, 'FERRETERIA INDUSTRIAL S.A.', 'SI');
+INSERT INTO proceso (id, comprobante, observacion, fecha_operacion, fechahora, sucursal_id, usuario_id) VALUES
+  (310, 'G A 0003-00004410', 'HERRAMIENTAS', '2026-01-12', '2026-01-12', 1, 1);
+INSERT INTO gasto (id, proveedor_id, proceso_id, tipo, comprobante, descripcion, fecha, vencimiento, conciliado) VALUES
+  (310, 310, 310, 'A', '0003-00004410', 'HERRAMIENTAS', '2026-01-12', '2026-02-12', 1);
+INSERT INTO gasto_linea (gasto_id, gasto_tipo_id, sucursal_id, moneda_id, descripcion, cantidad, importe, vto) VALUES
+  (310, 0, 1, 1, 'JUEGO DE LLAVES', 2, 5000, '2026-02-12');
+INSERT INTO libro_diario (cuenta_id, entidad_id, debe, haber, proceso_id, vencimiento, conciliado, sucursal_id, moneda_id, comprobante) VALUES
+  (52201, 310, 10000, 0, 310, '2026-01-12', 1, 1, 1, '0003-00004410'),
+  (11301, 310, 2100, 0, 310, '2026-01-12', 1, 1, 1, '0003-00004410'),
+  (21101, 310, 0, 12100, 310, '2026-02-12', 1, 1, 1, '0003-00004410');

@@ -156,7 +156,7 @@ Public Class cheque
         Dim valores As New List(Of Object)
         Dim campoFecha = If(porVencimiento, "vencimiento", "fecha_emision")
         If desde > #1/1/1753# Then Agregar(sql, valores, campoFecha & " >= @E", desde.Date)
-        If hasta < #1/1/9999# Then Agregar(sql, valores, campoFecha & " < @E", hasta.Date.AddDays(1))
+        If hasta < #1/1/9999# AndAlso hasta > #1/1/1753# Then Agregar(sql, valores, campoFecha & " < @E", hasta.Date.AddDays(1))
         If Not String.IsNullOrEmpty(pertenece) Then Agregar(sql, valores, "pertenece = @E", pertenece)
         If proveedor_id <> 0 Then
             Agregar(sql, valores, "EXISTS (SELECT 1 FROM cheque_movimiento mp WHERE mp.cheque_id = cheque.id AND (mp.entidad_id = @E OR mp.pago_prov_id IN " &

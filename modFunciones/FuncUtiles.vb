@@ -52,7 +52,7 @@ Public Module FuncUtiles
     End Function
 
     ''' <summary>The value as text filled with relleno up to largo characters, on the left or on the right.</summary>
-    Public Function CerosAIzq(valor As Object, largo As Integer, relleno As Object, izquierda As Boolean) As String
+    Public Function CerosAIzq(valor As Object, Optional largo As Integer = 8, Optional relleno As Object = "0", Optional izquierda As Boolean = True) As String
         Dim texto = If(valor Is Nothing, "", valor.ToString())
         Dim car = If(relleno Is Nothing OrElse relleno.ToString() = "", " "c, relleno.ToString()(0))
         Return If(izquierda, texto.PadLeft(largo, car), texto.PadRight(largo, car))

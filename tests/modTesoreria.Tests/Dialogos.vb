@@ -31,7 +31,8 @@ Public Class Dialogos
     End Function
 
     Private Sub _timer_Tick(sender As Object, e As EventArgs) Handles _timer.Tick
-        For Each frm In Application.OpenForms.Cast(Of Form).ToList()
+        ' A MessageBox goes first: one shown while a dialog loads comes before that dialog's answer.
+        For Each frm In Application.OpenForms.Cast(Of Form).OrderBy(Function(f) If(f.GetType().Name = "MessageBoxForm", 0, 1)).ToList()
             If _abiertos.Contains(frm) OrElse _atendidos.Contains(frm) OrElse Not frm.Visible Then Continue For
             If frm.GetType().Name = "MessageBoxForm" Then
                 Mensajes.Add(TextoDe(frm))
