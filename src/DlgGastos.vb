@@ -31,8 +31,7 @@ Public Class DlgGastos
 
     Private Sub btnListar_Click(sender As Object, e As EventArgs) Handles btnListar.Click
         If Cls.Proveedor.entidad_id > 0 Then
-            ' The dates go as picker text, in the dd/MM/yyyy custom format.
-            Cls.BuscarGastos(dtpDesde.Text, dtpHasta.Text)
+            Cls.BuscarGastos(dtpDesde.Value, dtpHasta.Value)
             bgsGastos.DataSource = Cls.lstGastos
             bgsGastos.ResetBindings(False)
         Else : MessageBox.Show("Debe Seleccionar un Proveedor")
@@ -51,13 +50,16 @@ Public Class DlgGastos
             Return
         End If
         If MessageBox.Show("¿Esta seguro que desea anular el gasto?", "Anular", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            Cls.Gasto = GastoSeleccionado()
-            With Cls.Gasto
+            ' Its own ClsGastos: PersistirGasto groups every expense of lstGastos (the listed ones) under
+            ' this one. "U" replaces the expense's entry instead of posting it twice.
+            Dim ClsAnular As New ClsGastos With {.Gasto = GastoSeleccionado()}
+            With ClsAnular.Gasto
                 .anulado = -1
+                .EstadoFila = "U"
             End With
             Cls.IniciarTrn()
             Try
-                Cls.PersistirGasto()
+                ClsAnular.PersistirGasto()
                 Cls.gettrn.Commit()
                 ' Re-queries with the current dates and supplier so the grid reflects what was
                 ' stored; the handler ignores sender and e.

@@ -19,6 +19,10 @@ Public Class FrmDetalleOrdenPago
         ' Set before binding so only the designer columns, matched by DataPropertyName, appear.
         Me.dgvDetalleFactura.AutoGenerateColumns = False
         Me.dgvDetalleGasto.AutoGenerateColumns = False
+        ' The expense grid has no designer columns: it shows each line's type, detail, quantity and subtotal.
+        For Each c In {"v_Tipo", "descripcion", "cantidad", "vSubtotal"}
+            Me.dgvDetalleGasto.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = c, .Name = "col" & c})
+        Next
 
         CargarDetalle(LDiario)
     End Sub

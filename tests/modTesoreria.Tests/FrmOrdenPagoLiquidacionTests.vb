@@ -16,6 +16,7 @@ Public Class FrmOrdenPagoLiquidacionTests
         Dim g As New gasto With {.proveedor_id = prov.id, .proceso_id = proc.id, .tipo = "A", .comprobante = "0001-00000777",
                                  .fecha = ClsMain.FechaHoy, .vencimiento = ClsMain.FechaHoy, .conciliado = True}
         g.Insert(ses.getConn, Nothing)
+        Call New gasto_linea With {.gasto_id = g.id, .gasto_tipo_id = 2, .sucursal_id = 1, .moneda_id = 1, .descripcion = "TALONARIOS", .cantidad = 1, .importe = importe}.Insert(ses.getConn, Nothing)
         For Each l In {New libro_diario With {.cuenta_id = 52201, .debe = importe}, New libro_diario With {.cuenta_id = 21101, .haber = importe}}
             l.entidad_id = ent.id : l.proceso_id = proc.id : l.vencimiento = ClsMain.FechaHoy : l.conciliado = True
             l.moneda_id = 1 : l.sucursal_id = 1 : l.comprobante = "0001-00000777"
@@ -53,6 +54,11 @@ Public Class FrmOrdenPagoLiquidacionTests
         Assert.Equal(1, frm.dgvComprobantes.Rows.Count)
         DobleClic(frm.dgvComprobantes, frm.colSeleccionado.Index, 0)
         Assert.False(frm.btnAceptar.Enabled)
+        ' Double-clicking another column shows the voucher's detail: the expense's lines.
+        DobleClic(frm.dgvComprobantes, frm.comprobanteDataGridView.Index, 0)
+        Dim detalle = Application.OpenForms.OfType(Of FrmDetalleOrdenPago).Single()
+        Assert.Equal("TALONARIOS", detalle.dgvDetalleGasto.Rows(0).Cells("coldescripcion").FormattedValue)
+        detalle.Close()
 
         Using New Dialogos(Pagar(1, "12100"))
             frm.btnAgregarPago.PerformClick()
