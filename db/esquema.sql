@@ -1484,3 +1484,11 @@ CREATE TABLE deposito (
   sector_tipo VARCHAR(50) NOT NULL DEFAULT '',
   adicionales TEXT
 );
+
+CREATE TABLE caracteristica (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  tipo VARCHAR(100) NOT NULL DEFAULT '',
+  activo TINYINT(1) NOT NULL DEFAULT 1,
+  adicionales TEXT
+);

@@ -9,7 +9,7 @@ Public Class FrmCompraVentaMonedaTests
     ''' <summary>The cash payment method in dollars, where the bought dollars go.</summary>
     Private Sub EfectivoEnDolares()
         If ClsEnumerados.Instancia.Formas_Pago.Exists(Function(f) f.tipo = "EFECTIVO" AndAlso f.moneda_id = 2) Then Return
-        Call New forma_pago With {.nombre = "DOLARES EN CAJA", .tipo = "EFECTIVO", .aplicable = "CLIENTE,PROVEEDOR", .moneda_id = 2, .cuenta_id = 11120}.Insert(Sesion.getConn, Nothing)
+        Call New forma_pago With {.nombre = "DOLARES EN CAJA", .tipo = "EFECTIVO", .aplicable = "CLIENTE,PROVEEDOR", .orden = 104, .moneda_id = 2, .cuenta_id = 11120}.Insert(Sesion.getConn, Nothing)
         ClsEnumerados.Instancia.Formas_Pago = Nothing
     End Sub
 
@@ -19,6 +19,9 @@ Public Class FrmCompraVentaMonedaTests
     ''' </summary>
     Private Function Comprar(ent As entidad, nro As String, sucursal_id As Integer) As operacion_moneda
         EfectivoEnDolares()
+        ' The pesos paid out of the cash account (its entry in each currency).
+        Apertura(11101, 1, 100000)
+        Apertura(11101, 2, 100)
         Dim cls As New ClsOperacionMoneda
         cls.OperacionMoneda = New operacion_moneda With {.tipo = "COMPRA", .nro_operacion = nro, .fecha = ClsMain.FechaHoy, .moneda_id = 2, .importe = 100,
                                                          .entidad_id = ent.id, .sucursal_id = sucursal_id, .usuario_id = 1, .conciliado = True}

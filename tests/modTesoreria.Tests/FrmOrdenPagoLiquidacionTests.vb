@@ -22,6 +22,8 @@ Public Class FrmOrdenPagoLiquidacionTests
             l.moneda_id = 1 : l.sucursal_id = 1 : l.comprobante = "0001-00000777"
             l.Insert(ses.getConn, Nothing)
         Next
+        ' The cash that pays it, so the cash account is not left short for other tests.
+        Apertura(11101, 1, importe)
         Return prov
     End Function
 
@@ -103,8 +105,12 @@ Public Class FrmOrdenPagoLiquidacionTests
     Public Sub OrdenPagadaConChequeDeTerceroYEcheqPropio()
         Dim prov = ProveedorConDeuda(Sesion)
         ' A third-party cheque in the branch's cartera, and a bank account in pesos for the own e-cheq.
-        Call New forma_pago With {.nombre = "CHEQUE DE TERCERO A PROVEEDOR", .tipo = "CHEQUE TERCERO", .aplicable = "PROVEEDOR", .moneda_id = 1, .cuenta_id = 11104}.Insert(Sesion.getConn, Nothing)
-        ClsEnumerados.Instancia.Formas_Pago = Nothing
+        Dim fpTercero = ClsEnumerados.Instancia.Formas_Pago.Find(Function(f) f.tipo = "CHEQUE TERCERO" AndAlso f.aplicable.Contains("PROVEEDOR"))
+        If fpTercero Is Nothing Then
+            fpTercero = New forma_pago With {.nombre = "CHEQUE DE TERCERO A PROVEEDOR", .tipo = "CHEQUE TERCERO", .aplicable = "PROVEEDOR", .orden = 103, .moneda_id = 1, .cuenta_id = 11104}
+            fpTercero.Insert(Sesion.getConn, Nothing)
+            ClsEnumerados.Instancia.Formas_Pago = Nothing
+        End If
         Dim tercero As New cheque With {.nro_cheque = "77" & Now.ToString("HHmmssfff"), .importe = 5000, .pertenece = "TERCERO", .banco = "BANCO GALICIA",
                                         .fecha_emision = ClsMain.FechaHoy, .vencimiento = ClsMain.FechaHoy.AddDays(30)}
         tercero.Insert(Sesion.getConn, Nothing)
@@ -119,14 +125,13 @@ Public Class FrmOrdenPagoLiquidacionTests
         Dim cuenta As New banco_sucursal_cuenta With {.banco_sucursal_id = suc.banco_sucursal_id, .numero = "555-" & tercero.id, .empresa_id = 1, .cuenta_id = 11102, .moneda_id = 1}
         cuenta.Insert(Sesion.getConn, Nothing)
         ClsEnumerados.Instancia.lst_CuentasBancarias = Nothing
-        Dim fpTercero = ClsEnumerados.Instancia.Formas_Pago.Find(Function(f) f.nombre = "CHEQUE DE TERCERO A PROVEEDOR").id
 
         Dim frm = AbrirYMarcar(prov)
         ' Choosing the method opens the picker of cheques in cartera; the cheque sets the amount.
         Using New Dialogos(New Action(Of Form)(Sub(f)
                                Dim dlg = CType(f, DlgPagoProveedor)
                                Using New Dialogos(ElegirFila(tercero.nro_cheque))
-                                   dlg.cbxFormaPago.SelectedValue = fpTercero
+                                   dlg.cbxFormaPago.SelectedValue = fpTercero.id
                                End Using
                                Assert.Equal("5000", dlg.txtImporte.Text.Split(","c, "."c)(0))
                                dlg.btnAceptar.PerformClick()
@@ -150,13 +155,14 @@ Public Class FrmOrdenPagoLiquidacionTests
         Dim ld = CInt(Valor("SELECT libro_diario_id FROM cheque_movimiento WHERE cheque_id = @p0 AND movimiento_estado_id = @p1", propio, egreso))
         ' The own cheque credits the bank account at its due date; the third-party one its method's account.
         Assert.Equal(CDec(7100), CDec(Valor("SELECT haber FROM libro_diario WHERE id = @p0 AND cuenta_id = 11102 AND proceso_id = @p1 AND DATE(vencimiento) = @p2", ld, proceso, ClsMain.FechaHoy.AddDays(15))))
-        Assert.Equal(CDec(5000), CDec(Valor("SELECT haber FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11104", proceso)))
+        Assert.Equal(CDec(5000), CDec(Valor("SELECT haber FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = @p1", proceso, fpTercero.cuenta_id)))
         Assert.Equal(SumaAsiento(proceso, "debe"), SumaAsiento(proceso, "haber"))
     End Sub
 
     <Fact>
     Public Sub AnticipoAlProveedorYSuUsoTopeadoPorElSaldo()
         Dim prov = ProveedorConDeuda(Sesion)
+        Apertura(11101, 1, 3000)
         ' An order that only advances 3000 to the supplier, paid in cash.
         Dim frm = Dialogos.Abrir(New FrmOrdenPagoLiquidacion(prov, Sesion))
         Using New Dialogos(New Action(Of Form)(Sub(f)
