@@ -128,8 +128,7 @@ INSERT INTO cuenta (id, descripcion, madre_id, imputable, moneda_id) VALUES
   (41201, 'SOBRANTES DE CAJA', 0, 'S', 1),
   (52203, 'FALTANTES DE CAJA', 0, 'S', 1);
 INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
-  (701, 'ANTICIPO PROVEEDOR', 'ANTICIPO', 20, 'PROVEEDOR', 'AMBOS', 1, 11401),
-  (702, 'ANTICIPO PROVEEDOR DOLARES', 'ANTICIPO', 21, 'PROVEEDOR', 'AMBOS', 2, 11402);
+  (701, 'ANTICIPO PROVEEDOR', 'ANTICIPO', 20, 'PROVEEDOR', 'AMBOS', 1, 11401);
 INSERT INTO proveedor (id, entidad_id, razon_social) VALUES (711, 711, 'FALTANTES DE CAJA'), (702, 702, 'CAJERO JUAN'), (701, 1, 'ADMINISTRADOR');
 INSERT INTO cliente (id) VALUES (712);
 INSERT INTO servicio (id, tipo, descripcion, aplicable, cuenta_id) VALUES (701, 'SERVICIO', 'DIFERENCIA DE CAJA', 'CLIENTE', 41201);
@@ -200,3 +199,26 @@ INSERT INTO entidad (id, apellido, nombre) VALUES (302, 'DISTRIBUIDORA DEL SUR S
 INSERT INTO proveedor (id, entidad_id, razon_social, condimpgan) VALUES (302, 302, 'DISTRIBUIDORA DEL SUR S.R.L.', 'RI');
 INSERT INTO gasto (id, proveedor_id, tipo, comprobante, descripcion, fecha, vencimiento) VALUES (301, 302, 'A', '0004-00001520', 'INSUMOS DE OFICINA', '2026-01-10', '2026-02-10');
 INSERT INTO gasto_linea (gasto_id, sucursal_id, moneda_id, descripcion, cantidad, importe) VALUES (301, 1, 1, 'RESMAS A4', 40, 150);
+
+-- issue 10 (suppliers): the payables accounts (children of 21100000, parameter MADRE CUENTAS A PAGAR)
+-- in pesos and dollars, the supplier-only payment methods (issue 7's advance 701, own e-cheq),
+-- and a supplier with an expense posted and unpaid (FrmOrdenPagoLiquidacion 310 from the start).
+INSERT IGNORE INTO cuenta (id, descripcion, madre_id, imputable, moneda_id) VALUES
+  (21100000, 'CUENTAS A PAGAR', 0, 'N', 1),
+  (21101, 'PROVEEDORES', 21100000, 'S', 1),
+  (21102, 'PROVEEDORES EN DOLARES', 21100000, 'S', 2);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (102, 'E-CHEQ PROPIO', 'E-CHEQ CHEQUE PROPIO', 102, 'PROVEEDOR', 'AMBOS', 1, 11102);
+INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (701, 1), (701, 2), (102, 1), (102, 2);
+INSERT INTO entidad (id, apellido, nombre, nro_documento) VALUES (310, 'FERRETERIA INDUSTRIAL S.A.', '', 30712222333);
+INSERT INTO proveedor (id, entidad_id, razon_social, condimpgan) VALUES (310, 310, 'FERRETERIA INDUSTRIAL S.A.', 'SI');
+INSERT INTO proceso (id, comprobante, observacion, fecha_operacion, fechahora, sucursal_id, usuario_id) VALUES
+  (310, 'G A 0003-00004410', 'HERRAMIENTAS', '2026-01-12', '2026-01-12', 1, 1);
+INSERT INTO gasto (id, proveedor_id, proceso_id, tipo, comprobante, descripcion, fecha, vencimiento, conciliado) VALUES
+  (310, 310, 310, 'A', '0003-00004410', 'HERRAMIENTAS', '2026-01-12', '2026-02-12', 1);
+INSERT INTO gasto_linea (gasto_id, gasto_tipo_id, sucursal_id, moneda_id, descripcion, cantidad, importe, vto) VALUES
+  (310, 0, 1, 1, 'JUEGO DE LLAVES', 2, 5000, '2026-02-12');
+INSERT INTO libro_diario (cuenta_id, entidad_id, debe, haber, proceso_id, vencimiento, conciliado, sucursal_id, moneda_id, comprobante) VALUES
+  (52201, 310, 10000, 0, 310, '2026-01-12', 1, 1, 1, '0003-00004410'),
+  (11301, 310, 2100, 0, 310, '2026-01-12', 1, 1, 1, '0003-00004410'),
+  (21101, 310, 0, 12100, 310, '2026-02-12', 1, 1, 1, '0003-00004410');

@@ -1486,3 +1486,9 @@ CREATE TABLE caracteristica (
   activo TINYINT(1) NOT NULL DEFAULT 1,
   adicionales TEXT
 );
+
+CREATE TABLE formulario (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre_form VARCHAR(100) NOT NULL DEFAULT '',
+  adicionales TEXT
+);

@@ -491,6 +491,16 @@ Public Class ClsEnumerados
         End Set
     End Property
 
+    Private _Formularios As List(Of formulario)
+    Public Property Formularios As List(Of formulario)
+        Get
+            Return Cargar(_Formularios)
+        End Get
+        Set(value As List(Of formulario))
+            _Formularios = value
+        End Set
+    End Property
+
     Private _lst_DepositoSucursal As List(Of deposito)
     ''' <summary>The deposits of the session's branch.</summary>
     Public Property lst_DepositoSucursal As List(Of deposito)
@@ -526,6 +536,7 @@ Public Class ClsEnumerados
             Return If(v Is DBNull.Value, Nothing, v)
         End Using
     End Function
+
     Private _lstRetencion As List(Of retencion)
     Public Property lstRetencion As List(Of retencion)
         Get

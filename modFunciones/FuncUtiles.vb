@@ -52,7 +52,7 @@ Public Module FuncUtiles
     End Function
 
     ''' <summary>The value as text filled with relleno up to largo characters, on the left or on the right.</summary>
-    Public Function CerosAIzq(valor As Object, largo As Integer, relleno As Object, Optional izquierda As Boolean = True) As String
+    Public Function CerosAIzq(valor As Object, Optional largo As Integer = 8, Optional relleno As Object = "0", Optional izquierda As Boolean = True) As String
         Dim texto = If(valor Is Nothing, "", valor.ToString())
         Dim car = If(relleno Is Nothing OrElse relleno.ToString() = "", " "c, relleno.ToString()(0))
         Return If(izquierda, texto.PadLeft(largo, car), texto.PadRight(largo, car))
@@ -113,4 +113,15 @@ Public Module FuncUtiles
             File.WriteAllText(dlg.FileName, sb.ToString(), New System.Text.UTF8Encoding(True))
         End Using
     End Sub
+
+    ''' <summary>A small window with a progress bar and a label; the caller shows it and moves the bar.</summary>
+    Public Function FormularioProgreso(pb As ProgressBar, la As Label) As Form
+        Dim frm As New Form With {.Text = "Procesando...", .FormBorderStyle = FormBorderStyle.FixedDialog, .ControlBox = False,
+                                  .StartPosition = FormStartPosition.CenterScreen, .ClientSize = New Size(360, 70), .ShowInTaskbar = False}
+        la.SetBounds(10, 8, 340, 20)
+        pb.SetBounds(10, 34, 340, 22)
+        frm.Controls.Add(la)
+        frm.Controls.Add(pb)
+        Return frm
+    End Function
 End Module

@@ -49,7 +49,9 @@ Public Class FrmTransferenciaTests
     End Function
 
     Friend Shared Function Saldo(cuenta_id As Integer, sucursal_id As Integer) As Decimal
-        Return CDec(Valor("SELECT COALESCE(SUM(debe - haber), 0) FROM libro_diario WHERE cuenta_id = @p0 AND sucursal_id = @p1", cuenta_id, sucursal_id))
+        ' In the account's own currency, as the form shows it (a currency operation also books its other side).
+        Return CDec(Valor("SELECT COALESCE(SUM(debe - haber), 0) FROM libro_diario WHERE cuenta_id = @p0 AND sucursal_id = @p1" &
+                          " AND moneda_id = (SELECT IF(moneda_id = 0, 1, moneda_id) FROM cuenta WHERE id = @p0)", cuenta_id, sucursal_id))
     End Function
 
     Friend Shared Sub Balancea(proceso_id As Integer)
