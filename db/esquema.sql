@@ -1470,3 +1470,49 @@ CREATE TABLE telefono (
   adicionales TEXT,
   KEY (entidad_id)
 );
+
+-- issue 11 (collections): loan types, business units, voucher marks, mail templates.
+CREATE TABLE ayuda_economica_tipo (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  cuenta_capital_id INT NOT NULL DEFAULT 0,
+  cuenta_interes_id INT NOT NULL DEFAULT 0,
+  cuenta_iva_id INT NOT NULL DEFAULT 0,
+  cuenta_punitorio_id INT NOT NULL DEFAULT 0,
+  cuenta_iva_punitorio_id INT NOT NULL DEFAULT 0,
+  cuenta_gasto_cuota_fijo_id INT NOT NULL DEFAULT 0,
+  cuenta_gasto_cuota_porc_id INT NOT NULL DEFAULT 0,
+  cuenta_iva_gastos_cuota_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE unidad_negocio (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  cuenta_id INT NOT NULL DEFAULT 0,
+  adicionales TEXT
+);
+
+CREATE TABLE caracteristica (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  tipo VARCHAR(100) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE salutacion_categoria (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  adicionales TEXT
+);
+
+CREATE TABLE salutacion_plantilla (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  salutacion_categoria_id INT NOT NULL DEFAULT 0,
+  asunto VARCHAR(250) NOT NULL DEFAULT '',
+  cuerpo TEXT,
+  baja DATETIME NOT NULL DEFAULT '1900-01-01',
+  adicionales TEXT,
+  KEY (salutacion_categoria_id)
+);

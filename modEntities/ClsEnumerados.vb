@@ -490,4 +490,50 @@ Public Class ClsEnumerados
             _lstFormularioConfiguracion = value
         End Set
     End Property
+
+    ''' <summary>Why a screen asks its host to reload.</summary>
+    Public Enum MotivoRefresh
+        COBRANZAS
+    End Enum
+
+    Private _lstAyudaEconomicaTipo As List(Of ayuda_economica_tipo)
+    Public Property lstAyudaEconomicaTipo As List(Of ayuda_economica_tipo)
+        Get
+            Return Cargar(_lstAyudaEconomicaTipo)
+        End Get
+        Set(value As List(Of ayuda_economica_tipo))
+            _lstAyudaEconomicaTipo = value
+        End Set
+    End Property
+
+    Private _lstUnidadNegocio As List(Of unidad_negocio)
+    Public Property lstUnidadNegocio As List(Of unidad_negocio)
+        Get
+            Return Cargar(_lstUnidadNegocio)
+        End Get
+        Set(value As List(Of unidad_negocio))
+            _lstUnidadNegocio = value
+        End Set
+    End Property
+
+    Private _lstCaracteristica As List(Of caracteristica)
+    Public Property lstCaracteristica As List(Of caracteristica)
+        Get
+            Return Cargar(_lstCaracteristica)
+        End Get
+        Set(value As List(Of caracteristica))
+            _lstCaracteristica = value
+        End Set
+    End Property
+
+    Private _lstSalutacionPlantillaActiva As List(Of salutacion_plantilla)
+    Public Property lstSalutacionPlantillaActiva As List(Of salutacion_plantilla)
+        Get
+            If _lstSalutacionPlantillaActiva Is Nothing Then _lstSalutacionPlantillaActiva = salutacion_plantilla.FillListActivas(getConn)
+            Return _lstSalutacionPlantillaActiva
+        End Get
+        Set(value As List(Of salutacion_plantilla))
+            _lstSalutacionPlantillaActiva = value
+        End Set
+    End Property
 End Class

@@ -55,4 +55,12 @@ Public Class ClsMain
         If fecha <= #1/1/1900# Then fecha = FechaHoy
         Return New Date(fecha.Year, fecha.Month, 1)
     End Function
+
+    Public Function FirstDay(fecha As Date) As Date
+        Return New Date(fecha.Year, fecha.Month, 1)
+    End Function
+
+    Public Function LastDay(fecha As Date) As Date
+        Return FirstDay(fecha).AddMonths(1).AddDays(-1)
+    End Function
 End Class

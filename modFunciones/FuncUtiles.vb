@@ -105,4 +105,56 @@ Public Module FuncUtiles
             File.WriteAllText(dlg.FileName, sb.ToString(), New System.Text.UTF8Encoding(True))
         End Using
     End Sub
+
+    ''' <summary>An invoice due date as the setting asks (a .NET date format; empty gives dd/MM/yyyy).</summary>
+    Public Function FormatoStringFechaVtoFactura(fecha As Date, formato As String) As String
+        Return "Vto. " & fecha.ToString(If(String.IsNullOrWhiteSpace(formato), "dd/MM/yyyy", formato))
+    End Function
+
+    ''' <summary>The first instant of the day.</summary>
+    Public Function FechaHoraDesdeInicio(fecha As Date) As Date
+        Return fecha.Date
+    End Function
+
+    ''' <summary>The last second of the day.</summary>
+    Public Function FechaHoraHastaFin(fecha As Date) As Date
+        Return fecha.Date.AddDays(1).AddSeconds(-1)
+    End Function
+
+    ''' <summary>A small window with a progress bar and a label, not shown yet.</summary>
+    Public Function FormularioProgreso(barra As ProgressBar, etiqueta As Label) As Form
+        Dim frm As New Form With {.Text = "Procesando...", .FormBorderStyle = FormBorderStyle.FixedToolWindow, .ControlBox = False,
+                                  .StartPosition = FormStartPosition.CenterScreen, .Size = New Size(360, 90), .ShowInTaskbar = False}
+        barra.Dock = DockStyle.Top
+        etiqueta.Dock = DockStyle.Fill
+        etiqueta.TextAlign = ContentAlignment.MiddleCenter
+        frm.Controls.Add(etiqueta)
+        frm.Controls.Add(barra)
+        Return frm
+    End Function
+
+    ''' <summary>Shows a "please wait" window while a long task runs; close it with CerrarBarraDeProgreso.</summary>
+    Public Function CargarBarraDeProgreso() As Form
+        Dim frm = FormularioProgreso(New ProgressBar With {.Style = ProgressBarStyle.Marquee}, New Label With {.Text = "Aguarde por favor..."})
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    Public Sub CerrarBarraDeProgreso(frm As Form)
+        If frm IsNot Nothing AndAlso Not frm.IsDisposed Then frm.Close()
+    End Sub
+
+    ''' <summary>Writes the PDF to the folder (created if missing) and, with abrir, opens it.</summary>
+    Public Sub DescargarPDF(bytes As Byte(), carpeta As String, abrir As Boolean, nombre As String)
+        Directory.CreateDirectory(carpeta)
+        Dim ruta = Path.Combine(carpeta, nombre)
+        File.WriteAllBytes(ruta, bytes)
+        If abrir Then Process.Start(ruta)
+    End Sub
+
+    ''' <summary>A receipt number as "NNNN-NNNNNNNN": 4 digits, a dash and 8 digits.</summary>
+    Public Function ReciboNroValido(nro As String) As Boolean
+        Return nro IsNot Nothing AndAlso Text.RegularExpressions.Regex.IsMatch(nro.Trim, "^\d{4}-\d{8}$")
+    End Function
 End Module

@@ -4,6 +4,10 @@ Imports modFunciones
 Partial Public Class ClsCobranzas
     Inherits ClsMain
 
+    Public Sub CargarCuotas(AgruparPorCuenta As Boolean, lstSucursales As List(Of sucursal), conciliados As Boolean?, MostrarPorCuenta As Boolean)
+        CargarCuotasHojaRuta(Nothing, AgruparPorCuenta, lstSucursales, conciliados)
+    End Sub
+
     Public Sub CargarCuotasHojaRuta(lstComprobantes As List(Of String),
                     Optional AgruparPorCuenta As Boolean = False,
                     Optional lstSucursales As List(Of sucursal) = Nothing,

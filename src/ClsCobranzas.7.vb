@@ -33,7 +33,7 @@ Partial Public Class ClsCobranzas
                 _pago.ChequeMovimiento.Cheque.Delete(getConn, gettrn)
             End If
 
-            For Each pv In _pago.PagoVale.lstPagoValeLinea
+            For Each pv As pago_vale_linea In _pago.PagoVale.lstPagoValeLinea
                 pv.Delete(getConn, gettrn)
             Next
 

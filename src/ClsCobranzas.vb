@@ -21,13 +21,13 @@ Partial Public Class ClsCobranzas
     Private _descripcionLog As String
     Private _factura As factura
 
-    Private _iFiscal As ClsFiscal
-    Public Property iFiscal() As ClsFiscal
+    Private _iFiscal As modFiscal.ClsFiscal
+    Public Property iFiscal() As modFiscal.ClsFiscal
         Get
-            If _iFiscal Is Nothing Then _iFiscal = New ClsFiscal
+            If _iFiscal Is Nothing Then _iFiscal = New modFiscal.ClsFiscal
             Return _iFiscal
         End Get
-        Set(value As ClsFiscal)
+        Set(value As modFiscal.ClsFiscal)
             _iFiscal = value
         End Set
     End Property
