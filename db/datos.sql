@@ -82,3 +82,30 @@ INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11120, 'BANCOS CU
 INSERT INTO gasto_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALUES
   ('COMISIONES POR SERVICIOS', 'GASTOS BANCARIOS', 52102, 0),
   ('GASTOS DE CHEQUERA', 'GASTOS BANCARIOS', 52101, 101);
+
+-- issue 11 (collections): the branch's collection points of sale (official and test receipts),
+-- the rights over receipts, a mail template for receipts, and a client with an invoice in two
+-- instalments to collect (FrmAdmCobranzas 1101 from the start).
+INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (21201, 'ANTICIPOS DE CLIENTES'), (41201, 'VENTAS');
+INSERT INTO pto_vta (id, sucursal_id, nro, descripcion, orden, conciliado, pto_vta_grupo_id) VALUES
+  (1101, 1, 1, 'COBRANZAS', 1, 1, 2), (1102, 1, 2, 'COBRANZAS PRUEBA', 2, 0, 2), (1103, 2, 1, 'COBRANZAS NORTE', 1, 1, 2);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (31, 'CREDITO A FAVOR', 'ANTICIPO', 8, 'CLIENTE', 'AMBOS', 1, 21201);
+INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (31, 1), (31, 2);
+INSERT INTO movimiento_estado (nombre, efecto) VALUES ('CHEQUE COMPROBANTE ANULADO', 'NEUTRO');
+INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
+  (1, 'ANULAR_RECIBO'), (1, 'MODIFICAR NRO RECIBO'), (1, 'MODIFICAR FECHA RECIBO'), (1, 'ELIMINAR RECIBO'),
+  (1, 'CONCILIAR RECIBO PRUEBA'), (1, 'MODIFICAR FECHA RECIBO RENDICION'), (1, 'AGREGAR RECIBOS MASIVOS RENDICION');
+INSERT INTO caracteristica (nombre, tipo) VALUES ('COMPROBANTE ENVIADO', 'RECIBO.COMPROBANTE_ENVIADO');
+INSERT INTO salutacion_categoria (id, nombre, adicionales) VALUES (1, 'RECIBOS', '{"TIPO":"RECIBO"}');
+INSERT INTO salutacion_plantilla (nombre, salutacion_categoria_id, asunto, cuerpo) VALUES
+  ('RECIBO DE COBRANZA', 1, 'Su recibo de pago', 'Estimado/a {CLIENTE}: le enviamos adjunto el recibo de su pago. Muchas gracias.');
+INSERT INTO entidad (id, apellido, nombre, nro_documento, adicionales) VALUES (1101, 'PEREZ', 'JUAN', 20333444, '{"EMAIL":"juan.perez@example.com"}');
+INSERT INTO cliente (id, cupo) VALUES (1101, 100000);
+INSERT INTO proceso (id, comprobante, fechahora, fecha_operacion) VALUES (1101, 'FC A 0001-00000101', '2026-01-02', '2026-01-02');
+INSERT INTO factura (id, nro_factura, tipo, tipo_factura, fecha, vencimiento, sucursal_id, entidad_id, usuario_id, conciliado, proceso_id) VALUES
+  (1101, '0001-00000101', 'A', 'VENTA', '2026-01-02', '2026-02-02', 1, 1101, 1, 1, 1101);
+INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, cuota, cuotas, fechahora) VALUES
+  (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2026-02-02', 'FC A 0001-00000101', 1, 2, '2026-01-02'),
+  (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2027-03-02', 'FC A 0001-00000101', 2, 2, '2026-01-02'),
+  (41201, 0, 12000, 1101, 1, 1101, 1, 1, '2026-01-02', 'FC A 0001-00000101', 0, 0, '2026-01-02');
