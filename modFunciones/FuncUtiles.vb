@@ -137,7 +137,7 @@ Public Module FuncUtiles
     Public Function CargarBarraDeProgreso() As Form
         Dim frm = FormularioProgreso(New ProgressBar With {.Style = ProgressBarStyle.Marquee}, New Label With {.Text = "Aguarde por favor..."})
         frm.Show()
-        Application.DoEvents()
+        frm.Refresh()
         Return frm
     End Function
 

@@ -165,6 +165,7 @@ Partial Public Class FrmCobranzas
         bgsLineas.DataSource = Cls.Recibo.lst_ReciboLinea
         bgsPagos.DataSource = Nothing
         bgsPagos.DataSource = Cls.Recibo.lst_Pago
+        ActualizarTotales()
     End Sub
 
     ''' <summary>Lines minus payments, rounded to cents.</summary>
@@ -361,6 +362,10 @@ Partial Public Class FrmCobranzas
             Dim p = TryCast(row.DataBoundItem, pago)
             If p IsNot Nothing AndAlso p.vuelto Then row.DefaultCellStyle.ForeColor = Color.Firebrick
         Next
+        ActualizarTotales()
+    End Sub
+
+    Private Sub ActualizarTotales()
         gbxLineas.Text = String.Format("Cuotas: {0:c}", Cls.Recibo.lst_ReciboLinea.Sum(Function(l) l.importe))
         gbxPagos.Text = String.Format("Forma de Pago: {0:c}", Cls.Recibo.lst_Pago.Sum(Function(p) p.ImportePesos))
         lblDiferencia.Text = String.Format("Diferencia: {0:c}", Diferencia)
