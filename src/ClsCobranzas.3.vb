@@ -96,6 +96,7 @@ Partial Public Class ClsCobranzas
                         End If
                     End If
                     rl.libro_diario_tmp = ld
+                    rl.tipo_comprobante_id = ld.id
                     Recibo.lst_ReciboLinea.Add(rl)
                     ' Every entry turned into a line is also recorded in lst_LibroDiarioBlack.
                     lst_LibroDiarioBlack.Add(ld)

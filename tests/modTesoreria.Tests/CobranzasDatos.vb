@@ -41,7 +41,7 @@ Public Module CobranzasDatos
     ''' <summary>The client's first instalment collected in cash in a receipt saved as FrmCobranzas saves it.</summary>
     Public Function ReciboNuevo(cli As cliente, Optional sucursal_id As Integer = 1, Optional conciliado As Boolean = True) As recibo
         Dim cls As New ClsCobranzas(ClsVariablesSesion.Instancia) With {.Cliente = cli}
-        cls.CargarCuotas(False, Nothing, conciliado, False)
+        cls.CargarCuotas(False, Nothing, Nothing, False)
         Dim pv = pto_vta.FillListBySucursal(sucursal_id, ClsMain.Conexion()).First(Function(p) p.pto_vta_grupo_id = pto_vta_grupo.Cobranza AndAlso p.conciliado = conciliado)
         cls.Recibo = New recibo With {.cliente_id = cli.id, .Cliente = cli, .sucursal_id = sucursal_id, .usuario_id = 1, .pto_vta_id = pv.id, .tipo = "X",
                                       .tipo_recibo = "COBRANZA", .conciliado = conciliado, .fechahora = ClsMain.FechaHora,
