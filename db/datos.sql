@@ -76,6 +76,19 @@ INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'VENCIMIENTO CTA CTE SUPERIOR AL TOPE'),
   (1, 'MODIFICAR COBRADOR RECIBO');
 
+-- issue 5 (bank operations): cash in pesos and dollars, third-party cheques, the opening account.
+UPDATE cuenta SET moneda_id = 1 WHERE id = 11101;
+INSERT INTO cuenta (id, descripcion, moneda_id) VALUES
+  (11103, 'CAJA DOLARES', 2),
+  (11104, 'VALORES A DEPOSITAR', 1),
+  (31101, 'INICIO SISTEMA', 1);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (2, 'DOLARES', 'EFECTIVO', 2, 'CLIENTE,PROVEEDOR', 'AMBOS', 2, 11103),
+  (3, 'CHEQUE DE TERCERO', 'CHEQUE TERCERO', 3, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11104);
+INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (2, 1), (2, 2), (3, 1), (3, 2);
+INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES (1, 'VER SALDOS BANCOS');
+-- Currency purchases of cross-currency operations (ClsProcesosContables.PersistirComprarMoneda).
+INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11105, 'MONEDA EXTRANJERA', 1), (51400002, 'DIFERENCIA DE CAMBIO', 1);
 -- issue 4 (banks): bank expense types, and the bank accounts' accounting accounts in pesos and dollars.
 UPDATE cuenta SET moneda_id = 1 WHERE id = 11102;
 INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11120, 'BANCOS CUENTA EN DOLARES', 2);
@@ -83,10 +96,51 @@ INSERT INTO gasto_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALU
   ('COMISIONES POR SERVICIOS', 'GASTOS BANCARIOS', 52102, 0),
   ('GASTOS DE CHEQUERA', 'GASTOS BANCARIOS', 52101, 101);
 
+-- issue 7 (cash registers): a register with its points of sale (one fiscal, with its printer), a
+-- cashier, the accounts and rows the closing differences are booked with, and its configuration.
+UPDATE moneda SET adicionales = '{"denominaciones":[10000,2000,1000,500,200,100,50,20,10]}' WHERE id = 1;
+UPDATE moneda SET adicionales = '{"denominaciones":[100,50,20,10,5,2,1]}' WHERE id = 2;
+INSERT INTO pto_vta (id, sucursal_id, nro, descripcion, orden, fiscal, conciliado) VALUES
+  (701, 1, 1, 'MOSTRADOR', 1, 0, 0),
+  (702, 1, 2, 'MOSTRADOR FISCAL', 2, 1, 1),
+  (703, 2, 1, 'MOSTRADOR NORTE', 1, 0, 0);
+INSERT INTO fiscal (id, nombre, numero, pto_vta_id, marca, modelo, baudios, puerto) VALUES (701, 'FISCAL MOSTRADOR', '1001', 702, 'EPSON', 1, 9600, 1);
+INSERT INTO entidad (id, apellido, nombre) VALUES (702, 'CAJERO', 'JUAN'), (711, 'FALTANTES DE CAJA', ''), (712, 'CONSUMIDOR FINAL', '');
+INSERT INTO usuario (id, usuario, apellido, nombre) VALUES (702, 'cajero', 'CAJERO', 'JUAN');
+INSERT INTO usuario_sucursal (usuario_id, sucursal_id) VALUES (702, 1);
+INSERT INTO caja (id, nro, nombre, sucursal_id) VALUES (701, 1, 'CAJA PRINCIPAL', 1), (703, 1, 'CAJA NORTE', 2);
+INSERT INTO usuario_caja (usuario_id, caja_id) VALUES (1, 701), (702, 701), (1, 703);
+INSERT INTO caja_pto_vta (caja_id, pto_vta_id) VALUES (701, 701), (701, 702), (703, 703);
+INSERT INTO cuenta (id, descripcion, madre_id, imputable, moneda_id) VALUES
+  (21100000, 'PROVEEDORES', 0, 'N', 1),
+  (21101, 'PROVEEDORES EN PESOS', 21100000, 'S', 1),
+  (21102, 'PROVEEDORES EN DOLARES', 21100000, 'S', 2),
+  (11201, 'DEUDORES POR VENTAS', 0, 'S', 1),
+  (11401, 'ANTICIPOS A PROVEEDORES', 0, 'S', 1),
+  (11402, 'ANTICIPOS A PROVEEDORES EN DOLARES', 0, 'S', 2),
+  (11501, 'VALORES EN TRANSITO', 0, 'S', 1),
+  (41201, 'SOBRANTES DE CAJA', 0, 'S', 1),
+  (52203, 'FALTANTES DE CAJA', 0, 'S', 1);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (701, 'ANTICIPO PROVEEDOR', 'ANTICIPO', 20, 'PROVEEDOR', 'AMBOS', 1, 11401),
+  (702, 'ANTICIPO PROVEEDOR DOLARES', 'ANTICIPO', 21, 'PROVEEDOR', 'AMBOS', 2, 11402);
+INSERT INTO proveedor (id, entidad_id, razon_social) VALUES (711, 711, 'FALTANTES DE CAJA'), (702, 702, 'CAJERO JUAN'), (701, 1, 'ADMINISTRADOR');
+INSERT INTO cliente (id) VALUES (712);
+INSERT INTO servicio (id, tipo, descripcion, aplicable, cuenta_id) VALUES (701, 'SERVICIO', 'DIFERENCIA DE CAJA', 'CLIENTE', 41201);
+INSERT INTO gasto_tipo (id, descripcion, pertenece, cuenta_id, centro_costo_id) VALUES (701, 'FALTANTE DE CAJA', 'GASTOS GENERALES', 52203, 101);
+INSERT INTO parametro (nombre, valor, descripcion) VALUES
+  ('USA CONTROL DE CAJA', '1', '1=Las operaciones de efectivo requieren una caja abierta. 0=No se controla la caja.'),
+  ('CUENTA PARA TRANSFERENCIAS', '11501', 'Cuenta de los valores transferidos entre cajas y sucursales.');
+INSERT INTO formulario_configuracion (nombre_form, json) VALUES ('FrmCierreCaja',
+  '{"ver_totales_caja":true,"lstFondoCajaSucursal":[{"sucursal_id":1,"cuenta_id":11101,"valor_fondo":5000}],"DiferenciaFaltante":{"valor_tolerancia":1000,"MenorATolerancia":{"proveedor_id":711,"centro_costos_id":101,"gasto_id":701}},"DiferenciaSobrante":{"cliente_id":712,"servicio_id":701}}');
+INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
+  (1, 'CERRAR TURNO OTRO USUARIO'), (1, 'VER TOTALES CAJA'), (1, 'MODIFICAR CIERRE DE CAJA'), (1, 'OPERACION DE OTRA CAJA'),
+  (1, 'CERRAR LOTE FISCAL SOLO SISTEMA'), (1, 'CERRAR LOTE FISCAL SOLO IMPRESORA'), (1, 'ELIMINAR TRANSFERENCIA');
+
 -- issue 11 (collections): the branch's collection points of sale (official and test receipts),
 -- the rights over receipts, a mail template for receipts, and a client with an invoice in two
 -- instalments to collect (FrmAdmCobranzas 1101 from the start).
-INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (21201, 'ANTICIPOS DE CLIENTES'), (41201, 'VENTAS');
+INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (21201, 'ANTICIPOS DE CLIENTES'), (41301, 'VENTAS DE SERVICIOS');
 INSERT INTO pto_vta (id, sucursal_id, nro, descripcion, orden, conciliado, pto_vta_grupo_id) VALUES
   (1101, 1, 1, 'COBRANZAS', 1, 1, 2), (1102, 1, 2, 'COBRANZAS PRUEBA', 2, 0, 2), (1103, 2, 1, 'COBRANZAS NORTE', 1, 1, 2);
 INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
@@ -108,4 +162,4 @@ INSERT INTO factura (id, nro_factura, tipo, tipo_factura, fecha, vencimiento, su
 INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, cuota, cuotas, fechahora) VALUES
   (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2026-02-02', 'FC A 0001-00000101', 1, 2, '2026-01-02'),
   (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2027-03-02', 'FC A 0001-00000101', 2, 2, '2026-01-02'),
-  (41201, 0, 12000, 1101, 1, 1101, 1, 1, '2026-01-02', 'FC A 0001-00000101', 0, 0, '2026-01-02');
+  (41301, 0, 12000, 1101, 1, 1101, 1, 1, '2026-01-02', 'FC A 0001-00000101', 0, 0, '2026-01-02');

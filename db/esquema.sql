@@ -1516,3 +1516,10 @@ CREATE TABLE salutacion_plantilla (
   adicionales TEXT,
   KEY (salutacion_categoria_id)
 );
+CREATE TABLE deposito (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  sucursal_id INT NOT NULL DEFAULT 0,
+  sector_tipo VARCHAR(50) NOT NULL DEFAULT '',
+  adicionales TEXT
+);

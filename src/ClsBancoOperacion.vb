@@ -317,6 +317,7 @@ Public Class ClsBancoOperacion
             For Each mon In lstMonedas.GroupBy(Function(m) m.v_Base_o_Moneda.id, Function(id, b) New With {id, .Group = b}).Select(Function(b) b.Group.First.v_Base_o_Moneda).ToList
                 ContableOperacionBancaria(mon)
             Next
+            RegistrarCompraMoneda()
         End With
     End Sub
 
@@ -624,6 +625,13 @@ Public Class ClsBancoOperacion
                 End If
 
                 boc.Delete(getConn, gettrn)
+            Next
+
+            For Each boc As banco_operacion_comprobante In .lst_BancoOperacionComprobante
+                boc.Delete(getConn, gettrn)
+            Next
+            For Each mc As movimiento_comprobante In .Proceso.lstMovimientoComprobante
+                mc.Delete(getConn, gettrn)
             Next
 
             ' The operation row goes before the journal lines and the process, and those in turn

@@ -58,6 +58,7 @@ Public Class DlgCheque
         dgvCheques.MultiSelect = multiSeleccion
         lblTotal.Visible = Not ocultarTotales
         Buscar()
+        ' Bound once the source has its rows, so that the columns find their properties.
         dgvCheques.DataSource = bgsCheques
     End Sub
 

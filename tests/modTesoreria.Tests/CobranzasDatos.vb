@@ -25,7 +25,7 @@ Public Module CobranzasDatos
               "VALUES (@p0, 'A', 'VENTA', '2026-01-02', '2026-02-02', 1, @p1, 1, @p2, @p3)", "0001-" & id.ToString("00000000"), id, conciliado, proc)
         Valor("INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, cuota, cuotas, fechahora) VALUES " &
               "(11201, @p0, 0, @p1, 1, @p2, 1, @p3, '2026-02-02', @p4, 1, 2, '2026-01-02'), (11201, @p0, 0, @p1, 1, @p2, 1, @p3, '2027-06-02', @p4, 2, 2, '2026-01-02'), " &
-              "(41201, 0, @p0 * 2, @p1, 1, @p2, 1, @p3, '2026-01-02', @p4, 0, 0, '2026-01-02')", importe, proc, id, conciliado, comp)
+              "(41301, 0, @p0 * 2, @p1, 1, @p2, 1, @p3, '2026-01-02', @p4, 0, 0, '2026-01-02')", importe, proc, id, conciliado, comp)
         If credito > 0 Then
             Valor("INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, fechahora) " &
                   "VALUES (21201, 0, @p0, 0, 1, @p1, 1, 1, '2026-01-05', 'ANTICIPO', '2026-01-05')", credito, id)
@@ -57,7 +57,7 @@ Public Module CobranzasDatos
     End Function
 
     ''' <summary>True when the entries of the process balance (debe = haber) and exist.</summary>
-    Public Function Balanceado(proceso_id As Integer) As Boolean
+    Public Function AsientoCobranzaBalanceado(proceso_id As Integer) As Boolean
         Dim debe = CDec(Valor("SELECT COALESCE(SUM(debe), 0) FROM libro_diario WHERE proceso_id = @p0", proceso_id))
         Dim haber = CDec(Valor("SELECT COALESCE(SUM(haber), 0) FROM libro_diario WHERE proceso_id = @p0", proceso_id))
         Return debe <> 0 AndAlso debe = haber

@@ -23,19 +23,30 @@ Public Class FrmAdmCobranzasTests
     Public Sub AnularUnReciboRevierteSuAsiento()
         Dim cli = ClienteConFactura(5000)
         Dim r = ReciboNuevo(cli)
-        Assert.True(Balanceado(r.proceso_id))
+        Assert.True(AsientoCobranzaBalanceado(r.proceso_id))
         Assert.Equal(0D, DeudaCuota(cli, 1))
         Dim frm = Abrir(cli)
         Assert.Equal(1, frm.dgvRecibos.Rows.Count)
+        ' Without an open register (control de caja) nothing is voided.
+        CerrarTurnosAbiertos()
+        Using d As New Dialogos(DialogResult.OK, DialogResult.Cancel, DialogResult.OK)
+            frm.btnAnularRecibo.PerformClick()
+            Assert.Contains("No hay una caja abierta", d.Mensajes.Last())
+        End Using
+        Assert.Equal(0, CInt(Valor("SELECT anulado FROM recibo WHERE id = @p0", r.id)))
+        Dim op = AbrirTurno()
+        frm.dgvRecibos.CurrentCell = frm.dgvRecibos.Rows(0).Cells(0)
         Using d As New Dialogos(DialogResult.OK, DialogResult.OK)
             frm.btnAnularRecibo.PerformClick()
             Assert.Contains("Recibo anulado con exito", d.Mensajes.Last())
         End Using
         Dim anulado = CInt(Valor("SELECT anulado FROM recibo WHERE id = @p0", r.id))
         Assert.NotEqual(0, anulado)
-        Assert.True(Balanceado(anulado))
+        Assert.True(AsientoCobranzaBalanceado(anulado))
         Assert.Equal(0D, CDec(Valor("SELECT SUM(debe - haber) FROM libro_diario WHERE proceso_id IN (@p0, @p1) AND cuenta_id = 11101", r.proceso_id, anulado)))
         Assert.Equal(5000D, DeudaCuota(cli, 1))
+        Assert.Equal(op.id, CInt(Valor("SELECT caja_operacion_id FROM proceso WHERE id = @p0", anulado)))
+        CerrarTurnosAbiertos()
         frm.Close()
     End Sub
 
@@ -106,7 +117,7 @@ Public Class FrmAdmCobranzasTests
         Assert.Equal(1101, rec.pto_vta_id)
         Assert.StartsWith("0001-", rec.nro_recibo)
         Assert.NotNull(Valor("SELECT id FROM log WHERE accion = 'CONCILIAR RECIBO PRUEBA' AND observacion LIKE @p0", "%" & rec.nro_recibo))
-        Assert.True(Balanceado(r.proceso_id))
+        Assert.True(AsientoCobranzaBalanceado(r.proceso_id))
         ' The re-posted entry still settles the instalment: same voucher, instalment and branch.
         Assert.Equal("FC A 0001-" & cli.id.ToString("00000000"),
                      Valor("SELECT comprobante FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11201 AND cuota = 1 AND sucursal_id = 1", r.proceso_id))

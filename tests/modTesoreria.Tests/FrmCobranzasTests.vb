@@ -5,6 +5,8 @@ Public Class FrmCobranzasTests
     Inherits Base
 
     Private Function Abrir(cli As cliente, Optional conciliado As Boolean = True) As FrmCobranzas
+        ' Without an open register the branch's collection points of sale are offered.
+        CerrarTurnosAbiertos()
         Return Dialogos.Abrir(New FrmCobranzas(cli, conciliado, Sesion, Nothing, False, True, False))
     End Function
 
@@ -39,7 +41,7 @@ Public Class FrmCobranzasTests
         Dim proc = CInt(Valor("SELECT proceso_id FROM recibo WHERE id = @p0", id))
         Assert.Equal(6000D, CDec(Valor("SELECT SUM(importe) FROM recibo_linea WHERE recibo_id = @p0", id)))
         Assert.Equal(6000D, CDec(Valor("SELECT SUM(importe) FROM pago WHERE recibo_id = @p0 AND forma_pago_id = 31", id)))
-        Assert.True(Balanceado(proc))
+        Assert.True(AsientoCobranzaBalanceado(proc))
         Assert.Equal(0D, DeudaCuota(cli, 1))
         Assert.Equal(6000D, DeudaCuota(cli, 2))
         ' 2000 of the advance is left
