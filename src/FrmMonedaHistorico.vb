@@ -139,7 +139,7 @@ Public Class FrmMonedaHistorico
                             If ctl.text <> .Moneda.cotizacion Then
 
                                 monedasCambiadao.Add(ClsCotiz.Moneda)
-                                monedasCambiadao.AddRange(cls.Moneda.lstMonedaDepende)
+                                monedasCambiadao.AddRange(ClsCotiz.Moneda.lstMonedaDepende)
                             End If
                             ' Every editable currency is persisted, even unchanged ones. Only
                             ' changed ones go into the list for the store update.

@@ -249,7 +249,7 @@ Public Class FrmRendicionCobranzasContratos
                     Next
                     cargarBarra.Close()
                     If lstRecibosCodigos.Any Then
-                        Dim descrip = String.Format("Cobrador: {0}", CType(cbxCobrador.SelectedItem, entidad).ApeyNom)
+                        Dim descrip = String.Format("Cobrador: {0}", CType(cbxCobrador.SelectedItem, usuario).ApeyNom)
                         ' The accrual type depends on the constructor flag: contracts or general
                         ' collections.
                         If ClsDev.PersistirDevengamiento(If(deContrato, "RENDICION COBRANZAS CONTRATOS", "RENDICION COBRANZAS"), lstRecibosCodigos, descrip) Then

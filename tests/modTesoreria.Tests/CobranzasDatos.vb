@@ -39,7 +39,7 @@ Public Module CobranzasDatos
     End Function
 
     ''' <summary>The client's first instalment collected in cash in a receipt saved as FrmCobranzas saves it.</summary>
-    Public Function ReciboNuevo(cli As cliente, Optional sucursal_id As Integer = 1, Optional conciliado As Boolean = True) As recibo
+    Public Function ReciboNuevo(cli As cliente, Optional sucursal_id As Integer = 1, Optional conciliado As Boolean = True, Optional contabilizar As Boolean = True) As recibo
         Dim cls As New ClsCobranzas(ClsVariablesSesion.Instancia) With {.Cliente = cli}
         cls.CargarCuotas(False, Nothing, Nothing, False)
         Dim pv = pto_vta.FillListBySucursal(sucursal_id, ClsMain.Conexion()).First(Function(p) p.pto_vta_grupo_id = pto_vta_grupo.Cobranza AndAlso p.conciliado = conciliado)
@@ -51,7 +51,7 @@ Public Module CobranzasDatos
         Dim fp = forma_pago.FillById(1, ClsMain.Conexion())
         cls.Recibo.lst_Pago.Add(New pago With {.Forma_pago = fp, .forma_pago_id = fp.id, .importe = cls.Recibo.v_total})
         cls.IniciarTrn()
-        cls.PersistirCobranza(True)
+        cls.PersistirCobranza(contabilizar)
         cls.gettrn.Commit()
         Return recibo.FillById(cls.Recibo.id, ClsMain.Conexion())
     End Function

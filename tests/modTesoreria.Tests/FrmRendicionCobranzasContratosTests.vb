@@ -1,0 +1,45 @@
+Imports modEntities
+Imports Xunit
+
+Public Class FrmRendicionCobranzasContratosTests
+    Inherits Base
+
+    <Fact>
+    Public Sub RendirUnReciboPendienteLoAsientaYLoDevenga()
+        Dim op = AbrirTurno()
+        Dim cli = ClienteConFactura(3500)
+        Dim r = ReciboNuevo(cli, contabilizar:=False)
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM libro_diario WHERE proceso_id = @p0", r.proceso_id)))
+        Dim frm = Dialogos.Abrir(New FrmRendicionCobranzasContratos())
+        Assert.Equal(2, frm.tabPrincipal.TabPages.Count)
+        frm.txtNroRecibo.Text = r.nro_recibo
+        frm.btnBuscarRecibo.PerformClick()
+        Assert.Equal(1, frm.dgvRecibos.Rows.Count)
+        Using d As New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btnConfirmar.PerformClick()
+            Assert.Contains("La rendición se realizó con éxito", d.Mensajes.Last())
+        End Using
+        Assert.True(AsientoCobranzaBalanceado(r.proceso_id))
+        Assert.Equal(0D, DeudaCuota(cli, 1))
+        Assert.Equal(op.id, CInt(Valor("SELECT caja_operacion_id FROM proceso WHERE id = @p0", r.proceso_id)))
+        Dim dev = CInt(Valor("SELECT d.id FROM devengamiento d JOIN devengamiento_proceso dp ON dp.devengamiento_id = d.id WHERE dp.proceso_id = @p0 AND d.tipo = 'RENDICION COBRANZAS CONTRATOS'", r.proceso_id))
+        Assert.NotEqual(0, dev)
+        Assert.Equal(0, frm.dgvRecibos.Rows.Count)
+
+        ' An empty list is not rendered.
+        frm.btnConfirmar.PerformClick()
+        Assert.Equal("No hay ningún registro para procesar", frm.ErrorProvider1.GetError(frm.dgvRecibos))
+        CerrarTurnosAbiertos()
+        frm.Close()
+
+        ' The run is found again among the accruals of its type.
+        Dim adm = Dialogos.Abrir(New FrmAdmDevengamientos(New List(Of String) From {"RENDICION COBRANZAS CONTRATOS"}))
+        adm.dtpDesde.Value = Date.Today.AddDays(-1)
+        adm.dtpHasta.Value = Date.Today
+        Using New Dialogos(DialogResult.Cancel)
+            adm.btnBuscar.PerformClick()
+        End Using
+        Assert.Contains(adm.dgvComprobantes.Rows.Cast(Of DataGridViewRow), Function(f) CStr(f.Cells("Comprobante").Value).Contains(r.nro_recibo))
+        adm.Close()
+    End Sub
+End Class
