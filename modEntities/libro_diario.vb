@@ -144,9 +144,11 @@ Public Class libro_diario
 
 #Region "Valores y visualización"
     ''' <summary>The line's balance, debe minus haber.</summary>
-    Public Function v_Importe() As Decimal
-        Return debe - haber
-    End Function
+    Public ReadOnly Property v_Importe As Decimal
+        Get
+            Return debe - haber
+        End Get
+    End Property
 
     ''' <summary>The creditor balance, haber minus debe.</summary>
     Public ReadOnly Property v_ImporteAcreedor As Decimal

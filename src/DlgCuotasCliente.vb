@@ -98,8 +98,6 @@ Public Class DlgCuotasCliente
 
         dgvFacturaLinea.AutoGenerateColumns = False
 
-        dgvCuotas.DataSource = bgsCuotas
-
         colProcesoCat.Visible = mostrarCategoriaProceso
 
         colVencOriginal.Visible = cfg_Configuracion.Param_DevengaInteresAutomatico
@@ -149,6 +147,7 @@ Public Class DlgCuotasCliente
         colVencida.Visible = marcarVencidas
         colCuenta.Visible = MostrarPorCuenta
         btnBuscar_Click(Nothing, Nothing)
+        dgvCuotas.DataSource = bgsCuotas
     End Sub
 
     Private Sub tsmi1ToolStripMenuItem_Click(sender As Object, e As EventArgs)
