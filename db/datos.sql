@@ -129,13 +129,22 @@ INSERT INTO cliente (id) VALUES (712);
 INSERT INTO servicio (id, tipo, descripcion, aplicable, cuenta_id) VALUES (701, 'SERVICIO', 'DIFERENCIA DE CAJA', 'CLIENTE', 41201);
 INSERT INTO gasto_tipo (id, descripcion, pertenece, cuenta_id, centro_costo_id) VALUES (701, 'FALTANTE DE CAJA', 'GASTOS GENERALES', 52203, 101);
 INSERT INTO parametro (nombre, valor, descripcion) VALUES
-  ('USA CONTROL DE CAJA', '1', '1=Las operaciones de efectivo requieren una caja abierta. 0=No se controla la caja.'),
+  ('USA CONTROL DE CAJA', '0', '1=Las operaciones de efectivo requieren una caja abierta. 0=No se controla la caja.'),
   ('CUENTA PARA TRANSFERENCIAS', '11501', 'Cuenta de los valores transferidos entre cajas y sucursales.');
 INSERT INTO formulario_configuracion (nombre_form, json) VALUES ('FrmCierreCaja',
   '{"ver_totales_caja":true,"lstFondoCajaSucursal":[{"sucursal_id":1,"cuenta_id":11101,"valor_fondo":5000}],"DiferenciaFaltante":{"valor_tolerancia":1000,"MenorATolerancia":{"proveedor_id":711,"centro_costos_id":101,"gasto_id":701}},"DiferenciaSobrante":{"cliente_id":712,"servicio_id":701}}');
 INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'CERRAR TURNO OTRO USUARIO'), (1, 'VER TOTALES CAJA'), (1, 'MODIFICAR CIERRE DE CAJA'), (1, 'OPERACION DE OTRA CAJA'),
   (1, 'CERRAR LOTE FISCAL SOLO SISTEMA'), (1, 'CERRAR LOTE FISCAL SOLO IMPRESORA'), (1, 'ELIMINAR TRANSFERENCIA');
+-- Documents a register holds: card coupons and agreement vouchers, and their accounts.
+INSERT INTO cuenta (id, descripcion, moneda_id) VALUES (11601, 'TARJETAS A COBRAR', 1), (11701, 'VALES DE CONVENIOS A COBRAR', 1);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (703, 'TARJETA', 'TARJETA', 22, 'CLIENTE', 'AMBOS', 1, 11601),
+  (704, 'VALE CONVENIO', 'VALE', 23, 'CLIENTE', 'AMBOS', 1, 11701);
+INSERT INTO tarjeta (id, nombre, tipo, activo, cuenta_id) VALUES (701, 'VISA', 'CREDITO', 1, 11601);
+INSERT INTO tarjeta_cobro (id, tarjeta_id, cuota, activo) VALUES (701, 701, 1, 1);
+INSERT INTO entidad (id, apellido) VALUES (713, 'MUTUAL DE PRUEBA');
+INSERT INTO convenio (id, entidad_id, nombre, cuenta_id) VALUES (701, 713, 'MUTUAL DE PRUEBA', 11701);
 
 -- issue 11 (collections): the branch's collection points of sale (official and test receipts),
 -- the rights over receipts, a mail template for receipts, and a client with an invoice in two

@@ -40,11 +40,11 @@ Public Class ClsCuentaDigitalTests
 
     <Fact>
     Public Sub UnPagoDigitalAsientaBrutoComisionYNeto()
-        Valor("INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11601, 'MERCADO PAGO'), (52601, 'COMISIONES COBROS DIGITALES')")
-        Valor("UPDATE cuenta SET acobrar = 52601 WHERE id = 11601")
+        Valor("INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11602, 'MERCADO PAGO'), (52601, 'COMISIONES COBROS DIGITALES')")
+        Valor("UPDATE cuenta SET acobrar = 52601 WHERE id = 11602")
         ClsEnumerados.Instancia.Cuentas = Nothing
         Dim cls As New ClsCuentaDigital
-        cls.cuentaDigital = New cuenta_digital With {.EstadoFila = "N"c, .descripcion = "MERCADO PAGO", .entidad_id = 1, .cuenta_id = 11601}
+        cls.cuentaDigital = New cuenta_digital With {.EstadoFila = "N"c, .descripcion = "MERCADO PAGO", .entidad_id = 1, .cuenta_id = 11602}
         cls.persistirCuentaDigital()
         Assert.NotEqual(0, cls.cuentaDigital.id)
 
@@ -60,9 +60,9 @@ Public Class ClsCuentaDigitalTests
         cls.PresistirPagoDigital()
         cls.gettrn.Commit()
 
-        Dim proc = CInt(Valor("SELECT proceso_id FROM libro_diario WHERE comprobante = @p0 AND cuenta_id = 11601", pd.nro_cupon))
+        Dim proc = CInt(Valor("SELECT proceso_id FROM libro_diario WHERE comprobante = @p0 AND cuenta_id = 11602", pd.nro_cupon))
         Assert.True(AsientoCobranzaBalanceado(proc))
-        Assert.Equal(965D, CDec(Valor("SELECT debe FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11601", proc)))
+        Assert.Equal(965D, CDec(Valor("SELECT debe FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11602", proc)))
         Assert.Equal(35D, CDec(Valor("SELECT debe FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 52601", proc)))
         Assert.Equal(1000D, CDec(Valor("SELECT haber FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11101", proc)))
     End Sub

@@ -27,19 +27,25 @@ Public Class FrmAdmCobranzasTests
         Assert.Equal(0D, DeudaCuota(cli, 1))
         Dim frm = Abrir(cli)
         Assert.Equal(1, frm.dgvRecibos.Rows.Count)
-        ' Without an open register (control de caja) nothing is voided.
-        CerrarTurnosAbiertos()
-        Using d As New Dialogos(DialogResult.OK, DialogResult.Cancel, DialogResult.OK)
-            frm.btnAnularRecibo.PerformClick()
-            Assert.Contains("No hay una caja abierta", d.Mensajes.Last())
-        End Using
-        Assert.Equal(0, CInt(Valor("SELECT anulado FROM recibo WHERE id = @p0", r.id)))
-        Dim op = AbrirTurno()
-        frm.dgvRecibos.CurrentCell = frm.dgvRecibos.Rows(0).Cells(0)
-        Using d As New Dialogos(DialogResult.OK, DialogResult.OK)
-            frm.btnAnularRecibo.PerformClick()
-            Assert.Contains("Recibo anulado con exito", d.Mensajes.Last())
-        End Using
+        ' With the register control on, without an open register nothing is voided.
+        ControlDeCaja(True)
+        Dim op As caja_operacion
+        Try
+            CerrarTurnosAbiertos()
+            Using d As New Dialogos(DialogResult.OK, DialogResult.Cancel, DialogResult.OK)
+                frm.btnAnularRecibo.PerformClick()
+                Assert.Contains("No hay una caja abierta", d.Mensajes.Last())
+            End Using
+            Assert.Equal(0, CInt(Valor("SELECT anulado FROM recibo WHERE id = @p0", r.id)))
+            op = AbrirTurno()
+            frm.dgvRecibos.CurrentCell = frm.dgvRecibos.Rows(0).Cells(0)
+            Using d As New Dialogos(DialogResult.OK, DialogResult.OK)
+                frm.btnAnularRecibo.PerformClick()
+                Assert.Contains("Recibo anulado con exito", d.Mensajes.Last())
+            End Using
+        Finally
+            ControlDeCaja(False)
+        End Try
         Dim anulado = CInt(Valor("SELECT anulado FROM recibo WHERE id = @p0", r.id))
         Assert.NotEqual(0, anulado)
         Assert.True(AsientoCobranzaBalanceado(anulado))
