@@ -76,6 +76,13 @@ INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'VENCIMIENTO CTA CTE SUPERIOR AL TOPE'),
   (1, 'MODIFICAR COBRADOR RECIBO');
 
+-- issue 4 (banks): bank expense types, and the bank accounts' accounting accounts in pesos and dollars.
+UPDATE cuenta SET moneda_id = 1 WHERE id = 11102;
+INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11120, 'BANCOS CUENTA EN DOLARES', 2);
+INSERT INTO gasto_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALUES
+  ('COMISIONES POR SERVICIOS', 'GASTOS BANCARIOS', 52102, 0),
+  ('GASTOS DE CHEQUERA', 'GASTOS BANCARIOS', 52101, 101);
+
 -- issue 5 (bank operations): cash in pesos and dollars, third-party cheques, the opening account.
 UPDATE cuenta SET moneda_id = 1 WHERE id = 11101;
 INSERT INTO cuenta (id, descripcion, moneda_id) VALUES
@@ -146,14 +153,31 @@ INSERT INTO tarjeta_cobro (id, tarjeta_id, cuota, activo) VALUES (701, 701, 1, 1
 INSERT INTO entidad (id, apellido) VALUES (713, 'MUTUAL DE PRUEBA');
 INSERT INTO convenio (id, entidad_id, nombre, cuenta_id) VALUES (701, 713, 'MUTUAL DE PRUEBA', 11701);
 
+-- issue 8 (transfers, loans): own cheques, the client current account (loan receivables), the
+-- loan-debt accounts (parent 21100000), the interest accounts and the transfers account. Third-party
+-- cheques use issue 5's CHEQUE TERCERO payment method.
+UPDATE cuenta SET moneda_id = 1 WHERE id IN (11101, 11102);
+INSERT INTO cuenta (id, descripcion, madre_id, moneda_id) VALUES
+  (11411, 'DEUDORES POR PRESTAMOS', 11400, 1),
+  (11412, 'INTERESES A COBRAR', 0, 1),
+  (21201, 'INTERESES A PAGAR', 0, 1),
+  (52301, 'INTERESES PERDIDOS', 0, 1);
+INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
+  (81, 'CHEQUE PROPIO', 'CHEQUE PROPIO', 81, 'PROVEEDOR', 'AMBOS', 1, 11102),
+  (82, 'CUENTA CORRIENTE', 'CTA CTE', 82, 'CLIENTE', 'AMBOS', 1, 11411);
+INSERT IGNORE INTO parametro (nombre, valor, descripcion) VALUES
+  ('CUENTA INTERESES A PAGAR', '21201', 'Cuenta de los intereses de préstamos solicitados'),
+  ('CUENTA INTERESES PERDIDOS', '52301', 'Cuenta del costo de los intereses de préstamos solicitados'),
+  ('CUENTA INTERESES A COBRAR', '11412', 'Cuenta de los intereses de préstamos otorgados'),
+  ('CUENTA INTERESES GANADOS', '41101', 'Cuenta de la ganancia por intereses de préstamos otorgados');
 -- issue 11 (collections): the branch's collection points of sale (official and test receipts),
 -- the rights over receipts, a mail template for receipts, and a client with an invoice in two
 -- instalments to collect (FrmAdmCobranzas 1101 from the start).
-INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (21201, 'ANTICIPOS DE CLIENTES'), (41301, 'VENTAS DE SERVICIOS');
+INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (21601, 'ANTICIPOS DE CLIENTES'), (41301, 'VENTAS DE SERVICIOS');
 INSERT INTO pto_vta (id, sucursal_id, nro, descripcion, orden, conciliado, pto_vta_grupo_id) VALUES
   (1101, 1, 1, 'COBRANZAS', 1, 1, 2), (1102, 1, 2, 'COBRANZAS PRUEBA', 2, 0, 2), (1103, 2, 1, 'COBRANZAS NORTE', 1, 1, 2);
 INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
-  (31, 'CREDITO A FAVOR', 'ANTICIPO', 8, 'CLIENTE', 'AMBOS', 1, 21201);
+  (31, 'CREDITO A FAVOR', 'ANTICIPO', 8, 'CLIENTE', 'AMBOS', 1, 21601);
 INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (31, 1), (31, 2);
 INSERT INTO movimiento_estado (nombre, efecto) VALUES ('CHEQUE COMPROBANTE ANULADO', 'NEUTRO');
 INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES

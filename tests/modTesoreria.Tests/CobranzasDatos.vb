@@ -28,7 +28,7 @@ Public Module CobranzasDatos
               "(41301, 0, @p0 * 2, @p1, 1, @p2, 1, @p3, '2026-01-02', @p4, 0, 0, '2026-01-02')", importe, proc, id, conciliado, comp)
         If credito > 0 Then
             Valor("INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, fechahora) " &
-                  "VALUES (21201, 0, @p0, 0, 1, @p1, 1, 1, '2026-01-05', 'ANTICIPO', '2026-01-05')", credito, id)
+                  "VALUES (21601, 0, @p0, 0, 1, @p1, 1, 1, '2026-01-05', 'ANTICIPO', '2026-01-05')", credito, id)
         End If
         Return cliente.FillById(id, ClsMain.Conexion())
     End Function

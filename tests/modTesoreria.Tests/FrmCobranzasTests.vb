@@ -45,7 +45,7 @@ Public Class FrmCobranzasTests
         Assert.Equal(0D, DeudaCuota(cli, 1))
         Assert.Equal(6000D, DeudaCuota(cli, 2))
         ' 2000 of the advance is left
-        Assert.Equal(-2000D, CDec(Valor("SELECT SUM(debe - haber) FROM libro_diario WHERE entidad_id = @p0 AND cuenta_id = 21201", cli.id)))
+        Assert.Equal(-2000D, CDec(Valor("SELECT SUM(debe - haber) FROM libro_diario WHERE entidad_id = @p0 AND cuenta_id = 21601", cli.id)))
         For Each f In Application.OpenForms.OfType(Of modReportes.FrmConsultaReports).ToList
             f.Close()
         Next
