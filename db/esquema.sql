@@ -1471,7 +1471,15 @@ CREATE TABLE telefono (
   KEY (entidad_id)
 );
 
--- issue 11 (collections): loan types, business units, voucher marks, mail templates.
+-- issue 11 (collections): loan types, business units, mail templates; voucher marks as issue 9 has them.
+CREATE TABLE IF NOT EXISTS caracteristica (
+  id INT AUTO_INCREMENT PRIMARY KEY,
+  nombre VARCHAR(100) NOT NULL DEFAULT '',
+  tipo VARCHAR(100) NOT NULL DEFAULT '',
+  activo TINYINT(1) NOT NULL DEFAULT 1,
+  adicionales TEXT
+);
+
 CREATE TABLE ayuda_economica_tipo (
   id INT AUTO_INCREMENT PRIMARY KEY,
   nombre VARCHAR(100) NOT NULL DEFAULT '',
@@ -1490,13 +1498,6 @@ CREATE TABLE unidad_negocio (
   id INT AUTO_INCREMENT PRIMARY KEY,
   nombre VARCHAR(100) NOT NULL DEFAULT '',
   cuenta_id INT NOT NULL DEFAULT 0,
-  adicionales TEXT
-);
-
-CREATE TABLE caracteristica (
-  id INT AUTO_INCREMENT PRIMARY KEY,
-  nombre VARCHAR(100) NOT NULL DEFAULT '',
-  tipo VARCHAR(100) NOT NULL DEFAULT '',
   adicionales TEXT
 );
 

@@ -1,7 +1,8 @@
-''' <summary>A mark that can be recorded on a voucher, e.g. RECIBO.COMPROBANTE_ENVIADO.</summary>
+''' <summary>A characteristic the system can switch on (tipo, e.g. CLIENTE.OPERA CON or RECIBO.COMPROBANTE_ENVIADO).</summary>
 Public Class caracteristica
     Inherits ClsEntidadBase(Of caracteristica)
 
     Public Property nombre As String
     Public Property tipo As String
+    Public Property activo As Boolean
 End Class
