@@ -102,6 +102,7 @@ INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11120, 'BANCOS CU
 INSERT INTO gasto_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALUES
   ('COMISIONES POR SERVICIOS', 'GASTOS BANCARIOS', 52102, 0),
   ('GASTOS DE CHEQUERA', 'GASTOS BANCARIOS', 52101, 101);
+
 -- issue 7 (cash registers): a register with its points of sale (one fiscal, with its printer), a
 -- cashier, the accounts and rows the closing differences are booked with, and its configuration.
 UPDATE moneda SET adicionales = '{"denominaciones":[10000,2000,1000,500,200,100,50,20,10]}' WHERE id = 1;
@@ -175,7 +176,7 @@ INSERT IGNORE INTO parametro (nombre, valor, descripcion) VALUES
 INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (11421, 'RETENCIONES SUFRIDAS'), (21211, 'ANTICIPOS DE CLIENTES'), (41211, 'VENTAS');
 INSERT INTO forma_pago (id, nombre, tipo, orden, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES
   (24, 'TRANSFERENCIA', 'TRANSFERENCIA', 5, 'CLIENTE,PROVEEDOR', 'AMBOS', 1, 11102),
-  (25, 'ANTICIPO', 'ANTICIPO', 6, 'CLIENTE', 'AMBOS', 1, 21211),
+  (25, 'CREDITO A FAVOR', 'ANTICIPO', 6, 'CLIENTE', 'AMBOS', 1, 21211),
   (26, 'RETENCION', 'RETENCION', 7, 'CLIENTE', 'AMBOS', 1, 11421);
 -- The documents each method may pay (FrmPago/FrmPagos filter by ComprobanteFormaPago).
 UPDATE forma_pago SET adicionales = '{"comprobante":"FACTURA,NOTA DE DEBITO,COBRANZA,PREFACTURA"}' WHERE id IN (3, 24, 25, 26, 82, 703) OR (id = 1 AND adicionales IS NULL);
@@ -192,7 +193,7 @@ INSERT INTO banco_sucursal_cuenta (banco_sucursal_id, numero, tipo, empresa_id, 
 INSERT INTO retencion (nombre, tipo, tributo, empresa_id, cuenta_id) VALUES ('INGRESOS BRUTOS SUFRIDA', 'SUFRIDA', 'INGRESOS BRUTOS', 1, 11421);
 INSERT INTO entidad (id, apellido, nombre, nro_documento) VALUES (301, 'GOMEZ', 'ANA', 20111222);
 INSERT INTO cliente (id, cupo) VALUES (301, 50000);
-INSERT INTO recibo (id, nro_recibo, fechahora, cliente_id, sucursal_id, usuario_id, tipo) VALUES (1, '0001-00000001', '2026-01-05', 301, 1, 1, 'X');
+INSERT INTO recibo (id, nro_recibo, fechahora, cliente_id, sucursal_id, usuario_id, tipo) VALUES (1, '0009-00000001', '2026-01-05', 301, 1, 1, 'X');
 INSERT INTO recibo_linea (recibo_id, comprobante, cuenta_id, moneda_id, importe, descripcion) VALUES (1, 'FACTURA 0001-00000001', 11201, 1, 12000, 'CUOTA 1');
 -- A supplier's expense to split into instalments (FrmPagoDetalle 301 from the start).
 INSERT INTO entidad (id, apellido, nombre) VALUES (302, 'DISTRIBUIDORA DEL SUR S.R.L.', '');
@@ -222,3 +223,27 @@ INSERT INTO libro_diario (cuenta_id, entidad_id, debe, haber, proceso_id, vencim
   (52201, 310, 10000, 0, 310, '2026-01-12', 1, 1, 1, '0003-00004410'),
   (11301, 310, 2100, 0, 310, '2026-01-12', 1, 1, 1, '0003-00004410'),
   (21101, 310, 0, 12100, 310, '2026-02-12', 1, 1, 1, '0003-00004410');
+-- issue 11 (collections): the branch's collection points of sale (official and test receipts),
+-- the rights over receipts, a mail template for receipts, and a client with an invoice in two
+-- instalments to collect (FrmAdmCobranzas 1101 from the start).
+INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (41301, 'VENTAS DE SERVICIOS');
+INSERT INTO pto_vta (id, sucursal_id, nro, descripcion, orden, conciliado, pto_vta_grupo_id) VALUES
+  (1101, 1, 1, 'COBRANZAS', 1, 1, 2), (1102, 1, 2, 'COBRANZAS PRUEBA', 2, 0, 2), (1103, 2, 1, 'COBRANZAS NORTE', 1, 1, 2);
+INSERT INTO movimiento_estado (nombre, efecto) VALUES ('CHEQUE COMPROBANTE ANULADO', 'NEUTRO');
+INSERT INTO parametro (nombre, valor, descripcion) VALUES ('CUENTA BONIFICACION POR QUITA DE INTERES', '41400001', 'Cuenta de las quitas de intereses en los recibos');
+INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
+  (1, 'ANULAR_RECIBO'), (1, 'MODIFICAR NRO RECIBO'), (1, 'MODIFICAR FECHA RECIBO'), (1, 'ELIMINAR RECIBO'),
+  (1, 'CONCILIAR RECIBO PRUEBA'), (1, 'MODIFICAR FECHA RECIBO RENDICION'), (1, 'AGREGAR RECIBOS MASIVOS RENDICION');
+INSERT INTO caracteristica (nombre, tipo) VALUES ('COMPROBANTE ENVIADO', 'RECIBO.COMPROBANTE_ENVIADO');
+INSERT INTO salutacion_categoria (id, nombre, adicionales) VALUES (1, 'RECIBOS', '{"TIPO":"RECIBO"}');
+INSERT INTO salutacion_plantilla (nombre, salutacion_categoria_id, asunto, cuerpo) VALUES
+  ('RECIBO DE COBRANZA', 1, 'Su recibo de pago', 'Estimado/a {CLIENTE}: le enviamos adjunto el recibo de su pago. Muchas gracias.');
+INSERT INTO entidad (id, apellido, nombre, nro_documento, adicionales) VALUES (1101, 'PEREZ', 'JUAN', 20333444, '{"EMAIL":"juan.perez@example.com"}');
+INSERT INTO cliente (id, cupo) VALUES (1101, 100000);
+INSERT INTO proceso (id, comprobante, fechahora, fecha_operacion) VALUES (1101, 'FC A 0001-00000101', '2026-01-02', '2026-01-02');
+INSERT INTO factura (id, nro_factura, tipo, tipo_factura, fecha, vencimiento, sucursal_id, entidad_id, usuario_id, conciliado, proceso_id) VALUES
+  (1101, '0001-00000101', 'A', 'VENTA', '2026-01-02', '2026-02-02', 1, 1101, 1, 1, 1101);
+INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, cuota, cuotas, fechahora) VALUES
+  (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2026-02-02', 'FC A 0001-00000101', 1, 2, '2026-01-02'),
+  (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2027-03-02', 'FC A 0001-00000101', 2, 2, '2026-01-02'),
+  (41301, 0, 12000, 1101, 1, 1101, 1, 1, '2026-01-02', 'FC A 0001-00000101', 0, 0, '2026-01-02');

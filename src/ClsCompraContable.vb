@@ -72,4 +72,27 @@ Public Class ClsCompraContable
         proc.caja_operacion_id = ClsVarSes.CajaOperacion.id
         proc.Update(ClsVarSes.getConn, ClsVarSes.gettrn)
     End Sub
+
+    ''' <summary>The account the suppliers' invoices in pesos are owed on.</summary>
+    Public Shared ReadOnly Property CuentaMadreProveedor As cuenta
+        Get
+            Return CuentaAPagar(New moneda(1))
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Books a purchase invoice of services in the currency Mon: each line's service account is
+    ''' debited and the supplier's payable account credited, on the session's transaction.
+    ''' </summary>
+    Public Shared Sub CompraContable_nueva(Factura As factura, Mon As moneda, ClsVarSes As ClsVariablesSesion)
+        Dim ctaPagar = CuentaAPagar(Mon)
+        Dim comprobante = "FACTURA " & Factura.tipo & " " & Factura.nro_factura
+        Dim asiento As New List(Of libro_diario)
+        For Each fl In Factura.lst_FacturaLinea.Where(Function(l) l.EstadoFila <> "D"c)
+            Dim importe = fl.precio * fl.cantidad
+            asiento.Add(Linea(fl.Servicio.cuenta_id, importe, True, Factura.proceso_id, Factura.entidad_id, Mon.id, Factura.conciliado, comprobante))
+            asiento.Add(Linea(ctaPagar.id, importe, False, Factura.proceso_id, Factura.entidad_id, Mon.id, Factura.conciliado, comprobante))
+        Next
+        If asiento.Count > 0 Then libro_diario.AsientoContable(asiento, ClsVarSes.getConn, ClsVarSes.gettrn)
+    End Sub
 End Class

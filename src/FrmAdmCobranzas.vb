@@ -174,7 +174,7 @@ Public Class FrmAdmCobranzas
                     ' Try, so a failure while reloading can't roll back a committed void.
                     ClsCobr.IniciarTrn()
                     Try
-                        ClsCobr.AnularReciboControles()
+                        If Not ClsCobr.AnularReciboControles() Then Throw New Exception("No hay una caja abierta que registre la anulación.")
                         ClsCobr.gettrn.Commit()
                         Anulado = True
                     Catch ex As Exception

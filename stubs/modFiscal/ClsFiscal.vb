@@ -73,4 +73,10 @@ Public Class ClsFiscal
     Public Sub Cancela(f As fiscal)
         Conectada(f).DocumentoAbierto = False
     End Sub
+
+    ''' <summary>Prints the official receipt on the point of sale's printer (kept among its reports).</summary>
+    Public Sub ReciboOficial(r As recibo)
+        Dim m = Conectada(r.PtoVta.PtoVtaFiscal)
+        m.Reportes.Add("RECIBO " & r.nro_recibo & " " & r.v_total.ToString("N2"))
+    End Sub
 End Class

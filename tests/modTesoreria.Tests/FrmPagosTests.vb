@@ -150,7 +150,7 @@ Public Class FrmPagosTests
                 Importe(frm).Text = "800"
                 frm.btnAgregarPago.PerformClick()
                 Assert.Equal(0, frm.dgvPago.Rows.Count)
-                Assert.Equal("El importe no puede ser superior al saldo de anticipo", frm.erpError.GetError(Importe(frm)))
+                Assert.Equal("El importe no puede ser superior al saldo de credito a favor", frm.erpError.GetError(Importe(frm)))
                 Importe(frm).Text = "500"
                 frm.btnAgregarPago.PerformClick()
                 Assert.Equal(1, frm.dgvPago.Rows.Count)
