@@ -357,12 +357,14 @@ Partial Public Class FrmPago
         End With
     End Sub
 
+    ''' <summary>Marks the control with the message and cancels the validation when the datum is missing; clears it otherwise.</summary>
+    Private Sub Exigir(c As Control, falta As Boolean, mensaje As String, e As System.ComponentModel.CancelEventArgs)
+        erpError.SetError(c, If(falta, mensaje, Nothing))
+        If falta Then e.Cancel = True
+    End Sub
+
     Private Sub cbxBancoSucursalCuenta_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxBancoSucursalCuenta.Validating
-        erpError.SetError(cbxBancoSucursalCuenta, Nothing)
-        If cbxBancoSucursalCuenta.Visible AndAlso cbxBancoSucursalCuenta.SelectedItem Is Nothing Then
-            erpError.SetError(cbxBancoSucursalCuenta, "Indique la cuenta bancaria")
-            e.Cancel = True
-        End If
+        Exigir(cbxBancoSucursalCuenta, cbxBancoSucursalCuenta.Visible AndAlso cbxBancoSucursalCuenta.SelectedItem Is Nothing, "Indique la cuenta bancaria", e)
     End Sub
 
     Private Sub dtpCheque_ValueChanged(sender As Object, e As EventArgs) Handles dtpFechaEmision.ValueChanged, dtpVencimiento.ValueChanged
@@ -372,11 +374,7 @@ Partial Public Class FrmPago
     End Sub
 
     Private Sub dtpCheque_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles dtpFechaEmision.Validating, dtpVencimiento.Validating
-        erpError.SetError(dtpVencimiento, Nothing)
-        If CType(sender, DateTimePicker).Visible AndAlso dtpFechaEmision.Value.Date > dtpVencimiento.Value.Date Then
-            erpError.SetError(dtpVencimiento, "La emisión debe ser anterior o igual a la fecha de cobro")
-            e.Cancel = True
-        End If
+        Exigir(dtpVencimiento, CType(sender, DateTimePicker).Visible AndAlso dtpFechaEmision.Value.Date > dtpVencimiento.Value.Date, "La emisión debe ser anterior o igual a la fecha de cobro", e)
     End Sub
 
     Private Sub TomarCheque()
@@ -515,11 +513,7 @@ Partial Public Class FrmPago
     End Sub
 
     Private Sub cbxPosnet_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxPosnet.Validating
-        erpError.SetError(cbxPosnet, Nothing)
-        If cbxPosnet.Visible AndAlso (cbxPosnet.SelectedItem Is Nothing OrElse CInt(cbxPosnet.SelectedValue) = 0) Then
-            erpError.SetError(cbxPosnet, "Indique el posnet")
-            e.Cancel = True
-        End If
+        Exigir(cbxPosnet, cbxPosnet.Visible AndAlso (cbxPosnet.SelectedItem Is Nothing OrElse CInt(cbxPosnet.SelectedValue) = 0), "Indique el posnet", e)
     End Sub
 
     Private Sub cbxBanco_SelectedValueChanged(sender As Object, e As EventArgs) Handles cbxBanco.SelectedValueChanged
@@ -527,13 +521,8 @@ Partial Public Class FrmPago
     End Sub
 
     Private Sub cbxBanco_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxBanco.Validating
-        erpError.SetError(cbxBanco, Nothing)
         ' A bank is asked for only when the card has banks.
-        If cbxBanco.Visible AndAlso cbxTarjeta.SelectedItem IsNot Nothing AndAlso CType(cbxTarjeta.SelectedItem, tarjeta).lst_TarjetaBanco.Count > 0 _
-            AndAlso (cbxBanco.SelectedValue Is Nothing OrElse CInt(cbxBanco.SelectedValue) = 0) Then
-            erpError.SetError(cbxBanco, "Indique el banco")
-            e.Cancel = True
-        End If
+        Exigir(cbxBanco, cbxBanco.Visible AndAlso cbxTarjeta.SelectedItem IsNot Nothing AndAlso CType(cbxTarjeta.SelectedItem, tarjeta).lst_TarjetaBanco.Count > 0 AndAlso (cbxBanco.SelectedValue Is Nothing OrElse CInt(cbxBanco.SelectedValue) = 0), "Indique el banco", e)
     End Sub
 
     Private Sub CargarPlanes()
@@ -574,11 +563,7 @@ Partial Public Class FrmPago
     End Sub
 
     Private Sub cbxPlan_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxPlan.Validating
-        erpError.SetError(cbxPlan, Nothing)
-        If cbxPlan.Visible AndAlso (cbxPlan.SelectedValue Is Nothing OrElse CInt(cbxPlan.SelectedValue) <= 0) Then
-            erpError.SetError(cbxPlan, "Indique el plan")
-            e.Cancel = True
-        End If
+        Exigir(cbxPlan, cbxPlan.Visible AndAlso (cbxPlan.SelectedValue Is Nothing OrElse CInt(cbxPlan.SelectedValue) <= 0), "Indique el plan", e)
     End Sub
 
     Private Sub txtLote_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtLote.Validating
@@ -852,19 +837,11 @@ Partial Public Class FrmPago
 
 #Region "Depósito, transferencia, vale, retención, cuenta digital"
     Private Sub txtNroReferencia_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtNroReferencia.Validating
-        erpError.SetError(txtNroReferencia, Nothing)
-        If txtNroReferencia.Visible AndAlso txtNroReferencia.Text.Trim = "" Then
-            erpError.SetError(txtNroReferencia, "Indique el número de referencia")
-            e.Cancel = True
-        End If
+        Exigir(txtNroReferencia, txtNroReferencia.Visible AndAlso txtNroReferencia.Text.Trim = "", "Indique el número de referencia", e)
     End Sub
 
     Private Sub cbxCuentaDestino_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxCuentaDestino.Validating
-        erpError.SetError(cbxCuentaDestino, Nothing)
-        If cbxCuentaDestino.Visible AndAlso (cbxCuentaDestino.SelectedValue Is Nothing OrElse CInt(cbxCuentaDestino.SelectedValue) = 0) Then
-            erpError.SetError(cbxCuentaDestino, "Indique la cuenta bancaria.")
-            e.Cancel = True
-        End If
+        Exigir(cbxCuentaDestino, cbxCuentaDestino.Visible AndAlso (cbxCuentaDestino.SelectedValue Is Nothing OrElse CInt(cbxCuentaDestino.SelectedValue) = 0), "Indique la cuenta bancaria.", e)
     End Sub
 
     Private Sub TomarPagoCuenta()
@@ -897,11 +874,7 @@ Partial Public Class FrmPago
     End Sub
 
     Private Sub txtNroReferenciaTransCruzada_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtNroReferenciaTransCruzada.Validating
-        erpError.SetError(txtNroReferenciaTransCruzada, Nothing)
-        If txtNroReferenciaTransCruzada.Visible AndAlso txtNroReferenciaTransCruzada.Text.Trim = "" Then
-            erpError.SetError(txtNroReferenciaTransCruzada, "Indique el número de referencia")
-            e.Cancel = True
-        End If
+        Exigir(txtNroReferenciaTransCruzada, txtNroReferenciaTransCruzada.Visible AndAlso txtNroReferenciaTransCruzada.Text.Trim = "", "Indique el número de referencia", e)
     End Sub
 
     Private Sub TomarTransferenciaCruzada()
@@ -943,19 +916,11 @@ Partial Public Class FrmPago
     End Sub
 
     Private Sub cbxRetencion_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxRetencion.Validating
-        erpError.SetError(cbxRetencion, Nothing)
-        If cbxRetencion.Visible AndAlso cbxRetencion.SelectedItem Is Nothing Then
-            erpError.SetError(cbxRetencion, "Indique la retención")
-            e.Cancel = True
-        End If
+        Exigir(cbxRetencion, cbxRetencion.Visible AndAlso cbxRetencion.SelectedItem Is Nothing, "Indique la retención", e)
     End Sub
 
     Private Sub txtNroRetencion_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtNroRetencion.Validating
-        erpError.SetError(txtNroRetencion, Nothing)
-        If txtNroRetencion.Visible AndAlso txtNroRetencion.Text.Trim = "" Then
-            erpError.SetError(txtNroRetencion, "Indique el nro de retención")
-            e.Cancel = True
-        End If
+        Exigir(txtNroRetencion, txtNroRetencion.Visible AndAlso txtNroRetencion.Text.Trim = "", "Indique el nro de retención", e)
     End Sub
 
     Private Sub txtImporteNeto_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtImporteNeto.KeyPress

@@ -9,7 +9,7 @@ Public MustInherit Class Base
     Protected ReadOnly Sesion As ClsVariablesSesion = ClsVariablesSesion.Iniciar(1, 1)
 
     ''' <summary>The first value of a query on the test database; values go in as @p0, @p1...</summary>
-    Protected Shared Function Valor(sql As String, ParamArray valores As Object()) As Object
+    Friend Shared Function Valor(sql As String, ParamArray valores As Object()) As Object
         Using cmd As New MySqlCommand(sql, ClsMain.Conexion(), ClsMain.TransaccionAbierta())
             For i = 0 To valores.Length - 1
                 cmd.Parameters.AddWithValue("@p" & i, valores(i))

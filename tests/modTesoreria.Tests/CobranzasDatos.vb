@@ -3,31 +3,21 @@ Imports modEntities
 ''' <summary>Rows the collection tests share: a client with an invoice in two instalments, and receipts.</summary>
 Public Module CobranzasDatos
 
-    Private Function Valor(sql As String, ParamArray valores As Object()) As Object
-        Using cmd As New MySql.Data.MySqlClient.MySqlCommand(sql, ClsMain.Conexion(), ClsMain.TransaccionAbierta())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            Dim v = cmd.ExecuteScalar()
-            Return If(v Is DBNull.Value, Nothing, v)
-        End Using
-    End Function
-
     ''' <summary>A new client owing an invoice in two instalments of importe (the first overdue) on DEUDORES POR VENTAS.</summary>
     Public Function ClienteConFactura(importe As Decimal, Optional credito As Decimal = 0, Optional conciliado As Boolean = True) As cliente
-        Valor("INSERT INTO entidad (apellido, nombre, adicionales) VALUES ('CLIENTE', 'DE COBRANZAS', '{""EMAIL"":""cliente@example.com""}')")
-        Dim id = CInt(Valor("SELECT LAST_INSERT_ID()"))
-        Valor("INSERT INTO cliente (id, cupo) VALUES (@p0, 100000)", id)
+        Base.Valor("INSERT INTO entidad (apellido, nombre, adicionales) VALUES ('CLIENTE', 'DE COBRANZAS', '{""EMAIL"":""cliente@example.com""}')")
+        Dim id = CInt(Base.Valor("SELECT LAST_INSERT_ID()"))
+        Base.Valor("INSERT INTO cliente (id, cupo) VALUES (@p0, 100000)", id)
         Dim comp = "FC A 0001-" & id.ToString("00000000")
-        Valor("INSERT INTO proceso (comprobante, fechahora, fecha_operacion) VALUES (@p0, '2026-01-02', '2026-01-02')", comp)
-        Dim proc = CInt(Valor("SELECT LAST_INSERT_ID()"))
-        Valor("INSERT INTO factura (nro_factura, tipo, tipo_factura, fecha, vencimiento, sucursal_id, entidad_id, usuario_id, conciliado, proceso_id) " &
+        Base.Valor("INSERT INTO proceso (comprobante, fechahora, fecha_operacion) VALUES (@p0, '2026-01-02', '2026-01-02')", comp)
+        Dim proc = CInt(Base.Valor("SELECT LAST_INSERT_ID()"))
+        Base.Valor("INSERT INTO factura (nro_factura, tipo, tipo_factura, fecha, vencimiento, sucursal_id, entidad_id, usuario_id, conciliado, proceso_id) " &
               "VALUES (@p0, 'A', 'VENTA', '2026-01-02', '2026-02-02', 1, @p1, 1, @p2, @p3)", "0001-" & id.ToString("00000000"), id, conciliado, proc)
-        Valor("INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, cuota, cuotas, fechahora) VALUES " &
+        Base.Valor("INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, cuota, cuotas, fechahora) VALUES " &
               "(11201, @p0, 0, @p1, 1, @p2, 1, @p3, '2026-02-02', @p4, 1, 2, '2026-01-02'), (11201, @p0, 0, @p1, 1, @p2, 1, @p3, '2027-06-02', @p4, 2, 2, '2026-01-02'), " &
               "(41301, 0, @p0 * 2, @p1, 1, @p2, 1, @p3, '2026-01-02', @p4, 0, 0, '2026-01-02')", importe, proc, id, conciliado, comp)
         If credito > 0 Then
-            Valor("INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, fechahora) " &
+            Base.Valor("INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, fechahora) " &
                   "VALUES (21211, 0, @p0, 0, 1, @p1, 1, 1, '2026-01-05', 'ANTICIPO', '2026-01-05')", credito, id)
         End If
         Return cliente.FillById(id, ClsMain.Conexion())
@@ -35,7 +25,7 @@ Public Module CobranzasDatos
 
     ''' <summary>What the client still owes on the invoice's instalment.</summary>
     Public Function DeudaCuota(cli As cliente, cuota As Integer) As Decimal
-        Return CDec(Valor("SELECT COALESCE(SUM(debe - haber), 0) FROM libro_diario WHERE entidad_id = @p0 AND cuenta_id = 11201 AND cuota = @p1", cli.id, cuota))
+        Return CDec(Base.Valor("SELECT COALESCE(SUM(debe - haber), 0) FROM libro_diario WHERE entidad_id = @p0 AND cuenta_id = 11201 AND cuota = @p1", cli.id, cuota))
     End Function
 
     ''' <summary>The client's first instalment collected in cash in a receipt saved as FrmCobranzas saves it.</summary>
@@ -58,8 +48,8 @@ Public Module CobranzasDatos
 
     ''' <summary>True when the entries of the process balance (debe = haber) and exist.</summary>
     Public Function AsientoCobranzaBalanceado(proceso_id As Integer) As Boolean
-        Dim debe = CDec(Valor("SELECT COALESCE(SUM(debe), 0) FROM libro_diario WHERE proceso_id = @p0", proceso_id))
-        Dim haber = CDec(Valor("SELECT COALESCE(SUM(haber), 0) FROM libro_diario WHERE proceso_id = @p0", proceso_id))
+        Dim debe = CDec(Base.Valor("SELECT COALESCE(SUM(debe), 0) FROM libro_diario WHERE proceso_id = @p0", proceso_id))
+        Dim haber = CDec(Base.Valor("SELECT COALESCE(SUM(haber), 0) FROM libro_diario WHERE proceso_id = @p0", proceso_id))
         Return debe <> 0 AndAlso debe = haber
     End Function
 End Module

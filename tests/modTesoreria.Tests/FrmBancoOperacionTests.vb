@@ -97,22 +97,22 @@ Friend Module DatosBanco
     Public Function CuentaACobrar(bsc As banco_sucursal_cuenta) As Integer
         Dim acobrar As New cuenta With {.descripcion = Unico("A COBRAR"), .moneda_id = 1}
         acobrar.Insert(ClsMain.Conexion(), Nothing)
-        ValorDb("UPDATE cuenta SET acobrar = @p0 WHERE id = @p1", acobrar.id, bsc.cuenta_id)
+        Base.Valor("UPDATE cuenta SET acobrar = @p0 WHERE id = @p1", acobrar.id, bsc.cuenta_id)
         Return acobrar.id
     End Function
 
     ''' <summary>A client's transfer to render into the bank account, in the branch's cartera.</summary>
     Public Function TransferenciaARendir(bsc As banco_sucursal_cuenta, importe As Decimal) As pago_cuenta
-        If ValorDb("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'") Is Nothing Then
-            ValorDb("INSERT INTO forma_pago (nombre, tipo, aplicable, moneda_id, cuenta_id) VALUES ('TRANSF. A RENDIR', 'TRANSFERENCIA A RENDIR', 'CLIENTE', 1, 11104)")
+        If Base.Valor("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'") Is Nothing Then
+            Base.Valor("INSERT INTO forma_pago (nombre, tipo, aplicable, moneda_id, cuenta_id) VALUES ('TRANSF. A RENDIR', 'TRANSFERENCIA A RENDIR', 'CLIENTE', 1, 11104)")
             ClsEnumerados.Instancia.Formas_Pago = Nothing
         End If
         Dim conn = ClsMain.Conexion()
-        Dim p As New pago With {.forma_pago_id = CInt(ValorDb("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'")), .importe = importe}
+        Dim p As New pago With {.forma_pago_id = CInt(Base.Valor("SELECT id FROM forma_pago WHERE tipo = 'TRANSFERENCIA A RENDIR'")), .importe = importe}
         p.Insert(conn, Nothing)
         Dim pc As New pago_cuenta With {.pago_id = p.id, .banco_sucursal_cuenta_id = bsc.id, .fechahora = ClsMain.FechaHora, .nro_referencia = Unico("TR")}
         pc.Insert(conn, Nothing)
-        ValorDb("INSERT INTO movimiento_comprobante (pago_cuenta_id, sucursal_id, usuario_id, movimiento_estado_id, fechahora) VALUES (@p0, 1, 1, @p1, NOW())",
+        Base.Valor("INSERT INTO movimiento_comprobante (pago_cuenta_id, sucursal_id, usuario_id, movimiento_estado_id, fechahora) VALUES (@p0, 1, 1, @p1, NOW())",
                 pc.id, movimiento_estado.getIdEstado("INGRESO", "INGRESO"))
         Return pc
     End Function
@@ -124,18 +124,9 @@ Friend Module DatosBanco
     End Sub
 
     Public Function UltimaOperacion() As banco_operacion
-        Return banco_operacion.FillById(CInt(ValorDb("SELECT MAX(id) FROM banco_operacion")), ClsMain.Conexion())
+        Return banco_operacion.FillById(CInt(Base.Valor("SELECT MAX(id) FROM banco_operacion")), ClsMain.Conexion())
     End Function
 
-    Public Function ValorDb(sql As String, ParamArray valores As Object()) As Object
-        Using cmd As New MySql.Data.MySqlClient.MySqlCommand(sql, ClsMain.Conexion(), ClsMain.TransaccionAbierta())
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            Dim v = cmd.ExecuteScalar()
-            Return If(v Is DBNull.Value, Nothing, v)
-        End Using
-    End Function
 End Module
 
 Public Class FrmBancoOperacionTests
@@ -172,14 +163,14 @@ Public Class FrmBancoOperacionTests
     Public Sub DepositoSinReferenciaNoSeGuarda()
         Dim bsc = CuentaBancaria(1)
         Apertura(11101, 1, 1000)
-        Dim antes = ValorDb("SELECT COUNT(*) FROM banco_operacion")
+        Dim antes = Valor("SELECT COUNT(*) FROM banco_operacion")
         Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
         ElegirId(frm.cbxCuentaOrigen, 11101)
         frm.cbxBancoCuentaDestino.SelectedValue = bsc.id
         frm.txtImporte.Text = "100"
         frm.btnAceptar.PerformClick()
         Assert.Equal("Indique el nro de comprobante.", frm.ErrorProvider1.GetError(frm.txtNroReferencia))
-        Assert.Equal(antes, ValorDb("SELECT COUNT(*) FROM banco_operacion"))
+        Assert.Equal(antes, Valor("SELECT COUNT(*) FROM banco_operacion"))
         frm.Close()
     End Sub
 
@@ -212,7 +203,7 @@ Public Class FrmBancoOperacionTests
         Assert.True(Balanceado(bo.proceso_id))
         Assert.Equal(4000D, Saldo(bsc.cuenta_id))
         Assert.Equal(valores - 4000D, Saldo(11104))
-        Assert.Equal(2L, ValorDb("SELECT COUNT(*) FROM banco_operacion_cheque WHERE banco_operacion_id = @p0", bo.id))
+        Assert.Equal(2L, Valor("SELECT COUNT(*) FROM banco_operacion_cheque WHERE banco_operacion_id = @p0", bo.id))
         ' The cheques left the cartera.
         Assert.False(cheque.FillById(ch1.id, Sesion.getConn).vEnCartera)
     End Sub

@@ -42,10 +42,10 @@ Public Class FrmBancoOperacionesTests
         frm.txtNroReferencia.Text = "DEP-USD"
         Assert.True(frm.lklDepBilletes.Visible)
         ' Without its banknotes foreign cash is refused.
-        Dim antes = ValorDb("SELECT COUNT(*) FROM banco_operacion")
+        Dim antes = Valor("SELECT COUNT(*) FROM banco_operacion")
         frm.btnAceptar.PerformClick()
         Assert.Equal("Ingrese los billetes, correspondientes", frm.ErrorProvider1.GetError(frm.lklDepBilletes))
-        Assert.Equal(antes, ValorDb("SELECT COUNT(*) FROM banco_operacion"))
+        Assert.Equal(antes, Valor("SELECT COUNT(*) FROM banco_operacion"))
         ' FrmBilletes keeps the dialog open while the notes do not add up to the amount.
         Using New Dialogos(New Action(Of Form)(Sub(f)
                                Dim fb = CType(f, FrmBilletes)
@@ -63,7 +63,7 @@ Public Class FrmBancoOperacionesTests
         Assert.True(Balanceado(bo.proceso_id))
         Assert.Equal(300D, Saldo(bsc.cuenta_id))
         Assert.Equal(caja - 300D, Saldo(11103))
-        Assert.Equal(3L, ValorDb("SELECT COUNT(*) FROM billete_movimiento m JOIN billete b ON b.id = m.billete_id WHERE m.proceso_id = @p0 AND m.tipo = 'EGRESO' AND b.nro_serie IN (@p1, @p2, @p3)", bo.proceso_id, s1, s2, s3))
+        Assert.Equal(3L, Valor("SELECT COUNT(*) FROM billete_movimiento m JOIN billete b ON b.id = m.billete_id WHERE m.proceso_id = @p0 AND m.tipo = 'EGRESO' AND b.nro_serie IN (@p1, @p2, @p3)", bo.proceso_id, s1, s2, s3))
     End Sub
 
     <Fact>
@@ -91,8 +91,8 @@ Public Class FrmBancoOperacionesTests
         Dim bo = Guardar(frm)
         Assert.Equal("EXTRACCION", bo.tipo)
         Assert.Equal(bsc.id, bo.banco_sucursal_cuenta_origen_id)
-        Dim chId = CInt(ValorDb("SELECT id FROM cheque WHERE pertenece = 'PROPIO' AND nro_cheque = '501' AND banco_sucursal_cuenta_id = @p0 AND importe = 2500", bsc.id))
-        Assert.NotNull(ValorDb("SELECT 1 FROM cheque_movimiento m JOIN movimiento_estado e ON e.id = m.movimiento_estado_id WHERE m.cheque_id = @p0 AND m.banco_operacion_id = @p1 AND e.efecto = 'EGRESO' AND m.libro_diario_id > 0", chId, bo.id))
+        Dim chId = CInt(Valor("SELECT id FROM cheque WHERE pertenece = 'PROPIO' AND nro_cheque = '501' AND banco_sucursal_cuenta_id = @p0 AND importe = 2500", bsc.id))
+        Assert.NotNull(Valor("SELECT 1 FROM cheque_movimiento m JOIN movimiento_estado e ON e.id = m.movimiento_estado_id WHERE m.cheque_id = @p0 AND m.banco_operacion_id = @p1 AND e.efecto = 'EGRESO' AND m.libro_diario_id > 0", chId, bo.id))
         Assert.True(Balanceado(bo.proceso_id))
         Assert.Equal(7500D, Saldo(bsc.cuenta_id))
         Assert.Equal(caja + 2500D, Saldo(11101))
@@ -101,7 +101,7 @@ Public Class FrmBancoOperacionesTests
     <Fact>
     Public Sub ExtraccionSinSaldoNiAcuerdoSeRechaza()
         Dim bsc = CuentaBancaria(1, 300)
-        Dim antes = ValorDb("SELECT COUNT(*) FROM banco_operacion")
+        Dim antes = Valor("SELECT COUNT(*) FROM banco_operacion")
         Dim frm = Abrir("EXTRACCION")
         frm.cbxExtBancoCuentaOrigen.SelectedValue = bsc.id
         ElegirId(frm.cbxExtCuentaDestino, 11101)
@@ -110,7 +110,7 @@ Public Class FrmBancoOperacionesTests
         frm.btnAceptar.PerformClick()
         Assert.Equal("El saldo no es suficiente", frm.ErrorProvider1.GetError(frm.txtExtImporte))
         Assert.False(frm.chkExtDescubierto.Visible)
-        Assert.Equal(antes, ValorDb("SELECT COUNT(*) FROM banco_operacion"))
+        Assert.Equal(antes, Valor("SELECT COUNT(*) FROM banco_operacion"))
         frm.Close()
     End Sub
 
@@ -122,8 +122,8 @@ Public Class FrmBancoOperacionesTests
         Dim login = Unico("SUP").Replace(" ", "")
         Dim supervisor As New usuario With {.usuario = login, .apellido = "SUPERVISOR", .nombre = login}
         supervisor.Insert(Sesion.getConn, Nothing)
-        ValorDb("INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES (@p0, @p1)", supervisor.id, permiso)
-        ValorDb("DELETE FROM usuario_autorizado WHERE usuario_id = 1 AND permiso = @p0", permiso)
+        Valor("INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES (@p0, @p1)", supervisor.id, permiso)
+        Valor("DELETE FROM usuario_autorizado WHERE usuario_id = 1 AND permiso = @p0", permiso)
         Try
             Dim frm = Abrir("EXTRACCION")
             frm.cbxExtBancoCuentaOrigen.SelectedValue = bsc.id
@@ -146,7 +146,7 @@ Public Class FrmBancoOperacionesTests
             Assert.True(Balanceado(bo.proceso_id))
             Assert.Equal(-200D, Saldo(bsc.cuenta_id))
         Finally
-            ValorDb("INSERT IGNORE INTO usuario_autorizado (usuario_id, permiso) VALUES (1, @p0)", permiso)
+            Valor("INSERT IGNORE INTO usuario_autorizado (usuario_id, permiso) VALUES (1, @p0)", permiso)
         End Try
     End Sub
 
@@ -192,7 +192,7 @@ Public Class FrmBancoOperacionesTests
         Assert.True(Balanceado(bo.proceso_id))
         Assert.Equal(caja + 800D, Saldo(11101))
         Assert.Equal(valores - 800D, Saldo(11104))
-        Assert.NotNull(ValorDb("SELECT 1 FROM banco_operacion_cheque WHERE banco_operacion_id = @p0 AND cheque_id = @p1", bo.id, ch.id))
+        Assert.NotNull(Valor("SELECT 1 FROM banco_operacion_cheque WHERE banco_operacion_id = @p0 AND cheque_id = @p1", bo.id, ch.id))
     End Sub
 
     <Fact>
@@ -220,7 +220,7 @@ Public Class FrmBancoOperacionesTests
         Assert.True(Balanceado(bo.proceso_id))
         Assert.Equal(650D, Saldo(bsc.cuenta_id))
         Assert.Equal(-650D, Saldo(acobrar))
-        Assert.NotNull(ValorDb("SELECT 1 FROM banco_operacion_comprobante WHERE banco_operacion_id = @p0 AND pago_cuenta_id = @p1", bo.id, pc.id))
-        Assert.NotNull(ValorDb("SELECT 1 FROM movimiento_comprobante m JOIN movimiento_estado e ON e.id = m.movimiento_estado_id WHERE m.pago_cuenta_id = @p0 AND e.efecto = 'EGRESO' AND m.proceso_id = @p1", pc.id, bo.proceso_id))
+        Assert.NotNull(Valor("SELECT 1 FROM banco_operacion_comprobante WHERE banco_operacion_id = @p0 AND pago_cuenta_id = @p1", bo.id, pc.id))
+        Assert.NotNull(Valor("SELECT 1 FROM movimiento_comprobante m JOIN movimiento_estado e ON e.id = m.movimiento_estado_id WHERE m.pago_cuenta_id = @p0 AND e.efecto = 'EGRESO' AND m.proceso_id = @p1", pc.id, bo.proceso_id))
     End Sub
 End Class

@@ -21,7 +21,7 @@ Public Class FrmChequeTereceroTests
         Dim ld = ch.lstChequeMovimiento.Single().LibroDiario
         Assert.Equal(11104, ld.cuenta_id)
         Assert.True(Balanceado(ld.proceso_id))
-        Assert.Equal("REGISTRACION MANUAL CHEQUE TERCERO", ValorDb("SELECT c.nombre FROM proceso p JOIN proceso_cat c ON c.id = p.proceso_cat_id WHERE p.id = @p0", ld.proceso_id))
+        Assert.Equal("REGISTRACION MANUAL CHEQUE TERCERO", Valor("SELECT c.nombre FROM proceso p JOIN proceso_cat c ON c.id = p.proceso_cat_id WHERE p.id = @p0", ld.proceso_id))
 
         ' Editing rewrites the number on the cheque and on its entry.
         Dim nuevo = CStr(CLng(nro) + 1)
@@ -29,19 +29,19 @@ Public Class FrmChequeTereceroTests
         Assert.False(edit.txtImporte.Enabled)
         edit.txtNroCheque.Text = nuevo
         edit.btnAceptar.PerformClick()
-        Assert.Equal(nuevo, ValorDb("SELECT nro_cheque FROM cheque WHERE id = @p0", ch.id))
-        Assert.Equal(nuevo, ValorDb("SELECT comprobante FROM libro_diario WHERE id = @p0", ld.id))
+        Assert.Equal(nuevo, Valor("SELECT nro_cheque FROM cheque WHERE id = @p0", ch.id))
+        Assert.Equal(nuevo, Valor("SELECT comprobante FROM libro_diario WHERE id = @p0", ld.id))
     End Sub
 
     <Fact>
     Public Sub SinImporteNoSeRegistra()
-        Dim antes = ValorDb("SELECT COUNT(*) FROM cheque")
+        Dim antes = Valor("SELECT COUNT(*) FROM cheque")
         Dim frm = Dialogos.Abrir(New FrmChequeTerecero(Sesion))
         frm.txtImporte.Text = "0"
         frm.txtNroCheque.Text = "123"
         frm.btnAceptar.PerformClick()
         Assert.Equal("El importe debe ser mayor a cero.", frm.erpError.GetError(frm.txtImporte))
-        Assert.Equal(antes, ValorDb("SELECT COUNT(*) FROM cheque"))
+        Assert.Equal(antes, Valor("SELECT COUNT(*) FROM cheque"))
         frm.Close()
     End Sub
 End Class
