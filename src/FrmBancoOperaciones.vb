@@ -553,21 +553,30 @@ Partial Public Class FrmBancoOperaciones
         ValidarCuentaBanco(cbxExtBancoCuentaOrigen, tbpExtraccion, e)
     End Sub
 
-    Private Sub cbxExtCuentaDestino_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxExtCuentaDestino.SelectedIndexChanged
-        Dim c = TryCast(cbxExtCuentaDestino.SelectedItem, modEntities.cuenta)
-        If c IsNot Nothing AndAlso EnTab(tbpExtraccion) Then Cls.MonedaDestino = c.Moneda
+    ''' <summary>The cash account chosen as destination on that tab: its currency, and the banknotes link for foreign cash.</summary>
+    Private Sub CuentaEfectivoElegida(cbx As ComboBox, tab As TabPage, lklBilletes As LinkLabel)
+        Dim c = TryCast(cbx.SelectedItem, modEntities.cuenta)
+        If c IsNot Nothing AndAlso EnTab(tab) Then Cls.MonedaDestino = c.Moneda
         Cls.BancoOperacion.v_lst_Billete = New List(Of modEntities.billete)
-        lklExtBilletes.Visible = EsEfectivoExtranjero(If(c Is Nothing, 0, c.id))
+        lklBilletes.Visible = EsEfectivoExtranjero(If(c Is Nothing, 0, c.id))
+    End Sub
+
+    Private Sub ValidarCuentaEfectivo(cbx As ComboBox, tab As TabPage, e As System.ComponentModel.CancelEventArgs)
+        Dim c = TryCast(cbx.SelectedItem, modEntities.cuenta)
+        If EnTab(tab) AndAlso (c Is Nothing OrElse c.id = 0) Then
+            ErrorProvider1.SetError(cbx, "Indique la cuenta de efectivo")
+            e.Cancel = True
+        Else
+            ErrorProvider1.SetError(cbx, Nothing)
+        End If
+    End Sub
+
+    Private Sub cbxExtCuentaDestino_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxExtCuentaDestino.SelectedIndexChanged
+        CuentaEfectivoElegida(cbxExtCuentaDestino, tbpExtraccion, lklExtBilletes)
     End Sub
 
     Private Sub cbxExtCuentaDestino_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxExtCuentaDestino.Validating
-        Dim c = TryCast(cbxExtCuentaDestino.SelectedItem, modEntities.cuenta)
-        If EnTab(tbpExtraccion) AndAlso (c Is Nothing OrElse c.id = 0) Then
-            ErrorProvider1.SetError(cbxExtCuentaDestino, "Indique la cuenta de efectivo")
-            e.Cancel = True
-        Else
-            ErrorProvider1.SetError(cbxExtCuentaDestino, Nothing)
-        End If
+        ValidarCuentaEfectivo(cbxExtCuentaDestino, tbpExtraccion, e)
     End Sub
 
     Private Sub lklExtBilletes_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lklExtBilletes.LinkClicked
@@ -707,20 +716,11 @@ Partial Public Class FrmBancoOperaciones
     ' ---- Cobro: third-party cheques cashed at the bank into a cash account ----
 
     Private Sub cbxCobCuentaDestino_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxCobCuentaDestino.SelectedIndexChanged
-        Dim c = TryCast(cbxCobCuentaDestino.SelectedItem, modEntities.cuenta)
-        If c IsNot Nothing AndAlso EnTab(tbpCobro) Then Cls.MonedaDestino = c.Moneda
-        Cls.BancoOperacion.v_lst_Billete = New List(Of modEntities.billete)
-        lklCobBilletes.Visible = EsEfectivoExtranjero(If(c Is Nothing, 0, c.id))
+        CuentaEfectivoElegida(cbxCobCuentaDestino, tbpCobro, lklCobBilletes)
     End Sub
 
     Private Sub cbxCobCuentaDestino_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxCobCuentaDestino.Validating
-        Dim c = TryCast(cbxCobCuentaDestino.SelectedItem, modEntities.cuenta)
-        If EnTab(tbpCobro) AndAlso (c Is Nothing OrElse c.id = 0) Then
-            ErrorProvider1.SetError(cbxCobCuentaDestino, "Indique la cuenta de efectivo")
-            e.Cancel = True
-        Else
-            ErrorProvider1.SetError(cbxCobCuentaDestino, Nothing)
-        End If
+        ValidarCuentaEfectivo(cbxCobCuentaDestino, tbpCobro, e)
     End Sub
 
     Private Sub lklCobBilletes_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lklCobBilletes.LinkClicked
