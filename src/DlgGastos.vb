@@ -32,6 +32,8 @@ Public Class DlgGastos
     Private Sub btnListar_Click(sender As Object, e As EventArgs) Handles btnListar.Click
         If Cls.Proveedor.entidad_id > 0 Then
             Cls.BuscarGastos(dtpDesde.Value, dtpHasta.Value)
+            ' The position goes back to the first row: Mono fails when the old one is past the new list's end.
+            bgsGastos.Position = 0
             bgsGastos.DataSource = Cls.lstGastos
             bgsGastos.ResetBindings(False)
         Else : MessageBox.Show("Debe Seleccionar un Proveedor")

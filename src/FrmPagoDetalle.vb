@@ -54,7 +54,6 @@ Public Class FrmPagoDetalle
         End If
 
         dgvPagoDetalle.AutoGenerateColumns = False
-        dgvPagoDetalle.DataSource = bgsPagoDetalle
 
         If Cls.lstPagoDetalle.Count > 0 Then
             ' Rows are shown in instalment order. The sort builds a new list, so the binding
@@ -63,6 +62,8 @@ Public Class FrmPagoDetalle
         End If
 
         bgsPagoDetalle.DataSource = Cls.lstPagoDetalle
+        ' The grid is bound once the binding source knows its item type (Mono leaves the cells blank otherwise).
+        dgvPagoDetalle.DataSource = bgsPagoDetalle
 
         With cbxFormaPago
             .ValueMember = "id"

@@ -114,7 +114,8 @@ Partial Public Class FrmPagos
     End Sub
 
     Private Sub RefrescarGrilla()
-
+        ' The position goes back to the first row: Mono fails when the old one is past the new list's end.
+        bgsPagos.Position = 0
         If lstSoloFPId IsNot Nothing AndAlso lstSoloFPId.Any Then
             ' The grid and total show only payments of the restricted methods when a restriction
             ' exists.

@@ -67,16 +67,17 @@ Public Class DlgGastosTests
         Dim noConciliadas = "SELECT COUNT(*) FROM libro_diario ld JOIN gasto g ON g.proceso_id = ld.proceso_id WHERE g.id = @p0 AND ld.conciliado = 0 AND g.gasto_id = 0"
         Assert.Equal(3, CInt(Valor(noConciliadas, prueba)))
 
-        ' Listing again finds both; voiding the first leaves its entry as it was, and drops it from the list.
+        ' Listing again finds both; voiding the last leaves its entry as it was, and drops it from the list.
         frm.btnListar.PerformClick()
         Assert.Equal(2, frm.dgvGasto.Rows.Count)
-        frm.dgvGasto.CurrentCell = frm.dgvGasto.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, gasto).id = id).Cells(1)
+        frm.dgvGasto.CurrentCell = frm.dgvGasto.Rows(1).Cells(1)
+        Dim anulado = CType(frm.dgvGasto.Rows(1).DataBoundItem, gasto).id
         Using New Dialogos(DialogResult.Yes, DialogResult.OK)
             frm.btnAnularGasto.PerformClick()
         End Using
-        Assert.Equal(-1, CInt(Valor("SELECT anulado FROM gasto WHERE id = @p0", id)))
-        Assert.Equal(CDec(1210), Asiento(id, "debe"))
-        Assert.Equal(CDec(1210), Asiento(id, "haber"))
+        Assert.Equal(-1, CInt(Valor("SELECT anulado FROM gasto WHERE id = @p0", anulado)))
+        Assert.Equal(CDec(1210), Asiento(anulado, "debe"))
+        Assert.Equal(CDec(1210), Asiento(anulado, "haber"))
         Assert.Equal(1, frm.dgvGasto.Rows.Count)
         Assert.Equal(3, CInt(Valor(noConciliadas, prueba)))
         frm.Close()

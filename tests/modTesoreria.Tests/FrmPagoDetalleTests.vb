@@ -39,6 +39,7 @@ Public Class FrmPagoDetalleTests
             frm.txtImporte.Text = "3000"
             frm.btnAgregarDetalle.PerformClick()
             Assert.Equal({1, 2, 3}, Cuotas(frm).Select(Function(c) c.cuota).ToArray())
+            Assert.Equal("TRANSFERENCIA", frm.dgvPagoDetalle.Rows(2).Cells(frm.colFormaPago.Index).FormattedValue)
 
             ' the last instalment moves up; the first is modified; the second removed
             Fila(frm, 2)
