@@ -225,7 +225,8 @@ INSERT INTO libro_diario (cuenta_id, entidad_id, debe, haber, proceso_id, vencim
   (21101, 310, 0, 12100, 310, '2026-02-12', 1, 1, 1, '0003-00004410');
 -- issue 11 (collections): the branch's collection points of sale (official and test receipts),
 -- the rights over receipts, a mail template for receipts, and a client with an invoice in two
--- instalments to collect (FrmAdmCobranzas 1101 from the start).
+-- instalments to collect (FrmAdmCobranzas 1101 from the start) and a test invoice (X, not reconciled)
+-- that a test receipt collects.
 INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'), (41301, 'VENTAS DE SERVICIOS');
 INSERT INTO pto_vta (id, sucursal_id, nro, descripcion, orden, conciliado, pto_vta_grupo_id) VALUES
   (1101, 1, 1, 'COBRANZAS', 1, 1, 2), (1102, 1, 2, 'COBRANZAS PRUEBA', 2, 0, 2), (1103, 2, 1, 'COBRANZAS NORTE', 1, 1, 2);
@@ -247,3 +248,9 @@ INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entid
   (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2026-02-02', 'FC A 0001-00000101', 1, 2, '2026-01-02'),
   (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2027-03-02', 'FC A 0001-00000101', 2, 2, '2026-01-02'),
   (41301, 0, 12000, 1101, 1, 1101, 1, 1, '2026-01-02', 'FC A 0001-00000101', 0, 0, '2026-01-02');
+INSERT INTO proceso (id, comprobante, fechahora, fecha_operacion) VALUES (1102, 'FC X 0002-00000102', '2026-01-03', '2026-01-03');
+INSERT INTO factura (id, nro_factura, tipo, tipo_factura, fecha, vencimiento, sucursal_id, entidad_id, usuario_id, conciliado, proceso_id) VALUES
+  (1102, '0002-00000102', 'X', 'VENTA', '2026-01-03', '2026-02-03', 1, 1101, 1, 0, 1102);
+INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, cuota, cuotas, fechahora) VALUES
+  (11201, 1000, 0, 1102, 1, 1101, 1, 0, '2026-02-03', 'FC X 0002-00000102', 1, 1, '2026-01-03'),
+  (41301, 0, 1000, 1102, 1, 1101, 1, 0, '2026-01-03', 'FC X 0002-00000102', 0, 0, '2026-01-03');

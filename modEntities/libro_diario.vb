@@ -20,7 +20,16 @@ Public Class libro_diario
     Public Shadows Property fechahora As DateTime
     Public Property factura_id As Integer
     Public Property nro_cuota As Integer
+    Private _grupo_cuenta_id As Integer
+    ''' <summary>The account a grouped query groups the row under; a plain row's own account.</summary>
     Public Property grupo_cuenta_id As Integer
+        Get
+            Return If(_grupo_cuenta_id = 0, cuenta_id, _grupo_cuenta_id)
+        End Get
+        Set(value As Integer)
+            _grupo_cuenta_id = value
+        End Set
+    End Property
     ''' <summary>The ids of the rows an aggregated query summed, comma separated.</summary>
     Public Property group_concat_id As String
 

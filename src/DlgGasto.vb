@@ -35,13 +35,14 @@ Public Class DlgGasto
         Me.dgvGastos.AutoGenerateColumns = False
         Me.dgvGastoLinea.AutoGenerateColumns = False
 
-        Me.dgvGastos.DataSource = Me.bgsGastos
         Me.bgsGastos.DataSource = Me.Cls.lstGastos
         Me.dtpDesde.Value = Me.Cls.get_FirstDay(modEntities.ClsMain.FechaHoy.AddMonths(-2))
         Me.dtpHasta.Value = modEntities.ClsMain.FechaHoy
         ' Setting either date in the lines above can already start a search through the pickers'
         ' ValueChanged handler. This call makes sure one still runs when neither value changes.
         btnBuscar_Click(Nothing, Nothing)
+        ' The grid is bound once the binding source holds the typed list (Mono leaves the cells blank otherwise).
+        Me.dgvGastos.DataSource = Me.bgsGastos
     End Sub
 
     Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click

@@ -13,6 +13,8 @@ Public Class DlgCuotasClienteTests
         Assert.Equal(1, dlg.dgvCuotas.Rows.Count)
         Assert.Equal("2/2", dlg.dgvCuotas.Rows(0).Cells(dlg.cuota_cuotas.Index).FormattedValue)
         Assert.Equal(4200D, CDec(dlg.dgvCuotas.Rows(0).Cells(dlg.saldo.Index).Value))
+        ' The instalment's original amount, from the invoice's entry.
+        Assert.Equal(4200D, CDec(dlg.dgvCuotas.Rows(0).Cells(dlg.colImporteOriginal.Index).Value))
 
         dlg.dgvCuotas.ClearSelection()
         dlg.btnAceptar.PerformClick()

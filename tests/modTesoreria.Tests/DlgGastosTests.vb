@@ -109,6 +109,7 @@ Public Class DlgGastosTests
         Assert.Equal(2, dlg.dgvGastos.Rows.Count)
         dlg.txtDescripcion.Text = "chequera"
         Assert.Equal(1, dlg.dgvGastos.Rows.Count)
+        Assert.Equal("TALONARIOS", dlg.dgvGastos.Rows(0).Cells(dlg.colGasDescripcion.Index).FormattedValue)
         dlg.btnAceptar.PerformClick()
         Assert.Equal("0002-00000001", CType(dlg.Tag, gasto).comprobante)
     End Sub
