@@ -240,7 +240,7 @@ Partial Class FrmAdmCobranzas
         'DataGridViewTextBoxColumn23
         '
         Me.DataGridViewTextBoxColumn23.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Me.DataGridViewTextBoxColumn23.DataPropertyName = "observacion"
+        Me.DataGridViewTextBoxColumn23.DataPropertyName = "observaciones"
         Me.DataGridViewTextBoxColumn23.HeaderText = "Observación"
         Me.DataGridViewTextBoxColumn23.MinimumWidth = 6
         Me.DataGridViewTextBoxColumn23.Name = "DataGridViewTextBoxColumn23"
