@@ -195,13 +195,13 @@ Public Class recibo
 
     Public ReadOnly Property vUsuarioNombre As String
         Get
-            Return Usuario.nombre
+            Return Usuario.ApeyNom
         End Get
     End Property
 
     Public ReadOnly Property vCobrador As String
         Get
-            Return Usuario.nombre
+            Return Usuario.ApeyNom
         End Get
     End Property
 

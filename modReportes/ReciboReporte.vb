@@ -9,7 +9,7 @@ Friend Module ReciboReporte
             lst.Add(ClsVariablesSesion.Instancia.Empresa.razonsocial & " - " & r.Sucursal.nombre)
         End If
         lst.Add("Recibo " & r.tipo & " Nro: " & r.nro_recibo & "   Fecha: " & r.fechahora.ToString("dd/MM/yyyy"))
-        lst.Add("Cliente: " & r.Cliente.ApeyNom & "   Cobrador: " & r.Usuario.nombre)
+        lst.Add("Cliente: " & r.Cliente.ApeyNom & "   Cobrador: " & r.Usuario.ApeyNom)
         If r.observaciones <> "" Then lst.Add("Concepto: " & r.observaciones)
         If r.vEstaAnulado Then lst.Add("*** ANULADO ***")
         lst.Add("Total: " & r.v_total.ToString("N2"))

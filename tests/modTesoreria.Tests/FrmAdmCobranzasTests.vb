@@ -144,6 +144,7 @@ Public Class FrmAdmCobranzasTests
         Dim rep = Application.OpenForms.OfType(Of modReportes.FrmConsultaReports).Last()
         Assert.Equal(2, rep.ReportViewer1.dgvDatos.Rows.Count)
         Assert.Contains(cli.ApeyNom, rep.ReportViewer1.txtEncabezado.Text)
+        Assert.Contains("Cobrador: ADMINISTRADOR", rep.ReportViewer1.txtEncabezado.Text)
         rep.Close()
 
         Using New Dialogos(DialogResult.Yes)
