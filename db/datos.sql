@@ -96,12 +96,6 @@ INSERT INTO forma_pago_sucursal (forma_pago_id, sucursal_id) VALUES (2, 1), (2, 
 INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES (1, 'VER SALDOS BANCOS');
 -- Currency purchases of cross-currency operations (ClsProcesosContables.PersistirComprarMoneda).
 INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11105, 'MONEDA EXTRANJERA', 1), (51400002, 'DIFERENCIA DE CAMBIO', 1);
--- issue 4 (banks): bank expense types, and the bank accounts' accounting accounts in pesos and dollars.
-UPDATE cuenta SET moneda_id = 1 WHERE id = 11102;
-INSERT IGNORE INTO cuenta (id, descripcion, moneda_id) VALUES (11120, 'BANCOS CUENTA EN DOLARES', 2);
-INSERT INTO gasto_tipo (descripcion, pertenece, cuenta_id, centro_costo_id) VALUES
-  ('COMISIONES POR SERVICIOS', 'GASTOS BANCARIOS', 52102, 0),
-  ('GASTOS DE CHEQUERA', 'GASTOS BANCARIOS', 52101, 101);
 
 -- issue 7 (cash registers): a register with its points of sale (one fiscal, with its printer), a
 -- cashier, the accounts and rows the closing differences are booked with, and its configuration.
