@@ -1493,15 +1493,7 @@ CREATE TABLE formulario (
   adicionales TEXT
 );
 
--- issue 11 (collections): loan types, business units, mail templates; voucher marks as issue 9 has them.
-CREATE TABLE IF NOT EXISTS caracteristica (
-  id INT AUTO_INCREMENT PRIMARY KEY,
-  nombre VARCHAR(100) NOT NULL DEFAULT '',
-  tipo VARCHAR(100) NOT NULL DEFAULT '',
-  activo TINYINT(1) NOT NULL DEFAULT 1,
-  adicionales TEXT
-);
-
+-- issue 11 (collections): loan types, business units, mail templates (voucher marks: caracteristica above).
 CREATE TABLE ayuda_economica_tipo (
   id INT AUTO_INCREMENT PRIMARY KEY,
   nombre VARCHAR(100) NOT NULL DEFAULT '',
