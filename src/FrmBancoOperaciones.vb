@@ -333,12 +333,12 @@ Partial Public Class FrmBancoOperaciones
         End If
     End Sub
 
-    Private Sub lklDepBilletes_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lklDepBilletes.LinkClicked
+    Private Sub lklBilletes_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lklDepBilletes.LinkClicked, lklExtBilletes.LinkClicked, lklCobBilletes.LinkClicked
         CargarBilletes()
     End Sub
 
-    Private Sub lklDepBilletes_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles lklDepBilletes.Validating
-        ValidarBilletes(lklDepBilletes, e)
+    Private Sub lklBilletes_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles lklDepBilletes.Validating, lklExtBilletes.Validating, lklCobBilletes.Validating
+        ValidarBilletes(CType(sender, LinkLabel), e)
     End Sub
 
     Private Sub txtImporte_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtDepImporte.KeyPress, txtExtImporte.KeyPress, txtTranImporte.KeyPress
@@ -422,30 +422,19 @@ Partial Public Class FrmBancoOperaciones
         End If
     End Sub
 
-    Private Sub btnDepBuscarCheques_Click(sender As Object, e As EventArgs) Handles btnDepBuscarCheques.Click
+    Private Sub btnBuscarCheques_Click(sender As Object, e As EventArgs) Handles btnDepBuscarCheques.Click, btnCobBuscarCheques.Click
         BuscarChequesDlg()
     End Sub
 
-    Private Sub btnCobBuscarCheques_Click(sender As Object, e As EventArgs) Handles btnCobBuscarCheques.Click
-        BuscarChequesDlg()
-    End Sub
-
-    Private Sub txtBuscarCheques_KeyDown(sender As Object, e As KeyEventArgs) Handles txtBuscarCheques.KeyDown
+    Private Sub txtBuscarCheques_KeyDown(sender As Object, e As KeyEventArgs) Handles txtBuscarCheques.KeyDown, txtCobBuscarCheques.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.SuppressKeyPress = True
-            BuscarChequesNro(txtBuscarCheques)
+            BuscarChequesNro(CType(sender, TextBox))
         End If
     End Sub
 
     Private Sub txtBuscarCheques_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtBuscarCheques.KeyPress
         e.KeyChar = modFunciones.FuncUtiles.contDecimal(sender, e.KeyChar, True, 0)
-    End Sub
-
-    Private Sub txtCobBuscarCheques_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCobBuscarCheques.KeyDown
-        If e.KeyCode = Keys.Enter Then
-            e.SuppressKeyPress = True
-            BuscarChequesNro(txtCobBuscarCheques)
-        End If
     End Sub
 
     Private Sub dgvCheques_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles dgvDepCheques.DataBindingComplete, dgvCobCheques.DataBindingComplete, dgvExtCheques.DataBindingComplete
@@ -577,14 +566,6 @@ Partial Public Class FrmBancoOperaciones
 
     Private Sub cbxExtCuentaDestino_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxExtCuentaDestino.Validating
         ValidarCuentaEfectivo(cbxExtCuentaDestino, tbpExtraccion, e)
-    End Sub
-
-    Private Sub lklExtBilletes_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lklExtBilletes.LinkClicked
-        CargarBilletes()
-    End Sub
-
-    Private Sub lklExtBilletes_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles lklExtBilletes.Validating
-        ValidarBilletes(lklExtBilletes, e)
     End Sub
 
     Private Sub txtExtImporte_TextChanged(sender As Object, e As EventArgs) Handles txtExtImporte.TextChanged
@@ -721,14 +702,6 @@ Partial Public Class FrmBancoOperaciones
 
     Private Sub cbxCobCuentaDestino_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cbxCobCuentaDestino.Validating
         ValidarCuentaEfectivo(cbxCobCuentaDestino, tbpCobro, e)
-    End Sub
-
-    Private Sub lklCobBilletes_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lklCobBilletes.LinkClicked
-        CargarBilletes()
-    End Sub
-
-    Private Sub lklCobBilletes_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles lklCobBilletes.Validating
-        ValidarBilletes(lklCobBilletes, e)
     End Sub
 
     ' ---- Transf. a Rendir ----
