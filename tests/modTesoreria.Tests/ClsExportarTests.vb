@@ -7,11 +7,13 @@ Public Class ClsExportarTests
 
     ''' <summary>Answers a SaveFileDialog (under Mono a form with the file name box and a Save button).</summary>
     Private Shared Function GuardarComo(ruta As String) As Action(Of Form)
-        Return Sub(f)
-                   Dim nombre = Buscar(Of ComboBox)(f).Parent.Controls.OfType(Of ComboBox).First(Function(c) c.Text.StartsWith("RetSellV"))
-                   nombre.Text = ruta
-                   Buscar(Of Button)(f, "Save").PerformClick()
-               End Sub
+        ' Deferred to the dialog's own message loop: X11 may tick the timer while the window maps.
+        Return Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Dim nombre = Buscar(Of ComboBox)(f).Parent.Controls.OfType(Of ComboBox).First(Function(c) c.Text.StartsWith("RetSellV"))
+                nombre.Text = ruta
+                Buscar(Of Button)(f, "Save").PerformClick()
+            End Sub))
     End Function
 
     ''' <summary>A loan of 20000 with 500 of costs and 4000 renewed, to a client with document 20123456.</summary>
