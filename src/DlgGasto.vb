@@ -54,6 +54,7 @@ Public Class DlgGasto
         With Me
             ' An empty filter text matches every expense. Each keystroke binds a new list rather
             ' than changing the original one.
+            Me.bgsGastos.Position = 0
             Me.bgsGastos.DataSource = (From g As gasto In Me.Cls.lstGastos
                                        Where g.comprobante.ToLower.Contains(.txtDescripcion.Text.ToLower) Or
                                            g.descripcion.ToLower.Contains(.txtDescripcion.Text.ToLower) Or
@@ -79,7 +80,8 @@ Public Class DlgGasto
 
 
     Private Sub dgvGastos_SelectionChanged(sender As Object, e As EventArgs) Handles dgvGastos.SelectionChanged
-        If Me.bgsGastos.Position > -1 Then
+        ' Mono raises this while it clears the rows of a shorter list, before Position follows it.
+        If Me.bgsGastos.Position > -1 AndAlso Me.bgsGastos.Position < Me.bgsGastos.Count Then
             With Me
                 ' Cls.Gasto follows the selected row because Aceptar returns that object.
                 .Cls.Gasto = .bgsGastos(.bgsGastos.Position)

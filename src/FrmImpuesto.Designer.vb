@@ -330,6 +330,8 @@ Partial Class FrmImpuesto
         '
         Me.txtNombreBus.Name = "txtNombreBus"
         Me.txtNombreBus.Size = New System.Drawing.Size(116, 25)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtNombreBus.TextBox.MinimumSize = Me.txtNombreBus.Size
         '
         'buscarImpuestos
         '

@@ -52,6 +52,7 @@ Public Class FrmImpuesto
     Private Sub busquedaImpuestos(sender As Object, e As EventArgs) Handles buscarImpuestos.Click
         ' Both sides are lowered because Contains ignores Option Compare Text. An empty search box
         ' matches every tax.
+        bgsImpuesto.Position = 0
         bgsImpuesto.DataSource = (From i In Cls.lstImpuesto Where i.nombre.ToLower.Contains(txtNombreBus.Text.ToLower)).ToList
         bgsImpuesto.ResetBindings(False)
     End Sub

@@ -181,6 +181,8 @@ Partial Class FrmMaterial
         Me.txtbuscar.ForeColor = System.Drawing.Color.Black
         Me.txtbuscar.Name = "txtbuscar"
         Me.txtbuscar.Size = New System.Drawing.Size(233, 25)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtbuscar.TextBox.MinimumSize = Me.txtbuscar.Size
         '
         'btnBuscar
         '

@@ -107,6 +107,7 @@ Public Class FrmMaterial
 
     Private Sub btnBuscar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscar.Click
         dgvMaterial.ClearSelection()
+        materialBind.Position = 0
         If txtbuscar.Text <> "" Then
             materialBind.DataSource = Cls.FindMaterial(txtbuscar.Text)
         Else

@@ -124,6 +124,8 @@ Partial Class FrmRetencion
         Me.txtNombreBus.Font = New System.Drawing.Font("Segoe UI", 9.0!)
         Me.txtNombreBus.Name = "txtNombreBus"
         Me.txtNombreBus.Size = New System.Drawing.Size(300, 23)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtNombreBus.TextBox.MinimumSize = Me.txtNombreBus.Size
         '
         'btnBuscar
         '

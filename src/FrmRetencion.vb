@@ -56,6 +56,7 @@ Public Class FrmRetencion
     Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
         Cls.CargarLstRetencion()
         ' The match is a case-insensitive substring, so an empty search text lists every record.
+        bgsRetencion.Position = 0
         bgsRetencion.DataSource = (From R In Cls.lstRetencion Where R.nombre.ToLower.Contains(txtNombreBus.Text.ToLower) Select R).ToList()
         bgsRetencion.ResetBindings(False)
     End Sub

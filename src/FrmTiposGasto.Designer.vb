@@ -197,6 +197,8 @@ Partial Class FrmTiposGasto
         '
         Me.txtGastoTipoBusq.Name = "txtGastoTipoBusq"
         Me.txtGastoTipoBusq.Size = New System.Drawing.Size(150, 25)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtGastoTipoBusq.TextBox.MinimumSize = Me.txtGastoTipoBusq.Size
         '
         'tsGastoTipo
         '

@@ -207,6 +207,8 @@ Partial Class FrmTiposIngreso
         '
         Me.txtGastoTipoBusq.Name = "txtGastoTipoBusq"
         Me.txtGastoTipoBusq.Size = New System.Drawing.Size(150, 25)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtGastoTipoBusq.TextBox.MinimumSize = Me.txtGastoTipoBusq.Size
         '
         'btnBuscar
         '

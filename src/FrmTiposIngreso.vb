@@ -177,6 +177,7 @@ Public Class FrmTiposIngreso
     Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
         Cls.lstIngresoTipo = ClsEnumerados.Instancia.lstIngresoTipo.OrderBy(Function(gt) gt.pertenece).ToList()
         ' Matching ignores case, and an empty search text keeps every entry.
+        IngrsoTipoBinding.Position = 0
         IngrsoTipoBinding.DataSource = Cls.lstIngresoTipo _
         .Where(Function(i) i.descripcion.ToLower.Contains(txtGastoTipoBusq.Text.ToLower)) _
         .ToList

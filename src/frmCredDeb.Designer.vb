@@ -226,6 +226,8 @@ Partial Class frmCredDeb
         '
         Me.txtBuscar.Name = "txtBuscar"
         Me.txtBuscar.Size = New System.Drawing.Size(100, 25)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtBuscar.TextBox.MinimumSize = Me.txtBuscar.Size
         '
         'ErrorProvider1
         '

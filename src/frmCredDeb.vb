@@ -49,6 +49,7 @@ Public Class frmCredDeb
     End Sub
     Private Sub Filtrar()
         Dim etn = txtBuscar.Text
+        bgsCredDeb.Position = 0
         If (txtBuscar.TextLength > 0) Then
             ' The match is case-insensitive on description or applicability. For example, "ven"
             ' matches "Venta". Empty text shows the whole list.

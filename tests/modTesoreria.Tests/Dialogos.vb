@@ -100,4 +100,9 @@ Public Module Controles
                    Buscar(Of Button)(frm, "Aceptar").PerformClick()
                End Sub
     End Function
+
+    ''' <summary>Makes the grid's last row the current one, as a user's click does (a search from there leaves fewer rows).</summary>
+    Public Sub IrAUltimaFila(dgv As DataGridView)
+        dgv.CurrentCell = dgv.Rows(dgv.Rows.Count - 1).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+    End Sub
 End Module

@@ -107,6 +107,10 @@ Public Class DlgGastosTests
         Call New gasto With {.proveedor_id = prov.id, .tipo = "B", .comprobante = "0002-00000002", .descripcion = "LIMPIEZA", .fecha = ClsMain.FechaHoy}.Insert(Sesion.getConn, Nothing)
         Dim dlg = Dialogos.Abrir(New DlgGasto(Sesion, prov))
         Assert.Equal(2, dlg.dgvGastos.Rows.Count)
+        IrAUltimaFila(dlg.dgvGastos)
+        dlg.txtDescripcion.Text = "chequera"
+        dlg.txtDescripcion.Text = "zzz"
+        Assert.Equal(0, dlg.dgvGastos.Rows.Count)
         dlg.txtDescripcion.Text = "chequera"
         Assert.Equal(1, dlg.dgvGastos.Rows.Count)
         Assert.Equal("TALONARIOS", dlg.dgvGastos.Rows(0).Cells(dlg.colGasDescripcion.Index).FormattedValue)

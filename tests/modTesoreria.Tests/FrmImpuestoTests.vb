@@ -30,11 +30,17 @@ Public Class FrmImpuestoTests
         frm.btnGuardar.PerformClick()
         Assert.Equal(CDec(4), CDec(Valor("SELECT valor FROM impuesto WHERE id = @p0", id)))
 
+        ' deleting the last row of the whole list
+        frm.txtNombreBus.Text = ""
+        frm.buscarImpuestos.PerformClick()
+        Dim filas = frm.dgvImpuesto.Rows.Count
+        IrAUltimaFila(frm.dgvImpuesto)
+        Assert.Equal("PERCEPCION IIBB", frm.txtNombre.Text)
         Using New Dialogos(DialogResult.Yes)
             frm.btnBorrar.PerformClick()
         End Using
         Assert.Null(Valor("SELECT id FROM impuesto WHERE id = @p0", id))
-        Assert.Equal(0, frm.dgvImpuesto.Rows.Count)
+        Assert.Equal(filas - 1, frm.dgvImpuesto.Rows.Count)
         frm.Close()
     End Sub
 

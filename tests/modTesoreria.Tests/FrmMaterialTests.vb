@@ -42,6 +42,7 @@ Public Class FrmMaterialTests
         Assert.True(material.FillById(id, Sesion.getConn).vAplicaA("ORDEN TRABAJO"))
 
         ' search, modify: a saved margin row is removed on save
+        IrAUltimaFila(frm.dgvMaterial)
         frm.txtbuscar.Text = "cubierta"
         frm.btnBuscar.PerformClick()
         Assert.Equal(1, frm.dgvMaterial.Rows.Count)

@@ -6,6 +6,7 @@ Public Class FrmRetencionTests
     Inherits Base
 
     Private Function Seleccionar(frm As FrmRetencion, nombre As String) As Boolean
+        IrAUltimaFila(frm.dgvRetencion)
         frm.txtNombreBus.Text = nombre
         frm.btnBuscar.PerformClick()
         Return frm.dgvRetencion.Rows.Count = 1

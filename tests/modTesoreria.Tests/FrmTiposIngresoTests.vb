@@ -20,6 +20,7 @@ Public Class FrmTiposIngresoTests
         End Using
         Dim id = CInt(Valor("SELECT id FROM ingreso_tipo WHERE descripcion = 'COMISIONES COBRADAS' AND pertenece = 'INGRESOS GENERALES' AND cuenta_id = 41101 AND centro_costo_id = 101"))
 
+        IrAUltimaFila(frm.dgvIngresoTipo)
         frm.txtGastoTipoBusq.Text = "comisiones"
         frm.btnBuscar.PerformClick()
         Assert.Equal(1, frm.dgvIngresoTipo.Rows.Count)

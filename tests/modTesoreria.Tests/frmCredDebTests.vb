@@ -17,6 +17,7 @@ Public Class frmCredDebTests
         frm.btnGuardar.PerformClick()
         Dim id = CInt(Valor("SELECT id FROM cred_deb_tipo WHERE descripcion = 'DEVOLUCION DE MERCADERIA' AND aplicable = 'PROVEEDOR' AND tipo_nota = 'DEBITO' AND cuenta_id = 52201"))
 
+        IrAUltimaFila(frm.dgvCredDeb)
         frm.txtBuscar.Text = "devol"
         frm.btnBuscar.PerformClick()
         Assert.Equal(1, frm.dgvCredDeb.Rows.Count)

@@ -1,0 +1,17 @@
+Imports Xunit
+
+Public Class CajasDeBusquedaTests
+    Inherits Base
+
+    ''' <summary>The search boxes of the tool strips keep their designer width and cover no other item (under Mono they were 1 px).</summary>
+    <Fact>
+    Public Sub LasCajasDeBusquedaTienenSuAnchoYNoTapanOtroBoton()
+        Dim tg = Dialogos.Abrir(New FrmTiposGasto(Sesion)), ti = Dialogos.Abrir(New FrmTiposIngreso(Sesion)), ma = Dialogos.Abrir(New FrmMaterial(Sesion))
+        Dim im = Dialogos.Abrir(New FrmImpuesto(Sesion)), cd = Dialogos.Abrir(New frmCredDeb(Sesion)), re = Dialogos.Abrir(New FrmRetencion)
+        For Each caja In {tg.txtGastoTipoBusq, ti.txtGastoTipoBusq, ma.txtbuscar, im.txtNombreBus, cd.txtBuscar, re.txtNombreBus}
+            Assert.True(caja.Width >= 100, caja.Owner.FindForm().Name & " " & caja.Width)
+            Assert.DoesNotContain(caja.Owner.Items.Cast(Of ToolStripItem), Function(i) i IsNot caja AndAlso i.Visible AndAlso i.Bounds.IntersectsWith(caja.Bounds))
+            caja.Owner.FindForm().Close()
+        Next
+    End Sub
+End Class
