@@ -182,8 +182,10 @@ INSERT INTO posnet (id, descripcion, sucursal_id) VALUES (1, 'POSNET CAJA 1', 1)
 INSERT INTO tarjeta_comercio_posnet (tarjeta_comercio_id, posnet_id) VALUES (1, 1);
 INSERT INTO lote (nro_lote, posnet_id, usuario_id) VALUES (1, 1, 1);
 INSERT INTO banco (id, nombre, orden, nro_banco) VALUES (1, 'BANCO DE LA NACION ARGENTINA', 1, 11);
-INSERT INTO banco_sucursal (id, banco_id, numero, nombre) VALUES (1, 1, '001', 'CENTRO');
-INSERT INTO banco_sucursal_cuenta (banco_sucursal_id, numero, tipo, empresa_id, cuenta_id, moneda_id) VALUES (1, '0010-123456/7', 'CUENTA CORRIENTE', 1, 11102, 1);
+-- A branch's accounts link through its entidad (banco_sucursal_id), as FrmBanco_Sucursal saves one.
+INSERT INTO entidad (id, apellido, nombre) VALUES (401, 'CENTRO', '');
+INSERT INTO banco_sucursal (id, banco_sucursal_id, banco_id, numero, nombre) VALUES (1, 401, 1, '001', 'CENTRO');
+INSERT INTO banco_sucursal_cuenta (banco_sucursal_id, numero, tipo, empresa_id, cuenta_id, moneda_id) VALUES (401, '0010-123456/7', 'CUENTA CORRIENTE', 1, 11102, 1);
 INSERT INTO retencion (nombre, tipo, tributo, empresa_id, cuenta_id) VALUES ('INGRESOS BRUTOS SUFRIDA', 'SUFRIDA', 'INGRESOS BRUTOS', 1, 11421);
 INSERT INTO entidad (id, apellido, nombre, nro_documento) VALUES (301, 'GOMEZ', 'ANA', 20111222);
 INSERT INTO cliente (id, cupo) VALUES (301, 50000);

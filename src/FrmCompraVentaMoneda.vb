@@ -31,9 +31,10 @@ Public Class FrmCompraVentaMoneda
         Me.Text = "Operaciones de Moneda Extranjera: " + Cls.entidad.ApeyNom
         Me.dgvOperaciones.AutoGenerateColumns = False
         Me.dgvLineas.AutoGenerateColumns = False
-        dgvOperaciones.DataSource = bgsOperacion
         Me.tbpOperacionMoneda.BackColor = Me.BackColor
         ActivarLink(lklTodo)
+        ' The grid is bound once the binding source holds the typed list (Mono leaves the cells blank otherwise).
+        dgvOperaciones.DataSource = bgsOperacion
     End Sub
 
     Private Sub Refrescar(ByVal refrescarBD As Boolean)

@@ -14,6 +14,10 @@ Public Class FrmPrueba
 		DataGridView1.ClearSelection()
 		DataGridView1.Rows(iRowPos).Selected = True
 		DataGridView1.FirstDisplayedScrollingRowIndex = iRowPos
+		' Mono keeps that index without scrolling: its grid follows the Scroll event of its vertical bar.
+		Dim barra = DataGridView1.Controls.OfType(Of VScrollBar).First()
+		barra.Value = Math.Min(barra.Maximum, DataGridView1.Rows.Cast(Of DataGridViewRow).Take(iRowPos).Sum(Function(r) r.Height))
+		GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(barra, {New ScrollEventArgs(ScrollEventType.ThumbPosition, barra.Value)})
 
 	End Sub
 	Private Function FindGrid(ByVal StrBus As String, ByVal StartIndex As Integer) As Integer

@@ -69,6 +69,14 @@ Public Class FrmBancoGastosTests
     End Function
 
     <Fact>
+    Public Sub ListaElBancoDeBaseConSuCuenta()
+        Dim frm = Dialogos.Abrir(New FrmBancoGastos(Sesion, False))
+        frm.cbxBanco.SelectedIndex = frm.cbxBanco.Items.Cast(Of banco).ToList().FindIndex(Function(b) b.nombre = "BANCO DE LA NACION ARGENTINA")
+        Assert.Contains("0010-123456/7", frm.cbxBancoCuenta.Items.Cast(Of banco_sucursal_cuenta).Select(Function(c) c.numero))
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub GastoBancarioConGastoEImpuestoAsientaBalanceado()
         Dim cuenta = NuevaCuenta(11102)
         Dim tipo = NuevoTipo("COMISION", 52102)

@@ -65,6 +65,7 @@ Public Class FrmCompraVentaMonedaTests
         om.Update(Sesion.getConn, Nothing)
         Dim frm = Dialogos.Abrir(New FrmCompraVentaMoneda(Sesion, ent))
         Assert.Equal(2, frm.dgvOperaciones.Rows.Count)
+        Assert.Contains("C-" & ent.id, frm.dgvOperaciones.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(frm.colNumero.Index).FormattedValue)))
         GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.lklVenta, New Object() {New LinkLabelLinkClickedEventArgs(frm.lklVenta.Links(0))})
         Assert.Equal(0, frm.dgvOperaciones.Rows.Count)
         GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.lklCompra, New Object() {New LinkLabelLinkClickedEventArgs(frm.lklCompra.Links(0))})

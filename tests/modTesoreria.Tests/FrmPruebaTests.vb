@@ -10,6 +10,7 @@ Public Class FrmPruebaTests
         frm.TextBox1.Text = "comisiones"
         Dim fila = frm.DataGridView1.SelectedRows.Cast(Of DataGridViewRow).Single()
         Assert.Equal("COMISIONES BANCARIAS", fila.Cells("descripcion").Value)
+        Assert.True(frm.DataGridView1.VerticalScrollingOffset > 0, "the grid scrolled down to the row")
         frm.Close()
     End Sub
 End Class
