@@ -891,7 +891,8 @@ Public Class ClsCaja
         Dim grupoTraccionar = ClsMain.FechaHora.GetHashCode()
 
         For Each tl In Transf.lst_TransferenciaLinea
-            If tl.CajaFormaPago IsNot Nothing Then
+            ' A line without an amount writes no register row (FrmTransferenciaTodo marks its row "D").
+            If tl.CajaFormaPago IsNot Nothing AndAlso tl.importe <> 0 Then
                 With tl.CajaFormaPago
                     .caja_operacion_id = CajaOp.id
                     .transferencia_linea_id = 0

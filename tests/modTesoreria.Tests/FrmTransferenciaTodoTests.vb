@@ -47,6 +47,7 @@ Public Class FrmTransferenciaTodoTests
         Assert.True(AsientosBalanceados({t.proceso_id}))
         Assert.Equal(6000D, SaldoCaja(op))
         Assert.Equal(4000D, CDec(Valor("SELECT importe FROM caja_forma_pago WHERE caja_operacion_id = @p0 AND tipo = 'TRANSFERENCIA'", op.id)))
+        Assert.Equal(0L, CLng(Valor("SELECT COUNT(*) FROM caja_forma_pago WHERE caja_operacion_id = @p0 AND importe = 0", op.id)))
         CerrarTurnosAbiertos()
     End Sub
 
