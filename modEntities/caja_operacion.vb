@@ -93,7 +93,7 @@ Public Class caja_operacion
 
     Public ReadOnly Property vUsuario As String
         Get
-            Return Usuario.nombre
+            Return Usuario.ApeyNom
         End Get
     End Property
 

@@ -70,7 +70,7 @@ Public Class fiscal_lote
 
     Public ReadOnly Property v_Usuario_AyN As String
         Get
-            Return Usuario.nombre
+            Return Usuario.ApeyNom
         End Get
     End Property
 

@@ -60,11 +60,12 @@ Public Class ClsFiscal
         Conectada(f).CierresX += 1
     End Sub
 
-    ''' <summary>Prints the report of the Z closings desde..hasta, which must be ones already done.</summary>
+    ''' <summary>Prints the report of the Z closings desde..hasta; for closings it does not hold, the report says so.</summary>
     Public Sub ReporteZCierreZ(f As fiscal, desdeZ As Integer, hastaZ As Integer, tipo As String)
         Dim m = Conectada(f)
         If desdeZ < 1 OrElse desdeZ > hastaZ OrElse hastaZ > m.UltimoZ Then
-            Throw New Exception(String.Format("La impresora no tiene los cierres Z {0} a {1}.", desdeZ, hastaZ))
+            m.Reportes.Add(String.Format("{0} {1}-{2}: la impresora no tiene esos cierres Z", tipo, desdeZ, hastaZ))
+            Return
         End If
         m.Reportes.Add(tipo & " " & desdeZ & "-" & hastaZ)
     End Sub

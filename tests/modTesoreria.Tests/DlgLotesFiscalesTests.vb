@@ -48,6 +48,17 @@ Public Class DlgLotesFiscalesTests
     End Sub
 
     <Fact>
+    Public Sub ReporteZDeUnLoteAbiertoNoCierraLaPantalla()
+        Dim l = NuevoLote(7)
+        Dim dlg = Abrir(l)
+        Assert.Equal("ADMINISTRADOR", dlg.dgvLotes.Rows(0).Cells(dlg.Usuario.Index).FormattedValue)
+        dlg.ReporteZToolStripMenuItem.PerformClick()
+        Assert.True(dlg.Visible)
+        Assert.False(Cerrado(l))
+        dlg.Close()
+    End Sub
+
+    <Fact>
     Public Sub UnLoteQueNoSigueAlUltimoZNoSeCierra()
         Dim l = NuevoLote(5)
         Dim dlg = Abrir(l)

@@ -43,6 +43,7 @@ Public Class FrmCajaOperacionTests
         Dim op = TurnoDelCajero()
         Dim frm = Dialogos.Abrir(New FrmCajaOperacion())
         Assert.True(Buscar(frm, op, False))
+        Assert.Equal("CAJERO JUAN", frm.dgvCajaOperacion.CurrentRow.Cells(frm.colCOpUsuario.Index).FormattedValue)
         Dim fila = frm.dgvDetalle.Rows.Cast(Of DataGridViewRow).Single()
         Assert.Equal("CIERRE", CType(fila.DataBoundItem, caja_forma_pago).tipo)
         Assert.Equal("Detalle", fila.Cells(frm.colCFPDetalle.Index).Value)
