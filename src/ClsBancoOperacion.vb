@@ -219,15 +219,15 @@ Public Class ClsBancoOperacion
             ' For COBRO, or any other type, cuenta_id and importe stay 0.
             If .tipo = "TRANSFERENCIA" Or .tipo = "DEPOSITO" Then
                 cuenta_id = .Banco_sucursal_cuenta_destino.cuenta_id
-                importe = .importe
+                importe = .Banco_sucursal_cuenta_destino.Moneda.CotizarDePeso(.v_importePeso)
             ElseIf .tipo = "EXTRACCION" Then
                 cuenta_id = .Banco_sucursal_cuenta_origen.cuenta_id
                 importe = -.importe
             End If
 
-            ' The stored balance is the account balance up to tomorrow plus the signed amount. For
-            ' example, a balance of 1000 and an EXTRACCION of 200 store 800. COBRO keeps whatever
-            ' saldo it already had.
+            ' The stored balance is the account balance up to tomorrow plus the signed amount in the
+            ' account's currency. For example, a balance of 1000 and an EXTRACCION of 200 store 800.
+            ' COBRO keeps whatever saldo it already had.
             If .tipo <> "COBRO" Then
                 .saldo = libro_diario.getSaldoAFecha(getConn, cuenta_id, FechaHoy.AddDays(1), True) + importe
             End If
@@ -313,11 +313,11 @@ Public Class ClsBancoOperacion
 
             ' Posts the journal once per distinct base currency, not once per currency added. For
             ' example, if currency 1 and an account currency whose base is 1 were both added, they
-            ' form one group and ContableOperacionBancaria runs once.
+            ' form one group and ContableOperacionBancaria runs once. Each pass moves both sides in
+            ' its currency, so a cross-currency operation needs no currency purchase on top.
             For Each mon In lstMonedas.GroupBy(Function(m) m.v_Base_o_Moneda.id, Function(id, b) New With {id, .Group = b}).Select(Function(b) b.Group.First.v_Base_o_Moneda).ToList
                 ContableOperacionBancaria(mon)
             Next
-            RegistrarCompraMoneda()
         End With
     End Sub
 

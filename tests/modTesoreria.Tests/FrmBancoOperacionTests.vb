@@ -160,6 +160,39 @@ Public Class FrmBancoOperacionTests
     End Sub
 
     <Fact>
+    Public Sub DepositoDeDolaresEnCuentaEnPesos()
+        ' 100 U$S at the base rows' rate (1000) into a peso account: each account moves once.
+        Dim bsc = CuentaBancaria(1, 50000)
+        Apertura(11103, 2, 900)
+        Dim caja = Saldo(11101), dolares = Saldo(11103)
+        Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
+        ElegirId(frm.cbxCuentaOrigen, 11103)
+        frm.cbxBancoCuentaDestino.SelectedValue = bsc.id
+        frm.txtImporte.Text = "100"
+        frm.txtNroReferencia.Text = "DEP-USD-1"
+        Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                   Dim fb = CType(f, FrmBilletes)
+                                                   fb.txtDenominacion.Text = "100"
+                                                   fb.txtNroSerie.Text = Unico("US").Replace(" ", "")
+                                                   fb.btnAgregarBill.PerformClick()
+                                                   fb.btnAceptar.PerformClick()
+                                               End Sub))
+            Clic(frm.lklBilletes)
+        End Using
+        Using New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btnAceptar.PerformClick()
+        End Using
+        CerrarReportes()
+        Dim bo = UltimaOperacion()
+        Assert.Equal("DEP-USD-1", bo.nro_referencia)
+        Assert.True(Balanceado(bo.proceso_id))
+        Assert.Equal(dolares - 100D, Saldo(11103))
+        Assert.Equal(caja, Saldo(11101))
+        Assert.Equal(150000D, Saldo(bsc.cuenta_id))
+        Assert.Equal(150000D, bo.saldo)
+    End Sub
+
+    <Fact>
     Public Sub DepositoSinReferenciaNoSeGuarda()
         Dim bsc = CuentaBancaria(1)
         Apertura(11101, 1, 1000)
