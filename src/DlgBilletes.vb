@@ -23,9 +23,10 @@ Public Class DlgBilletes
         ' DataPropertyName, are shown.
         dgvBilletes.AutoGenerateColumns = False
         Call ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
-        dgvBilletes.DataSource = bgsBilletes
 
         cargargrilla()
+        ' The grid is bound once the binding source holds the typed list (Mono leaves the cells blank otherwise).
+        dgvBilletes.DataSource = bgsBilletes
 
     End Sub
     Sub cargargrilla()

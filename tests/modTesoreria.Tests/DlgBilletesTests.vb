@@ -33,6 +33,15 @@ Public Class DlgBilletesTests
     End Sub
 
     <Fact>
+    Public Sub LaGrillaMuestraLosBilletesAlAbrir()
+        Dim n1 = Nota(50)
+        Dim dlg = Dialogos.Abrir(New DlgBilletes(Sesion, 0, moneda.FillById(2, Sesion.getConn), Nothing))
+        Dim fila = dlg.dgvBilletes.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, billete).id = n1.id)
+        Assert.Equal(n1.nro_serie, fila.Cells(dlg.NroSerie.Index).FormattedValue)
+        dlg.Close()
+    End Sub
+
+    <Fact>
     Public Sub EligeBilletesEnExistenciaDesdeFrmBilletes()
         Dim n1 = Nota(100), n2 = Nota(100)
         Dim frm = Dialogos.Abrir(New FrmBilletes(moneda.FillById(2, Sesion.getConn), 200, Nothing, True, Sesion, False))
