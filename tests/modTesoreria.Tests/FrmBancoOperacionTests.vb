@@ -193,6 +193,20 @@ Public Class FrmBancoOperacionTests
     End Sub
 
     <Fact>
+    Public Sub SeVeEnteraAlAbrir()
+        ' Under Mono the data box was 0 px wide, the buttons off the left edge and the origin bank combo below its panel.
+        Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
+        For Each l In {frm.lklDeposito, frm.lklTransferencia}
+            Clic(l)
+            For Each c As Control In {frm.GroupBox2, frm.dtpFechaHora, frm.txtObservaciones, frm.btnAceptar, frm.btnCancelar, frm.cbxBancoCuentaOrigen, frm.lblBancoCuentaOrigen}
+                If c.Visible Then Assert.True(c.Parent.ClientRectangle.Contains(c.Bounds), l.Name & ": " & c.Name & " " & c.Bounds.ToString)
+            Next
+        Next
+        Assert.True(frm.cbxBancoCuentaOrigen.Visible)
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub DepositoSinReferenciaNoSeGuarda()
         Dim bsc = CuentaBancaria(1)
         Apertura(11101, 1, 1000)
