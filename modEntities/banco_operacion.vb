@@ -161,7 +161,7 @@ Public Class banco_operacion
 
     Public ReadOnly Property vRealizaAyN As String
         Get
-            Return UsuarioRealiza.nombre
+            Return UsuarioRealiza.ApeyNom
         End Get
     End Property
 

@@ -142,6 +142,7 @@ Public Class FrmBancoOperacionTests
         frm.cbxBancoCuentaDestino.SelectedValue = bsc.id
         frm.txtImporte.Text = "1500"
         frm.txtNroReferencia.Text = "DEP-EF-1"
+        frm.cbxUsuRealiza.SelectedValue = Sesion.Usuario.id
         Using d As New Dialogos(DialogResult.Yes, DialogResult.OK)
             frm.btnAceptar.PerformClick()
             Assert.Contains("éxito", d.Mensajes.Last())
@@ -156,7 +157,7 @@ Public Class FrmBancoOperacionTests
         Assert.Equal(1500D, Saldo(bsc.cuenta_id))
         Assert.Equal(caja - 1500D, Saldo(11101))
         Dim rpt = CerrarReportes()
-        Assert.Contains(rpt.Encabezado, Function(l) l.Contains("DEP-EF-1"))
+        Assert.Contains(rpt.Encabezado, Function(l) l.Contains("DEP-EF-1") AndAlso l.Contains("Realizó: ADMINISTRADOR"))
     End Sub
 
     <Fact>
