@@ -142,6 +142,7 @@ Public Class FrmBancoOperacionTests
         frm.cbxBancoCuentaDestino.SelectedValue = bsc.id
         frm.txtImporte.Text = "1500"
         frm.txtNroReferencia.Text = "DEP-EF-1"
+        frm.cbxUsuRealiza.SelectedValue = Sesion.Usuario.id
         Using d As New Dialogos(DialogResult.Yes, DialogResult.OK)
             frm.btnAceptar.PerformClick()
             Assert.Contains("éxito", d.Mensajes.Last())
@@ -156,7 +157,54 @@ Public Class FrmBancoOperacionTests
         Assert.Equal(1500D, Saldo(bsc.cuenta_id))
         Assert.Equal(caja - 1500D, Saldo(11101))
         Dim rpt = CerrarReportes()
-        Assert.Contains(rpt.Encabezado, Function(l) l.Contains("DEP-EF-1"))
+        Assert.Contains(rpt.Encabezado, Function(l) l.Contains("DEP-EF-1") AndAlso l.Contains("Realizó: ADMINISTRADOR"))
+    End Sub
+
+    <Fact>
+    Public Sub DepositoDeDolaresEnCuentaEnPesos()
+        ' 100 U$S at the base rows' rate (1000) into a peso account: each account moves once.
+        Dim bsc = CuentaBancaria(1, 50000)
+        Apertura(11103, 2, 900)
+        Dim caja = Saldo(11101), dolares = Saldo(11103)
+        Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
+        ElegirId(frm.cbxCuentaOrigen, 11103)
+        frm.cbxBancoCuentaDestino.SelectedValue = bsc.id
+        frm.txtImporte.Text = "100"
+        frm.txtNroReferencia.Text = "DEP-USD-1"
+        Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                   Dim fb = CType(f, FrmBilletes)
+                                                   fb.txtDenominacion.Text = "100"
+                                                   fb.txtNroSerie.Text = Unico("US").Replace(" ", "")
+                                                   fb.btnAgregarBill.PerformClick()
+                                                   fb.btnAceptar.PerformClick()
+                                               End Sub))
+            Clic(frm.lklBilletes)
+        End Using
+        Using New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btnAceptar.PerformClick()
+        End Using
+        CerrarReportes()
+        Dim bo = UltimaOperacion()
+        Assert.Equal("DEP-USD-1", bo.nro_referencia)
+        Assert.True(Balanceado(bo.proceso_id))
+        Assert.Equal(dolares - 100D, Saldo(11103))
+        Assert.Equal(caja, Saldo(11101))
+        Assert.Equal(150000D, Saldo(bsc.cuenta_id))
+        Assert.Equal(150000D, bo.saldo)
+    End Sub
+
+    <Fact>
+    Public Sub SeVeEnteraAlAbrir()
+        ' Under Mono the data box was 0 px wide, the buttons off the left edge and the origin bank combo below its panel.
+        Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
+        For Each l In {frm.lklDeposito, frm.lklTransferencia}
+            Clic(l)
+            For Each c As Control In {frm.GroupBox2, frm.dtpFechaHora, frm.txtObservaciones, frm.btnAceptar, frm.btnCancelar, frm.cbxBancoCuentaOrigen, frm.lblBancoCuentaOrigen}
+                If c.Visible Then Assert.True(c.Parent.ClientRectangle.Contains(c.Bounds), l.Name & ": " & c.Name & " " & c.Bounds.ToString)
+            Next
+        Next
+        Assert.True(frm.cbxBancoCuentaOrigen.Visible)
+        frm.Close()
     End Sub
 
     <Fact>
