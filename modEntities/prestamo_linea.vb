@@ -27,12 +27,12 @@ Public Class prestamo_linea
     End Property
 
     Private _v_ChequeMovimiento As cheque_movimiento
-    ''' <summary>The cheque movement of the line: the last one saved with its id, or a new one.</summary>
+    ''' <summary>The cheque movement of the line: a new one, of the cheque of the last one saved if any (receiving adds a movement).</summary>
     Public Property v_ChequeMovimiento As cheque_movimiento
         Get
             If _v_ChequeMovimiento Is Nothing Then
                 Dim lst As List(Of cheque_movimiento) = Nothing
-                _v_ChequeMovimiento = If(Listar(lst, "prestamo_linea_id").OrderBy(Function(m) m.id).LastOrDefault(), New cheque_movimiento)
+                _v_ChequeMovimiento = New cheque_movimiento With {.cheque_id = Listar(lst, "prestamo_linea_id").OrderBy(Function(m) m.id).Select(Function(m) m.cheque_id).LastOrDefault()}
             End If
             Return _v_ChequeMovimiento
         End Get

@@ -158,36 +158,37 @@ Public Class FrmAdministrarPrestamosTests
         adm.Close()
     End Sub
 
-    <Fact>
-    Public Sub OtorgarAOtraEmpresaYRecibirloAlla()
-        Dim suc = NuevaSucursalOtraEmpresa("SUCURSAL AMIGA")
-        Dim adm = Dialogos.Abrir(New FrmAdministrarPrestamos(Sesion))
+    ''' <summary>Grants loan nro to that branch: cash, and the cheque in cartera of that number when given.</summary>
+    Private Shared Function OtorgarASucursal(suc As sucursal, nro As String, efectivo As String, Optional nroCheque As String = "") As prestamo
+        Dim adm = Dialogos.Abrir(New FrmAdministrarPrestamos(ClsVariablesSesion.Instancia))
         Using dlg As New Dialogos(New Action(Of Form)(
             Sub(f)
                 Dim frm = CType(f, FrmPrestamo)
-                Using dlg2 As New Dialogos(DialogResult.Yes, DialogResult.OK)
+                Dim respuestas As New List(Of Object) From {DialogResult.Yes, DialogResult.OK}
+                If nroCheque <> "" Then respuestas.Insert(0, FrmTransferenciaTests.ElegirCheque(nroCheque))
+                Using dlg2 As New Dialogos(respuestas.ToArray())
                     frm.rbtSucursal.Checked = True
                     frm.cbxSucursal.SelectedValue = suc.id
-                    frm.txtNroPrestamo.Text = "INT-1"
+                    frm.txtNroPrestamo.Text = nro
                     frm.dtpVencimiento.Value = ClsMain.FechaHoy.AddMonths(1)
-                    AgregarLinea(frm, "EFECTIVO", "2500")
+                    AgregarLinea(frm, "EFECTIVO", efectivo)
+                    If nroCheque <> "" Then frm.cbxFormaPago.SelectedItem = frm.cbxFormaPago.Items.Cast(Of forma_pago).First(Function(x) x.tipo = "CHEQUE TERCERO")
                     frm.btnConfirmar.PerformClick()
                 End Using
             End Sub))
             adm.btnOtorgarPrestamo.PerformClick()
         End Using
         adm.Close()
-        Dim p = prestamo.FillList(ClsMain.Conexion()).Last(Function(x) x.nro_prestamo = "INT-1")
-        Assert.Equal(suc.entidad_id, p.entidad_id)
-        Assert.True(p.v_Interno)
-        Balancea(p.proceso_id)
+        Return prestamo.FillList(ClsMain.Conexion()).Last(Function(x) x.nro_prestamo = nro)
+    End Function
 
-        ' the other branch lists it among its requested loans and receives it into its register
+    ''' <summary>The other branch lists loan nro among its requested loans and receives it.</summary>
+    Private Shared Sub RecibirEn(suc As sucursal, nro As String)
         Dim otra = ClsVariablesSesion.Iniciar(1, suc.id)
         Try
             Dim adm2 = Dialogos.Abrir(New FrmAdministrarPrestamos(otra))
             VerSolicitados(adm2)
-            Dim fila = adm2.dgvPrestamos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(adm2.conNroPrestamo.Index).Value) = "INT-1")
+            Dim fila = adm2.dgvPrestamos.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(adm2.conNroPrestamo.Index).Value) = nro)
             adm2.dgvPrestamos.CurrentCell = fila.Cells(0)
             adm2.cmsPrestamos.Show(adm2.dgvPrestamos, New Point(5, 5))
             Assert.True(adm2.btnRecibirPrestamo.Enabled)
@@ -200,6 +201,18 @@ Public Class FrmAdministrarPrestamosTests
         Finally
             ClsVariablesSesion.Iniciar(1, 1)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub OtorgarAOtraEmpresaYRecibirloAlla()
+        Dim suc = NuevaSucursalOtraEmpresa("SUCURSAL AMIGA")
+        Dim p = OtorgarASucursal(suc, "INT-1", "2500")
+        Assert.Equal(suc.entidad_id, p.entidad_id)
+        Assert.True(p.v_Interno)
+        Balancea(p.proceso_id)
+
+        ' the other branch lists it among its requested loans and receives it into its register
+        RecibirEn(suc, "INT-1")
         p.Refresh()
         Assert.True(p.proceso_recibido_id > 0 AndAlso p.proceso_recibido_id <> p.proceso_id)
         Balancea(p.proceso_recibido_id)
@@ -207,6 +220,22 @@ Public Class FrmAdministrarPrestamosTests
         Assert.Contains(Tuple.Create(11101, CDec(2500), CDec(0), 1), a)
         Assert.Contains(Tuple.Create(21101, CDec(0), CDec(2500), 1), a)
         Assert.Equal(CLng(2), Valor("SELECT COUNT(*) FROM libro_diario WHERE proceso_id = @p0 AND sucursal_id = @p1", p.proceso_recibido_id, suc.id))
+    End Sub
+
+    <Fact>
+    Public Sub RecibirUnPrestamoConChequeLoIngresaAlla()
+        Dim suc = NuevaSucursalOtraEmpresa("SUCURSAL CHEQUE")
+        Dim chq = FrmTransferenciaTests.ChequeEnCartera("T-7101", 400)
+        Dim p = OtorgarASucursal(suc, "INT-2", "1000", "T-7101")
+        RecibirEn(suc, "INT-2")
+        p.Refresh()
+        Balancea(p.proceso_recibido_id)
+        Assert.Contains(Tuple.Create(11104, CDec(400), CDec(0), 1), Asiento(p.proceso_recibido_id))
+        ' the cheque left in transit and came into the other branch, tied to the entry received
+        chq.lstChequeMovimiento = Nothing
+        Assert.Equal({"INGRESO", "TRASLADO", "INGRESO"}, chq.lstChequeMovimiento.OrderBy(Function(m) m.id).Select(Function(m) m.Movimiento_estado.nombre).ToArray())
+        Assert.Equal(suc.id, chq.vUltimoMovimiento.sucursal_id)
+        Assert.Equal(p.proceso_recibido_id, chq.vUltimoMovimiento.LibroDiario.proceso_id)
     End Sub
 
     <Fact>
