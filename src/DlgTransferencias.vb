@@ -91,6 +91,8 @@ Public Class DlgTransferencias
         ' Pending means usuario_recibio = 0 and confirmed means > 0. The LinkVisited flag of each
         ' filter link is its on/off state, so with both off the grid is empty. The bound list is a
         ' copy, so changes to lstTransferencias only show after this runs again.
+        ' The position goes back to the first row: Mono fails when the old one is past the new list's end.
+        bgsTransferencias.Position = 0
         bgsTransferencias.DataSource = cls.lstTransferencias.Where(Function(t) (t.usuario_recibio = 0 And lklPendientes.LinkVisited) Or (t.usuario_recibio > 0 And lklConfirmadas.LinkVisited)).ToList
         bgsTransferencias.ResetBindings(False)
     End Sub

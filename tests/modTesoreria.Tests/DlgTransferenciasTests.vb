@@ -108,6 +108,30 @@ Public Class DlgTransferenciasTests
     End Sub
 
     <Fact>
+    Public Sub RecibirLaUltimaYVolverABuscar()
+        FrmTransferenciaTests.IngresarEfectivo(1, 1000)
+        Dim t1 = FrmTransferenciaTests.Enviar(Sesion, "110", "")
+        Dim t2 = FrmTransferenciaTests.Enviar(Sesion, "120", "")
+
+        Dim otra = ClsVariablesSesion.Iniciar(1, 2)
+        Try
+            Dim dlg = Dialogos.Abrir(New DlgTransferencias(otra))
+            Ver(dlg, dlg.lklRecibidas)
+            Elegir(dlg, t2)
+            Using d As New Dialogos(DialogResult.Yes, DialogResult.OK)
+                dlg.btnConfirmar.PerformClick()
+            End Using
+            ' searching again lists a shorter list while the last row was current
+            Ver(dlg, dlg.lklRecibidas)
+            Assert.NotNull(Fila(dlg, t1))
+            Assert.Null(Fila(dlg, t2))
+            dlg.Close()
+        Finally
+            ClsVariablesSesion.Iniciar(1, 1)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EliminarUnaPendienteDevuelveElCheque()
         FrmTransferenciaTests.IngresarEfectivo(1, 500)
         Dim chq = FrmTransferenciaTests.ChequeEnCartera("T-8201", 300)
