@@ -160,13 +160,13 @@ Public Class transferencia
 
     Public ReadOnly Property vApeyNomRegistro As String
         Get
-            Return If(usuario.FillById(usuario_registro, getConn)?.nombre, "")
+            Return If(usuario.FillById(usuario_registro, getConn)?.ApeyNom, "")
         End Get
     End Property
 
     Public ReadOnly Property vApeyNomRecibio As String
         Get
-            Return If(usuario.FillById(usuario_recibio, getConn)?.nombre, "")
+            Return If(usuario.FillById(usuario_recibio, getConn)?.ApeyNom, "")
         End Get
     End Property
 

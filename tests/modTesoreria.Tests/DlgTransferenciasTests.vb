@@ -51,6 +51,7 @@ Public Class DlgTransferenciasTests
             dlg.btnImprimir.PerformClick()
             Dim rpt = Application.OpenForms.Cast(Of Form).Last(Function(x) x.Name = "FrmConsultaReports")
             Assert.Contains("Transferencia Nro: " & t.v_nro_transferencia, Buscar(Of TextBox)(rpt).Text)
+            Assert.Contains("Registró: ADMINISTRADOR   Recibió: ADMINISTRADOR", Buscar(Of TextBox)(rpt).Text)
             CerrarReportes()
             dlg.Close()
         Finally
