@@ -333,10 +333,12 @@ Public Class FrmPrestamo
     End Sub
 
     Private Sub btnQuitarLinea_Click(sender As Object, e As EventArgs) Handles btnQuitarLinea.Click
+        ' Unbinding raises SelectionChanged, which clears Cls.PrestamoLinea, so the line is kept first.
+        Dim linea = Cls.PrestamoLinea
         dgvLineas.DataSource = Nothing
         ' The grid is unbound around Remove so it rebinds to the shortened list and the total is
         ' recalculated.
-        Cls.Prestamo.lst_PrestamoLinea.Remove(Cls.PrestamoLinea)
+        Cls.Prestamo.lst_PrestamoLinea.Remove(linea)
         dgvLineas.DataSource = Cls.Prestamo.lst_PrestamoLinea
     End Sub
 

@@ -239,6 +239,20 @@ Public Class FrmAdministrarPrestamosTests
     End Sub
 
     <Fact>
+    Public Sub QuitarSacaLaLineaElegida()
+        Dim frm = Dialogos.Abrir(New FrmPrestamo("OTORGADO", True))
+        AgregarLinea(frm, "EFECTIVO", "100")
+        AgregarLinea(frm, "EFECTIVO", "250")
+        frm.dgvLineas.CurrentCell = frm.dgvLineas.Rows(0).Cells(0)
+        frm.cmsLineas.Show(frm.dgvLineas, New Point(5, 5))
+        frm.cmsLineas.Close()
+        frm.btnQuitarLinea.PerformClick()
+        Assert.Equal(1, frm.dgvLineas.Rows.Count)
+        Assert.Equal(CDec(250), CDec(frm.lblTotal.Text))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub SinEntidadNoSeGuarda()
         Dim antes = CInt(Valor("SELECT COUNT(*) FROM prestamo"))
         Dim frm = Dialogos.Abrir(New FrmPrestamo("OTORGADO", True))
