@@ -338,6 +338,8 @@ Public Class FrmPrestamo
         dgvLineas.DataSource = Nothing
         ' The grid is unbound around Remove so it rebinds to the shortened list and the total is
         ' recalculated.
+        ' The position goes back to the first row: Mono fails when the old one is past the new list's end.
+        BindingContext(Cls.Prestamo.lst_PrestamoLinea).Position = 0
         Cls.Prestamo.lst_PrestamoLinea.Remove(linea)
         dgvLineas.DataSource = Cls.Prestamo.lst_PrestamoLinea
     End Sub

@@ -243,12 +243,15 @@ Public Class FrmAdministrarPrestamosTests
         Dim frm = Dialogos.Abrir(New FrmPrestamo("OTORGADO", True))
         AgregarLinea(frm, "EFECTIVO", "100")
         AgregarLinea(frm, "EFECTIVO", "250")
-        frm.dgvLineas.CurrentCell = frm.dgvLineas.Rows(0).Cells(0)
-        frm.cmsLineas.Show(frm.dgvLineas, New Point(5, 5))
-        frm.cmsLineas.Close()
-        frm.btnQuitarLinea.PerformClick()
-        Assert.Equal(1, frm.dgvLineas.Rows.Count)
-        Assert.Equal(CDec(250), CDec(frm.lblTotal.Text))
+        ' the last line, then the only one left
+        For Each total In {100, 0}
+            frm.dgvLineas.CurrentCell = frm.dgvLineas.Rows(frm.dgvLineas.Rows.Count - 1).Cells(0)
+            frm.cmsLineas.Show(frm.dgvLineas, New Point(5, 5))
+            frm.cmsLineas.Close()
+            frm.btnQuitarLinea.PerformClick()
+            Assert.Equal(CDec(total), CDec(frm.lblTotal.Text))
+        Next
+        Assert.Equal(0, frm.dgvLineas.Rows.Count)
         frm.Dispose()
     End Sub
 
