@@ -245,7 +245,7 @@ Public Class FrmAdministrarPrestamosTests
         AgregarLinea(frm, "EFECTIVO", "250")
         ' the last line, then the only one left
         For Each total In {100, 0}
-            frm.dgvLineas.CurrentCell = frm.dgvLineas.Rows(frm.dgvLineas.Rows.Count - 1).Cells(0)
+            IrAUltimaFila(frm.dgvLineas)
             frm.cmsLineas.Show(frm.dgvLineas, New Point(5, 5))
             frm.cmsLineas.Close()
             frm.btnQuitarLinea.PerformClick()
