@@ -241,12 +241,12 @@ INSERT INTO proceso (id, comprobante, fechahora, fecha_operacion) VALUES (1101, 
 INSERT INTO factura (id, nro_factura, tipo, tipo_factura, fecha, vencimiento, sucursal_id, entidad_id, usuario_id, conciliado, proceso_id) VALUES
   (1101, '0001-00000101', 'A', 'VENTA', '2026-01-02', '2026-02-02', 1, 1101, 1, 1, 1101);
 INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, cuota, cuotas, fechahora) VALUES
-  (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2026-02-02', 'FC A 0001-00000101', 1, 2, '2026-01-02'),
-  (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2027-03-02', 'FC A 0001-00000101', 2, 2, '2026-01-02'),
-  (41301, 0, 12000, 1101, 1, 1101, 1, 1, '2026-01-02', 'FC A 0001-00000101', 0, 0, '2026-01-02');
+  (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2026-02-02', 'A 0001-00000101', 1, 2, '2026-01-02'),
+  (11201, 6000, 0, 1101, 1, 1101, 1, 1, '2027-03-02', 'A 0001-00000101', 2, 2, '2026-01-02'),
+  (41301, 0, 12000, 1101, 1, 1101, 1, 1, '2026-01-02', 'A 0001-00000101', 0, 0, '2026-01-02');
 INSERT INTO proceso (id, comprobante, fechahora, fecha_operacion) VALUES (1102, 'FC X 0002-00000102', '2026-01-03', '2026-01-03');
 INSERT INTO factura (id, nro_factura, tipo, tipo_factura, fecha, vencimiento, sucursal_id, entidad_id, usuario_id, conciliado, proceso_id) VALUES
   (1102, '0002-00000102', 'X', 'VENTA', '2026-01-03', '2026-02-03', 1, 1101, 1, 0, 1102);
 INSERT INTO libro_diario (cuenta_id, debe, haber, proceso_id, sucursal_id, entidad_id, moneda_id, conciliado, vencimiento, comprobante, cuota, cuotas, fechahora) VALUES
-  (11201, 1000, 0, 1102, 1, 1101, 1, 0, '2026-02-03', 'FC X 0002-00000102', 1, 1, '2026-01-03'),
-  (41301, 0, 1000, 1102, 1, 1101, 1, 0, '2026-01-03', 'FC X 0002-00000102', 0, 0, '2026-01-03');
+  (11201, 1000, 0, 1102, 1, 1101, 1, 0, '2026-02-03', 'X 0002-00000102', 1, 1, '2026-01-03'),
+  (41301, 0, 1000, 1102, 1, 1101, 1, 0, '2026-01-03', 'X 0002-00000102', 0, 0, '2026-01-03');

@@ -88,10 +88,10 @@ Public Class cliente
         Return EsFormaPagoAceptada(fp)
     End Function
 
-    ''' <summary>The client's current-account debt: debe - haber on the CTA CTE accounts.</summary>
-    Public Function Saldo() As Decimal
+    ''' <summary>The client's current-account debt: debe - haber on the CTA CTE accounts; only the rows of one conciliado when given.</summary>
+    Public Function Saldo(Optional conciliado As Boolean? = Nothing) As Decimal
         Return CDec(If(Escalar("SELECT COALESCE(SUM(debe - haber), 0) FROM libro_diario WHERE entidad_id = @p0 " &
-                               "AND cuenta_id IN (SELECT cuenta_id FROM forma_pago WHERE tipo = 'CTA CTE')", getConn, id), 0D))
+                               "AND cuenta_id IN (SELECT cuenta_id FROM forma_pago WHERE tipo = 'CTA CTE') AND (@p1 IS NULL OR conciliado = @p1)", getConn, id, conciliado), 0D))
     End Function
 
     Public Shared Function FillListByClienteIds(ids As List(Of Integer), conn As MySqlConnection) As List(Of cliente)

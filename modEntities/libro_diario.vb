@@ -254,6 +254,12 @@ Public Class libro_diario
     End Function
 
 #Region "Asientos"
+    ''' <summary>A line written with no fechahora takes the time it is written.</summary>
+    Public Overrides Function Insert(conn As MySqlConnection, trn As MySqlTransaction) As Integer
+        If fechahora <= #1/1/1900# Then fechahora = ClsMain.FechaHora
+        Return MyBase.Insert(conn, trn)
+    End Function
+
     ''' <summary>
     ''' Posts an entry: refuses it unless debe and haber add up the same in each currency, then
     ''' deletes the lines marked "D", inserts the new ones and updates the saved ones, setting
@@ -391,9 +397,10 @@ Public Class libro_diario
 #Region "Cuentas corrientes"
     ''' <summary>
     ''' A client's instalments (lines with cuota > 0), one row per comprobante, cuota and currency
-    ''' (and account when agrupar), with debe and haber summed and the ids of the summed lines in
-    ''' group_concat_id. Filters: lines left out by id, accounts (ids separated by commas),
-    ''' branches, conciliado, due up to hasta, comprobantes, one account, only due ones; soloImpagas
+    ''' (and account when agrupar), with debe and haber summed, the ids of the summed lines in
+    ''' group_concat_id, and the invoice and instalment (factura_id, nro_cuota). Filters: lines left
+    ''' out by id, accounts (ids separated by commas), branches, conciliado, due up to hasta,
+    ''' comprobantes (or the invoice numbers they carry), one account, only due ones; soloImpagas
     ''' keeps the rows whose balance is not zero.
     ''' </summary>
     Public Shared Function FillListByCuotasCliente(conn As MySqlConnection, entidad_id As Integer, lstIdsExcluir As List(Of Integer),
@@ -404,14 +411,18 @@ Public Class libro_diario
         Dim sql = "SELECT MIN(id) AS id, " & If(agrupar, "cuenta_id", "MIN(cuenta_id) AS cuenta_id") & ", entidad_id, comprobante, cuota," &
                   " MAX(cuotas) AS cuotas, MIN(vencimiento) AS vencimiento, moneda_id, MIN(sucursal_id) AS sucursal_id, MIN(proceso_id) AS proceso_id," &
                   " MIN(conciliado) AS conciliado, MIN(fechahora) AS fechahora, " & If(agrupar, "cuenta_id", "MIN(cuenta_id)") & " AS grupo_cuenta_id," &
-                  " SUM(debe) AS debe, SUM(haber) AS haber, GROUP_CONCAT(id ORDER BY id) AS group_concat_id" &
+                  " SUM(debe) AS debe, SUM(haber) AS haber, GROUP_CONCAT(id ORDER BY id) AS group_concat_id, cuota AS nro_cuota," &
+                  " (SELECT MAX(f.id) FROM factura f WHERE f.entidad_id = libro_diario.entidad_id AND TRIM(CONCAT(f.tipo, ' ', f.nro_factura)) = libro_diario.comprobante) AS factura_id" &
                   " FROM libro_diario WHERE entidad_id = @p0 AND cuota > 0"
         If lstIdsExcluir IsNot Nothing AndAlso lstIdsExcluir.Count > 0 Then sql &= " AND id NOT IN (" & Marcas(valores, lstIdsExcluir) & ")"
         If Not String.IsNullOrWhiteSpace(cuentas) Then sql &= " AND cuenta_id IN (" & Marcas(valores, IdsDeTexto(cuentas)) & ")"
         If lstSucursales IsNot Nothing AndAlso lstSucursales.Count > 0 Then sql &= " AND sucursal_id IN (" & Marcas(valores, lstSucursales.Select(Function(s) s.id)) & ")"
         If conciliados.HasValue Then sql &= " AND conciliado = " & Marca(valores, conciliados.Value)
         If hasta.HasValue AndAlso hasta.Value > #1/1/1900# Then sql &= " AND vencimiento <= " & Marca(valores, hasta.Value)
-        If lstComprobantes IsNot Nothing AndAlso lstComprobantes.Count > 0 Then sql &= " AND comprobante IN (" & Marcas(valores, lstComprobantes) & ")"
+        If lstComprobantes IsNot Nothing AndAlso lstComprobantes.Count > 0 Then
+            Dim marcasComprobantes = Marcas(valores, lstComprobantes)
+            sql &= " AND (comprobante IN (" & marcasComprobantes & ") OR comprobante IN (SELECT TRIM(CONCAT(tipo, ' ', nro_factura)) FROM factura WHERE nro_factura IN (" & marcasComprobantes & ")))"
+        End If
         If cuenta_id <> 0 Then sql &= " AND cuenta_id = " & Marca(valores, cuenta_id)
         If soloVencidas Then sql &= " AND vencimiento < " & Marca(valores, ClsMain.FechaHoy)
         sql &= " GROUP BY entidad_id, comprobante, cuota, moneda_id" & If(agrupar, ", cuenta_id", "")

@@ -54,6 +54,14 @@ Public Class proceso
         End Set
     End Property
 
+    Private _Usuario As usuario
+    ''' <summary>The user who registered the process.</summary>
+    Public ReadOnly Property Usuario As usuario
+        Get
+            Return Navegar(_Usuario, usuario_id)
+        End Get
+    End Property
+
     Public ReadOnly Property v_CategoriaNombre As String
         Get
             Return Proceso_cat.nombre

@@ -193,9 +193,10 @@ Public Class recibo
         End Get
     End Property
 
+    ''' <summary>Who registered the receipt (its proceso's user); Usuario is its collector.</summary>
     Public ReadOnly Property vUsuarioNombre As String
         Get
-            Return Usuario.ApeyNom
+            Return Proceso.Usuario.ApeyNom
         End Get
     End Property
 

@@ -12,7 +12,7 @@ Public Class ClsVentaContable
         Dim conn = ClsVarSes.getConn
         Dim trn = ClsVarSes.gettrn
         Dim ctaDeudores = CInt(parametro.GetValor("CUENTA DEUDORES POR VENTAS", "11201", "Cuenta contable de los créditos por ventas a clientes."))
-        Dim comprobante = "FACTURA " & Factura.tipo & " " & Factura.nro_factura
+        Dim comprobante = Factura.vNroComprobanteContable
         Dim asiento As New List(Of libro_diario)
         For Each fl In Factura.lst_FacturaLinea.Where(Function(l) New moneda(l.moneda_id).TienenMismaBase(Mon))
             If fl.Servicio.cuenta_id = 0 Then Throw New Exception("El concepto de la línea """ & fl.descripcion & """ no tiene cuenta contable.")

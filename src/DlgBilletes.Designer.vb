@@ -97,6 +97,8 @@ Partial Class DlgBilletes
         '
         Me.txtNSerie.Name = "txtNSerie"
         Me.txtNSerie.Size = New System.Drawing.Size(200, 25)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtNSerie.TextBox.MinimumSize = Me.txtNSerie.Size
         '
         'btnBuscar
         '

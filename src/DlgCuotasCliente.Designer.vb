@@ -75,6 +75,7 @@ Partial Class DlgCuotasCliente
         Me.colProcesoCat = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Sucursal = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colObservaciones = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.GridFinder1 = New modTesoreria.GridFinder()
         CType(Me.dgvCuotas, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.spl, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.spl.Panel1.SuspendLayout()
@@ -606,11 +607,19 @@ Partial Class DlgCuotasCliente
         Me.colObservaciones.ReadOnly = True
         Me.colObservaciones.Width = 116
         '
+        'GridFinder1
+        '
+        Me.GridFinder1.Location = New System.Drawing.Point(378, 500)
+        Me.GridFinder1.Name = "GridFinder1"
+        Me.GridFinder1.Size = New System.Drawing.Size(225, 30)
+        Me.GridFinder1.TabIndex = 8
+        '
         'DlgCuotasCliente
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(48, Byte), Integer), CType(CType(48, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(784, 561)
+        Me.Controls.Add(Me.GridFinder1)
         Me.Controls.Add(Me.TableLayoutPanel2)
         Me.Controls.Add(Me.tstExportar)
         Me.Controls.Add(Me.TableLayoutPanel1)

@@ -95,6 +95,7 @@ Public Class DlgCuotasCliente
     Private Sub DlgCuenta_Load(sender As Object, e As EventArgs) Handles Me.Load
         modEstilos.ClsEstilo.AplicarEstilo(Me, ClsVariablesSesion.Instancia)
         lblIntereses.Visible = False
+        GridFinder1.Grilla = dgvCuotas
 
         dgvFacturaLinea.AutoGenerateColumns = False
 

@@ -148,6 +148,8 @@ Partial Class DlgPagoVale
         Me.txtBuscar.Margin = New System.Windows.Forms.Padding(5, 0, 1, 0)
         Me.txtBuscar.Name = "txtBuscar"
         Me.txtBuscar.Size = New System.Drawing.Size(250, 25)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtBuscar.TextBox.MinimumSize = Me.txtBuscar.Size
         '
         'DlgPagoVale
         '

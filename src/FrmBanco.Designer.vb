@@ -76,6 +76,8 @@ Partial Class FrmBanco
         '
         Me.txtNombreBus.Name = "txtNombreBus"
         Me.txtNombreBus.Size = New System.Drawing.Size(100, 25)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtNombreBus.TextBox.MinimumSize = Me.txtNombreBus.Size
         '
         'ToolStripButton1
         '

@@ -108,8 +108,12 @@ Partial Public Class FrmCobranzas
         Me.Text = If(conciliadoRecibo, "Cobranza", "Cobranza (Recibo Prueba)")
         lblClienteNyA.Text = Cls.Cliente.ApeyNom
         lblCUIT.Text = CStr(Cls.Cliente.Entidad.nro_documento)
-        SaldoActual = Cls.Cliente.Saldo()
-        lblSaldo.Text = String.Format("Saldo: {0:c}", SaldoActual)
+        Dim saldoEnRecibo = Cls.SaldoEnRecibo
+        lblSaldo.Visible = saldoEnRecibo.HasValue
+        If saldoEnRecibo.HasValue Then
+            SaldoActual = Cls.Cliente.Saldo(If(saldoEnRecibo.Value, conciliadoRecibo, New Boolean?))
+            lblSaldo.Text = String.Format("Saldo: {0:c}", SaldoActual)
+        End If
 
         dgvReciboLinea.AutoGenerateColumns = False
         dgvPago.AutoGenerateColumns = False

@@ -392,6 +392,8 @@ Partial Class FrmFiscal
         '
         Me.txtNombreBus.Name = "txtNombreBus"
         Me.txtNombreBus.Size = New System.Drawing.Size(100, 25)
+        ' Mono sizes a tool-strip text box by its text: the minimum keeps the width above.
+        Me.txtNombreBus.TextBox.MinimumSize = Me.txtNombreBus.Size
         '
         'btnBuscar
         '

@@ -89,7 +89,7 @@ Public Class ClsZalritix
         r.nro_recibo = pv.vNro & "-" & r.ReturnLastNro().ToString("00000000")
         r.setAdicional("pago_zalritix_id", pa.id)
         r.lst_ReciboLinea = New List(Of recibo_linea) From {
-            New recibo_linea With {.factura_id = fac.id, .comprobante = fac.tipo & " " & fac.nro_factura, .cuenta_id = deuda.cuenta_id,
+            New recibo_linea With {.factura_id = fac.id, .comprobante = fac.vNroComprobanteContable, .cuenta_id = deuda.cuenta_id,
                                    .moneda_id = deuda.moneda_id, .importe = pa.importe, .vencimiento = deuda.vencimiento, .cuota = deuda.cuota,
                                    .descripcion = "Cbte. " & fac.nro_factura}}
         r.lst_Pago = New List(Of pago) From {New pago With {.importe = pa.importe, .forma_pago_id = pa.forma_pago_id, .Forma_pago = pa.Forma_pago}}

@@ -8,7 +8,10 @@ Public Class CajasDeBusquedaTests
     Public Sub LasCajasDeBusquedaTienenSuAnchoYNoTapanOtroBoton()
         Dim tg = Dialogos.Abrir(New FrmTiposGasto(Sesion)), ti = Dialogos.Abrir(New FrmTiposIngreso(Sesion)), ma = Dialogos.Abrir(New FrmMaterial(Sesion))
         Dim im = Dialogos.Abrir(New FrmImpuesto(Sesion)), cd = Dialogos.Abrir(New frmCredDeb(Sesion)), re = Dialogos.Abrir(New FrmRetencion)
-        For Each caja In {tg.txtGastoTipoBusq, ti.txtGastoTipoBusq, ma.txtbuscar, im.txtNombreBus, cd.txtBuscar, re.txtNombreBus}
+        Dim ba = Dialogos.Abrir(New FrmBanco(Sesion)), fi = Dialogos.Abrir(New FrmFiscal(Sesion))
+        Dim bi = Dialogos.Abrir(New DlgBilletes(Sesion, 0, modEntities.moneda.FillById(2, Sesion.getConn), Nothing)), pv = Dialogos.Abrir(New DlgPagoVale(Sesion))
+        For Each caja In {tg.txtGastoTipoBusq, ti.txtGastoTipoBusq, ma.txtbuscar, im.txtNombreBus, cd.txtBuscar, re.txtNombreBus,
+                          ba.txtNombreBus, fi.txtNombreBus, bi.txtNSerie, pv.txtBuscar}
             Assert.True(caja.Width >= 100, caja.Owner.FindForm().Name & " " & caja.Width)
             Assert.DoesNotContain(caja.Owner.Items.Cast(Of ToolStripItem), Function(i) i IsNot caja AndAlso i.Visible AndAlso i.Bounds.IntersectsWith(caja.Bounds))
             caja.Owner.FindForm().Close()

@@ -8,7 +8,7 @@ Public Module CobranzasDatos
         Base.Valor("INSERT INTO entidad (apellido, nombre, adicionales) VALUES ('CLIENTE', 'DE COBRANZAS', '{""EMAIL"":""cliente@example.com""}')")
         Dim id = CInt(Base.Valor("SELECT LAST_INSERT_ID()"))
         Base.Valor("INSERT INTO cliente (id, cupo) VALUES (@p0, 100000)", id)
-        Dim comp = "FC A 0001-" & id.ToString("00000000")
+        Dim comp = "A 0001-" & id.ToString("00000000")
         Base.Valor("INSERT INTO proceso (comprobante, fechahora, fecha_operacion) VALUES (@p0, '2026-01-02', '2026-01-02')", comp)
         Dim proc = CInt(Base.Valor("SELECT LAST_INSERT_ID()"))
         Base.Valor("INSERT INTO factura (nro_factura, tipo, tipo_factura, fecha, vencimiento, sucursal_id, entidad_id, usuario_id, conciliado, proceso_id) " &

@@ -125,7 +125,7 @@ Public Class FrmAdmCobranzasTests
         Assert.NotNull(Valor("SELECT id FROM log WHERE accion = 'CONCILIAR RECIBO PRUEBA' AND observacion LIKE @p0", "%" & rec.nro_recibo))
         Assert.True(AsientoCobranzaBalanceado(r.proceso_id))
         ' The re-posted entry still settles the instalment: same voucher, instalment and branch.
-        Assert.Equal("FC A 0001-" & cli.id.ToString("00000000"),
+        Assert.Equal("A 0001-" & cli.id.ToString("00000000"),
                      Valor("SELECT comprobante FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11201 AND cuota = 1 AND sucursal_id = 1", r.proceso_id))
         Assert.Equal(0D, DeudaCuota(cli, 1))
         frm.Close()
