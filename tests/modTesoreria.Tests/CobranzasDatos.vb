@@ -28,8 +28,9 @@ Public Module CobranzasDatos
         Return CDec(Base.Valor("SELECT COALESCE(SUM(debe - haber), 0) FROM libro_diario WHERE entidad_id = @p0 AND cuenta_id = 11201 AND cuota = @p1", cli.id, cuota))
     End Function
 
-    ''' <summary>The client's first instalment collected in cash in a receipt saved as FrmCobranzas saves it.</summary>
-    Public Function ReciboNuevo(cli As cliente, Optional sucursal_id As Integer = 1, Optional conciliado As Boolean = True, Optional contabilizar As Boolean = True) As recibo
+    ''' <summary>The client's first instalment (or importe of it) collected in cash in a receipt saved as FrmCobranzas saves it.</summary>
+    Public Function ReciboNuevo(cli As cliente, Optional sucursal_id As Integer = 1, Optional conciliado As Boolean = True, Optional contabilizar As Boolean = True,
+                                Optional importe As Decimal = 0) As recibo
         Dim cls As New ClsCobranzas(ClsVariablesSesion.Instancia) With {.Cliente = cli}
         cls.CargarCuotas(False, Nothing, Nothing, False)
         Dim pv = pto_vta.FillListBySucursal(sucursal_id, ClsMain.Conexion()).First(Function(p) p.pto_vta_grupo_id = pto_vta_grupo.Cobranza AndAlso p.conciliado = conciliado)
@@ -38,6 +39,7 @@ Public Module CobranzasDatos
                                       .lst_ReciboLinea = New List(Of recibo_linea), .lst_Pago = New List(Of pago)}
         cls.Recibo.nro_recibo = pv.vNro & "-" & cls.ReturnLastNro().ToString("00000000")
         cls.AgregarCuotaARecibo(cls.lst_LibroDiario.First(Function(l) l.cuota = 1))
+        If importe > 0 Then cls.Recibo.lst_ReciboLinea(0).importe = importe
         Dim fp = forma_pago.FillById(1, ClsMain.Conexion())
         cls.Recibo.lst_Pago.Add(New pago With {.Forma_pago = fp, .forma_pago_id = fp.id, .importe = cls.Recibo.v_total})
         cls.IniciarTrn()

@@ -96,6 +96,18 @@ Public Class FrmAdmCobranzasTests
         End Using
         Assert.Equal(fecha, CDate(Valor("SELECT fechahora FROM recibo WHERE id = @p0", r.id)).Date)
 
+        ' A new collector: Usuario still names who registered the receipt.
+        frm.dgvRecibos.CurrentCell = frm.dgvRecibos.Rows(0).Cells(0)
+        Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                     Dim cbx = Buscar(Of ComboBox)(f)
+                                                     cbx.SelectedIndex = cbx.FindStringExact("CAJERO JUAN")
+                                                     Buscar(Of Button)(f, "Aceptar").PerformClick()
+                                                 End Sub), DialogResult.OK)
+            frm.btnModificarCobradorRecibo.PerformClick()
+        End Using
+        Assert.Equal("CAJERO JUAN", frm.dgvRecibos.Rows(0).Cells(frm.colCobrador.Index).Value)
+        Assert.Equal("ADMINISTRADOR", frm.dgvRecibos.Rows(0).Cells(frm.DataGridViewTextBoxColumn20.Index).Value)
+
         frm.dgvRecibos.CurrentCell = frm.dgvRecibos.Rows(0).Cells(0)
         Using New Dialogos(DialogResult.Yes, DialogResult.OK)
             frm.btnEliminarRecibo.PerformClick()

@@ -129,6 +129,8 @@ Public Class FrmCierreCajaTests
         Assert.Equal(100D, fact.lst_Pago.Sum(Function(p) p.importe))
         Assert.True(AsientosBalanceados({fact.proceso_id}))
         Assert.Equal(100D, CDec(Valor("SELECT SUM(haber) FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 41201", fact.proceso_id)))
+        ' Booked under the invoice's own comprobante, which its receipts credit.
+        Assert.Equal(fact.vNroComprobanteContable, CStr(Valor("SELECT MIN(comprobante) FROM libro_diario WHERE proceso_id = @p0", fact.proceso_id)))
         Assert.Equal(5000D, libro_diario.FillListSaldosEfectivo(Sesion.getConn, 1, op.caja_id).Where(Function(l) l.cuenta_id = 11101).Sum(Function(l) l.debe - l.haber))
     End Sub
 

@@ -71,4 +71,20 @@ Public Class FrmCobranzasTests
         frm.btnCancelar.PerformClick()
         Assert.Null(Valor("SELECT id FROM recibo WHERE cliente_id = @p0", cli.id))
     End Sub
+
+    <Fact>
+    Public Sub ElSaldoSigueAlParametroSaldoCtaCteEnRecibo()
+        Dim cli = ClienteConFactura(1000)
+        Valor("INSERT INTO libro_diario (cuenta_id, debe, entidad_id, moneda_id, conciliado) VALUES (11411, 500, @p0, 1, 1), (11411, 300, @p0, 1, 0)", cli.id)
+        parametro.GetValor("SALDO CTA CTE EN RECIBO")
+        ' Empty: no balance; 0: the whole balance; 1: the balance of the receipt's colour.
+        For Each caso In {({"", ""}), ({"0", "800"}), ({"1", "500"})}
+            Valor("UPDATE parametro SET valor = @p0 WHERE nombre = 'SALDO CTA CTE EN RECIBO'", caso(0))
+            Dim frm = Abrir(cli)
+            Assert.Equal(caso(1) <> "", frm.lblSaldo.Visible)
+            Assert.Contains(caso(1), frm.lblSaldo.Text)
+            frm.btnCancelar.PerformClick()
+        Next
+        Valor("UPDATE parametro SET valor = '' WHERE nombre = 'SALDO CTA CTE EN RECIBO'")
+    End Sub
 End Class

@@ -15,12 +15,31 @@ Public Class FrmRendicionCobranzasContratosTests
         frm.txtNroRecibo.Text = r.nro_recibo
         frm.btnBuscarRecibo.PerformClick()
         Assert.Equal(1, frm.dgvRecibos.Rows.Count)
+        ' The invoice still owes instalment 2: Ver Detalle Deuda opens the client's instalments.
+        Assert.Equal("SI", frm.dgvRecibos.Rows(0).Cells(frm.colTieneCuotasImpagas.Index).Value)
+        frm.cmsDgvRecibos.Show(frm.dgvRecibos, Point.Empty)
+        Assert.True(frm.btnVerDetalleDeuda.Enabled)
+        frm.cmsDgvRecibos.Close()
+        Dim cuotasAbiertas = 0
+        Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                   cuotasAbiertas = CType(f, DlgCuotasCliente).dgvCuotas.Rows.Count
+                                                   Dialogos.Responder(f, DialogResult.Cancel)
+                                               End Sub))
+            frm.btnVerDetalleDeuda.PerformClick()
+        End Using
+        Assert.Equal(2, cuotasAbiertas)
         Using d As New Dialogos(DialogResult.Yes, DialogResult.OK)
             frm.btnConfirmar.PerformClick()
             Assert.Contains("La rendición se realizó con éxito", d.Mensajes.Last())
         End Using
         Assert.True(AsientoCobranzaBalanceado(r.proceso_id))
         Assert.Equal(0D, DeudaCuota(cli, 1))
+        ' The credit is written under the invoice's own comprobante: only instalment 2 is left, with no loose credit.
+        Dim dlg = Dialogos.Abrir(New DlgCuotasCliente(cli, True, Nothing, False, True, True, False, False))
+        Assert.Equal("2/2", dlg.dgvCuotas.Rows.Cast(Of DataGridViewRow).Single().Cells(dlg.cuota_cuotas.Index).FormattedValue)
+        dlg.Close()
+        ' So is the base invoice of the README's example.
+        Assert.Equal(factura.FillById(1101, Sesion.getConn).vNroComprobanteContable, CStr(Valor("SELECT MIN(comprobante) FROM libro_diario WHERE proceso_id = 1101")))
         Assert.Equal(op.id, CInt(Valor("SELECT caja_operacion_id FROM proceso WHERE id = @p0", r.proceso_id)))
         Dim dev = CInt(Valor("SELECT d.id FROM devengamiento d JOIN devengamiento_proceso dp ON dp.devengamiento_id = d.id WHERE dp.proceso_id = @p0 AND d.tipo = 'RENDICION COBRANZAS CONTRATOS'", r.proceso_id))
         Assert.NotEqual(0, dev)
