@@ -957,6 +957,7 @@ CREATE TABLE recibo_linea (
   comprobante VARCHAR(50) NOT NULL DEFAULT '',
   cuenta_id INT NOT NULL DEFAULT 0,
   cuota INT NOT NULL DEFAULT 0,
+  nro_cuota INT NOT NULL DEFAULT 0,
   moneda_id INT NOT NULL DEFAULT 0,
   importe DECIMAL(18,2) NOT NULL DEFAULT 0,
   vencimiento DATETIME NOT NULL DEFAULT '1900-01-01',

@@ -398,7 +398,7 @@ Public Class libro_diario
     ''' <summary>
     ''' A client's instalments (lines with cuota > 0), one row per comprobante, cuota and currency
     ''' (and account when agrupar), with debe and haber summed, the ids of the summed lines in
-    ''' group_concat_id, and the invoice and instalment (factura_id, nro_cuota). Filters: lines left
+    ''' group_concat_id, the invoice of the comprobante (factura_id) and nro_cuota. Filters: lines left
     ''' out by id, accounts (ids separated by commas), branches, conciliado, due up to hasta,
     ''' comprobantes (or the invoice numbers they carry), one account, only due ones; soloImpagas
     ''' keeps the rows whose balance is not zero.
@@ -411,7 +411,7 @@ Public Class libro_diario
         Dim sql = "SELECT MIN(id) AS id, " & If(agrupar, "cuenta_id", "MIN(cuenta_id) AS cuenta_id") & ", entidad_id, comprobante, cuota," &
                   " MAX(cuotas) AS cuotas, MIN(vencimiento) AS vencimiento, moneda_id, MIN(sucursal_id) AS sucursal_id, MIN(proceso_id) AS proceso_id," &
                   " MIN(conciliado) AS conciliado, MIN(fechahora) AS fechahora, " & If(agrupar, "cuenta_id", "MIN(cuenta_id)") & " AS grupo_cuenta_id," &
-                  " SUM(debe) AS debe, SUM(haber) AS haber, GROUP_CONCAT(id ORDER BY id) AS group_concat_id, cuota AS nro_cuota," &
+                  " SUM(debe) AS debe, SUM(haber) AS haber, GROUP_CONCAT(id ORDER BY id) AS group_concat_id, MIN(nro_cuota) AS nro_cuota," &
                   " (SELECT MAX(f.id) FROM factura f WHERE f.entidad_id = libro_diario.entidad_id AND TRIM(CONCAT(f.tipo, ' ', f.nro_factura)) = libro_diario.comprobante) AS factura_id" &
                   " FROM libro_diario WHERE entidad_id = @p0 AND cuota > 0"
         If lstIdsExcluir IsNot Nothing AndAlso lstIdsExcluir.Count > 0 Then sql &= " AND id NOT IN (" & Marcas(valores, lstIdsExcluir) & ")"

@@ -6,6 +6,7 @@ Public Class recibo_linea
     Public Property comprobante As String
     Public Property cuenta_id As Integer
     Public Property cuota As Integer
+    Public Property nro_cuota As Integer
     Public Property moneda_id As Integer
     Public Property importe As Decimal
     Public Property vencimiento As Date
@@ -14,13 +15,6 @@ Public Class recibo_linea
     Public Property ayuda_economica_id As Integer
     Public Property tipo_comprobante_id As Integer
     Public Property fechahora As Date
-
-    ''' <summary>The instalment the line collects: another name of cuota.</summary>
-    Public ReadOnly Property nro_cuota As Integer
-        Get
-            Return cuota
-        End Get
-    End Property
 
     ''' <summary>The ledger line the receipt line was taken from (not stored).</summary>
     Public Property libro_diario_tmp As libro_diario
