@@ -227,7 +227,8 @@ INSERT IGNORE INTO cuenta (id, descripcion) VALUES (11201, 'DEUDORES POR VENTAS'
 INSERT INTO pto_vta (id, sucursal_id, nro, descripcion, orden, conciliado, pto_vta_grupo_id) VALUES
   (1101, 1, 1, 'COBRANZAS', 1, 1, 2), (1102, 1, 2, 'COBRANZAS PRUEBA', 2, 0, 2), (1103, 2, 1, 'COBRANZAS NORTE', 1, 1, 2);
 INSERT INTO movimiento_estado (nombre, efecto) VALUES ('CHEQUE COMPROBANTE ANULADO', 'NEUTRO');
-INSERT INTO parametro (nombre, valor, descripcion) VALUES ('CUENTA BONIFICACION POR QUITA DE INTERES', '41400001', 'Cuenta de las quitas de intereses en los recibos');
+INSERT INTO parametro (nombre, valor, descripcion) VALUES ('CUENTA BONIFICACION POR QUITA DE INTERES', '41400001', 'Cuenta de las quitas de intereses en los recibos'),
+  ('CUENTA GASTOS POR PRESTAMOS', '0', 'CUENTA GASTOS POR PRESTAMOS');
 INSERT INTO usuario_autorizado (usuario_id, permiso) VALUES
   (1, 'ANULAR_RECIBO'), (1, 'MODIFICAR NRO RECIBO'), (1, 'MODIFICAR FECHA RECIBO'), (1, 'ELIMINAR RECIBO'),
   (1, 'CONCILIAR RECIBO PRUEBA'), (1, 'MODIFICAR FECHA RECIBO RENDICION'), (1, 'AGREGAR RECIBOS MASIVOS RENDICION');

@@ -48,6 +48,7 @@ Public Class FrmBanco
     Private Sub BuscarBancos(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         ' Both sides are lowered, so the search ignores case. An empty search box matches every
         ' bank, and results are sorted by orden.
+        bgsBanco.Position = 0
         bgsBanco.DataSource = (From Banco In Cls.lstBanco Where Banco.nombre.ToLower.Contains(txtNombreBus.Text.ToLower) Order By Banco.orden).ToList
         ' The list is new on every search, so the grid is refreshed; False because the columns do
         ' not change.
@@ -154,7 +155,8 @@ Public Class FrmBanco
     End Sub
 
     Private Sub dgvBanco_SelectionChanged(sender As Object, e As EventArgs) Handles dgvBanco.SelectionChanged
-        If bgsBanco.Position > -1 Then
+        ' Mono raises this while it clears the rows of a shorter list, before Position follows it.
+        If bgsBanco.Position > -1 AndAlso bgsBanco.Position < bgsBanco.Count Then
             Cls.Banco = bgsBanco(bgsBanco.Position)
         Else
             Cls.Banco = Nothing

@@ -60,6 +60,7 @@ Public Class FrmFiscal
         Me.Cls.CargarFiscal()
 
         ' The match is case-insensitive, and an empty search box lists every printer.
+        Me.bgsFiscal.Position = 0
         Me.bgsFiscal.DataSource = (From f As fiscal In Me.Cls.lstFiscal Where f.nombre.ToLower.Contains(Me.txtNombreBus.Text.ToLower)).ToList
         Me.bgsFiscal.ResetBindings(False)
 
@@ -109,7 +110,8 @@ Public Class FrmFiscal
     End Sub
 
     Private Sub dgvFiscal_SelectionChanged(sender As Object, e As EventArgs) Handles dgvFiscal.SelectionChanged
-        If Me.bgsFiscal.Position > -1 Then
+        ' Mono raises this while it clears the rows of a shorter list, before Position follows it.
+        If Me.bgsFiscal.Position > -1 AndAlso Me.bgsFiscal.Position < Me.bgsFiscal.Count Then
             Me.Cls.Fiscal = Me.bgsFiscal.Item(bgsFiscal.Position)
             Me.CargarDatos()
         Else

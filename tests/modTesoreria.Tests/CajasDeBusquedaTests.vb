@@ -10,6 +10,13 @@ Public Class CajasDeBusquedaTests
         Dim im = Dialogos.Abrir(New FrmImpuesto(Sesion)), cd = Dialogos.Abrir(New frmCredDeb(Sesion)), re = Dialogos.Abrir(New FrmRetencion)
         Dim ba = Dialogos.Abrir(New FrmBanco(Sesion)), fi = Dialogos.Abrir(New FrmFiscal(Sesion))
         Dim bi = Dialogos.Abrir(New DlgBilletes(Sesion, 0, modEntities.moneda.FillById(2, Sesion.getConn), Nothing)), pv = Dialogos.Abrir(New DlgPagoVale(Sesion))
+        ' Their searches take what is typed and filter the list, down to no row.
+        For Each caja In {ba.txtNombreBus, fi.txtNombreBus, bi.txtNSerie, pv.txtBuscar}
+            caja.Text = "zzz"
+        Next
+        ba.ToolStripButton1.PerformClick()
+        fi.btnBuscar.PerformClick()
+        Assert.All({ba.dgvBanco, fi.dgvFiscal, bi.dgvBilletes, pv.dgvVales}, Sub(g) Assert.Equal(0, g.Rows.Count))
         For Each caja In {tg.txtGastoTipoBusq, ti.txtGastoTipoBusq, ma.txtbuscar, im.txtNombreBus, cd.txtBuscar, re.txtNombreBus,
                           ba.txtNombreBus, fi.txtNombreBus, bi.txtNSerie, pv.txtBuscar}
             Assert.True(caja.Width >= 100, caja.Owner.FindForm().Name & " " & caja.Width)

@@ -8,8 +8,9 @@ Public Class DlgCuotasClienteTests
     Public Sub MuestraLasCuotasAbiertasYDevuelveLasElegidas()
         Dim cli = ClienteConFactura(4200)
         ' A current-account row due before the invoice; a receipt pays 200 of it: what is left keeps the row's date.
-        Valor("INSERT INTO libro_diario (cuenta_id, debe, entidad_id, moneda_id, conciliado, sucursal_id, vencimiento, comprobante, cuota, cuotas, fechahora) " &
-              "VALUES (11411, 1000, @p0, 1, 1, 1, '2026-01-10', 'SALDO ANTERIOR', 1, 1, '2026-01-05')", cli.id)
+        Valor("INSERT INTO proceso (comprobante, fechahora, fecha_operacion) VALUES ('SALDO ANTERIOR', '2026-01-05', '2026-01-05')")
+        Valor("INSERT INTO libro_diario (cuenta_id, debe, proceso_id, entidad_id, moneda_id, conciliado, sucursal_id, vencimiento, comprobante, cuota, cuotas, fechahora) " &
+              "VALUES (11411, 1000, LAST_INSERT_ID(), @p0, 1, 1, 1, '2026-01-10', 'SALDO ANTERIOR', 1, 1, '2026-01-05')", cli.id)
         ReciboNuevo(cli, importe:=200)
         Dim dlg = Dialogos.Abrir(New DlgCuotasCliente(cli, True, Nothing, False, True, True, False, False))
         Assert.Equal(3, dlg.dgvCuotas.Rows.Count)

@@ -63,6 +63,7 @@ Public Class FrmBancoTests
         frm.btnGuardar.PerformClick()
         Dim id = CInt(Valor("SELECT id FROM banco WHERE nombre = @p0 AND nro_banco = 285 AND orden = 3", nombre))
 
+        IrAUltimaFila(frm.dgvBanco)
         frm.txtNombreBus.Text = nombre.ToLower
         frm.ToolStripButton1.PerformClick()
         Assert.Equal(1, frm.dgvBanco.Rows.Count)

@@ -27,7 +27,8 @@ Public Class FrmFiscalTests
         End Using
         Dim id = CInt(Valor("SELECT id FROM fiscal WHERE nombre = @p0 AND numero = '2002' AND pto_vta_id = 701 AND marca = 'HASAR' AND modelo = 3 AND puerto = 3 AND baudios = 19200 AND baja = 0", nombre))
 
-        ' Modify: the port and speed saved are kept.
+        ' Modify: the port and speed saved are kept. The search starts from the last row.
+        IrAUltimaFila(frm.dgvFiscal)
         Assert.True(Seleccionar(frm, nombre))
         frm.btnModificar.PerformClick()
         frm.chkBaja.Checked = True
