@@ -50,6 +50,12 @@ Friend Module DatosBanco
             New libro_diario(31101, 0, importe, True, ayer, p.id, 201, moneda_id, True)}, conn, Nothing)
     End Sub
 
+    ''' <summary>An opening of a cash account that leaves it holding at least importe in branch 1 (the balance FrmBancoOperacion checks), whatever earlier tests took out.</summary>
+    Public Sub AperturaEfectivo(cuenta_id As Integer, moneda_id As Integer, importe As Decimal)
+        Dim enSucursal = libro_diario.FillListSaldosEfectivo(ClsMain.Conexion(), 1).Where(Function(l) l.cuenta_id = cuenta_id).Sum(Function(l) l.debe - l.haber)
+        Apertura(cuenta_id, moneda_id, importe - Math.Min(0D, enSucursal))
+    End Sub
+
     ''' <summary>The balance of the account in its own currency, all dates.</summary>
     Public Function Saldo(cuenta_id As Integer) As Decimal
         Return libro_diario.getSaldoAFecha(ClsMain.Conexion(), cuenta_id)
@@ -135,7 +141,7 @@ Public Class FrmBancoOperacionTests
     <Fact>
     Public Sub DepositoDeEfectivoEnPesos()
         Dim bsc = CuentaBancaria(1)
-        Apertura(11101, 1, 5000)
+        AperturaEfectivo(11101, 1, 5000)
         Dim caja = Saldo(11101)
         Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
         ElegirId(frm.cbxCuentaOrigen, 11101)
@@ -164,7 +170,7 @@ Public Class FrmBancoOperacionTests
     Public Sub DepositoDeDolaresEnCuentaEnPesos()
         ' 100 U$S at the base rows' rate (1000) into a peso account: each account moves once.
         Dim bsc = CuentaBancaria(1, 50000)
-        Apertura(11103, 2, 900)
+        AperturaEfectivo(11103, 2, 900)
         Dim caja = Saldo(11101), dolares = Saldo(11103)
         Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
         ElegirId(frm.cbxCuentaOrigen, 11103)
@@ -210,7 +216,7 @@ Public Class FrmBancoOperacionTests
     <Fact>
     Public Sub DepositoSinReferenciaNoSeGuarda()
         Dim bsc = CuentaBancaria(1)
-        Apertura(11101, 1, 1000)
+        AperturaEfectivo(11101, 1, 1000)
         Dim antes = Valor("SELECT COUNT(*) FROM banco_operacion")
         Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
         ElegirId(frm.cbxCuentaOrigen, 11101)

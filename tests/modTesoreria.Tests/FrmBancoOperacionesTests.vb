@@ -32,7 +32,7 @@ Public Class FrmBancoOperacionesTests
     <Fact>
     Public Sub DepositoDeDolaresConSusBilletes()
         Dim bsc = CuentaBancaria(2)
-        Apertura(11103, 2, 1000)
+        AperturaEfectivo(11103, 2, 1000)
         Dim caja = Saldo(11103)
         Dim s1 = Unico("A"), s2 = Unico("B"), s3 = Unico("C")
         Dim frm = Abrir("DEPOSITO")
