@@ -164,10 +164,10 @@ Public Class recibo
         End Get
     End Property
 
-    ''' <summary>True while no rendición took the receipt.</summary>
+    ''' <summary>True while none of the receipt's own entries were written and no rendición took it.</summary>
     Public ReadOnly Property vPendiente As Boolean
         Get
-            Return DevengamientoProceso Is Nothing
+            Return DevengamientoProceso Is Nothing AndAlso (Proceso Is Nothing OrElse Proceso.lst_libro_diario.Count = 0)
         End Get
     End Property
 
@@ -244,8 +244,9 @@ Public Class recibo
     End Function
 
     ''' <summary>
-    ''' Receipts no rendición took yet, not annulled, of those collectors, leaving out the ids
-    ''' already loaded; nroRecibo (when given), clients and dates (MinValue: no limit) narrow them.
+    ''' Receipts with none of their own entries written and no rendición yet, not annulled, of
+    ''' those collectors, leaving out the ids already loaded; nroRecibo (when given), clients and
+    ''' dates (MinValue: no limit) narrow them.
     ''' </summary>
     Public Shared Function FillListByPendientes(conn As MySqlConnection, nroRecibo As String, lstCobradorId As List(Of Integer), lstIdsExcluir As List(Of Integer),
                                                 lstClienteId As List(Of Integer), desde As Date, hasta As Date) As List(Of recibo)
@@ -268,6 +269,7 @@ Public Class recibo
         If lstClienteId IsNot Nothing Then enLista("r.cliente_id", lstClienteId, False)
         Dim sql = "SELECT r.* FROM recibo r WHERE r.anulado = 0 " &
                   "AND NOT EXISTS (SELECT 1 FROM devengamiento_proceso dp WHERE dp.proceso_id = r.proceso_id AND r.proceso_id <> 0) " &
+                  "AND NOT EXISTS (SELECT 1 FROM libro_diario ld WHERE ld.proceso_id = r.proceso_id AND r.proceso_id <> 0) " &
                   "AND (@p0 = '' OR r.nro_recibo = @p0) " &
                   "AND (@p1 IS NULL OR r.fechahora >= @p1) AND (@p2 IS NULL OR r.fechahora < DATE_ADD(@p2, INTERVAL 1 DAY))" &
                   filtro.ToString() & " ORDER BY r.fechahora, r.id"

@@ -7,11 +7,27 @@ Public Class FrmRendicionCobranzasContratosTests
     <Fact>
     Public Sub RendirUnReciboPendienteLoAsientaYLoDevenga()
         Dim op = AbrirTurno()
+        ' A receipt posted when it was saved (as FrmCobranzas saves it) is not pending.
+        Dim asentado = ReciboNuevo(ClienteConFactura(3500))
+        Assert.False(asentado.vPendiente)
         Dim cli = ClienteConFactura(3500)
         Dim r = ReciboNuevo(cli, contabilizar:=False)
+        Assert.True(r.vPendiente)
         Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM libro_diario WHERE proceso_id = @p0", r.proceso_id)))
         Dim frm = Dialogos.Abrir(New FrmRendicionCobranzasContratos())
         Assert.Equal(2, frm.tabPrincipal.TabPages.Count)
+        frm.btnAgregarTodos.PerformClick()
+        Dim ids = frm.dgvRecibos.Rows.Cast(Of DataGridViewRow).Select(Function(f) CInt(f.Cells(frm.recibo_id.Index).Value)).ToList()
+        Assert.Contains(r.id, ids)
+        Assert.DoesNotContain(asentado.id, ids)
+        frm.dgvRecibos.SelectAll()
+        frm.btnQuitarRecibo.PerformClick()
+        Assert.Equal(0, frm.dgvRecibos.Rows.Count)
+        frm.txtNroRecibo.Text = asentado.nro_recibo
+        Using d As New Dialogos(DialogResult.OK)
+            frm.btnBuscarRecibo.PerformClick()
+            Assert.Equal("No se encontraron registros", d.Mensajes.Single())
+        End Using
         frm.txtNroRecibo.Text = r.nro_recibo
         frm.btnBuscarRecibo.PerformClick()
         Assert.Equal(1, frm.dgvRecibos.Rows.Count)
@@ -33,6 +49,7 @@ Public Class FrmRendicionCobranzasContratosTests
             Assert.Contains("La rendición se realizó con éxito", d.Mensajes.Last())
         End Using
         Assert.True(AsientoCobranzaBalanceado(r.proceso_id))
+        Assert.Equal(r.v_total, CDec(Valor("SELECT SUM(debe) FROM libro_diario WHERE proceso_id = @p0", r.proceso_id)))
         Assert.Equal(0D, DeudaCuota(cli, 1))
         ' The credit is written under the invoice's own comprobante: only instalment 2 is left, with no loose credit.
         Dim dlg = Dialogos.Abrir(New DlgCuotasCliente(cli, True, Nothing, False, True, True, False, False))
