@@ -93,6 +93,10 @@ Public Class ClsBanco
             End With
             gettrn.Commit()
         Catch ex As Exception
+            Try
+                gettrn.Rollback()
+            Catch
+            End Try
             MessageBox.Show(ex.Message)
         End Try
     End Sub
