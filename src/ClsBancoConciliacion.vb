@@ -279,8 +279,9 @@ Public Class ClsBancoConciliacion
     ''' Only prepares the rejection in memory. Nothing is written until PersistirBancoConciliacion
     ''' runs. The bank-account line is reversed as a credit of the cheque amount and counts as
     ''' reconciled today. The line tied to the cheque movement has its credit moved to debit.
+    ''' Returns False, with nothing prepared, when the operation lacks that line.
     ''' </summary>
-    Public Sub RechazarCheque(ByVal boc As banco_operacion_cheque)
+    Public Function RechazarCheque(ByVal boc As banco_operacion_cheque) As Boolean
         boc.Cheque.rechazado = FechaHoy
         boc.Cheque.EstadoFila = CEstadoFila.Update
 
@@ -335,13 +336,18 @@ Public Class ClsBancoConciliacion
 
         ' A rejection needs the operation to contain the ledger line of the cheque movement.
         If Not libroDocum Then
+            lstProcesosRechazo.Remove(proc)
+            lstMovimientos.RemoveAll(Function(x) x.Proceso Is proc)
+            boc.Cheque.rechazado = CDate("1900-01-01")
+            boc.Cheque.EstadoFila = CEstadoFila.unset
             MessageBox.Show("No se puede rechazar el cheque por un problema con la Operación Bancaria." & vbNewLine &
                             "Consulte con el administrador del sistema.")
-            Exit Sub
+            Return False
         End If
 
         CalcularSaldos()
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>
     ''' Expects Movimiento to be the reversal row added by RechazarCheque, whose Proceso is the
@@ -477,8 +483,8 @@ Public Class ClsBancoConciliacion
                     If p.Proceso_cat.id = 0 Then
                         p.proceso_cat_id = p.Proceso_cat.Insert(getConn, gettrn)
                     End If
-                    mov.Proceso.fecha_operacion = mov.fechahora
-                    mov.Proceso.proceso_id = p.Insert(getConn, gettrn)
+                    p.fecha_operacion = mov.fechahora
+                    p.id = p.Insert(getConn, gettrn)
 
                     For Each ld In p.lst_libro_diario
                         ld.proceso_id = p.id

@@ -253,7 +253,7 @@ Public Class FrmBancoConciliacion
                 Exit Sub
             End If
 
-            cls.RechazarCheque(cls.BancoOperacionCheque)
+            If Not cls.RechazarCheque(cls.BancoOperacionCheque) Then Exit Sub
 
             ' Rejecting a cheque also marks the movement reconciled today and flags it for update.
             cls.Movimiento.Banco_Conciliacion.banco_conciliado = ClsMain.FechaHoy
