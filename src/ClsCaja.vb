@@ -635,13 +635,14 @@ Public Class ClsCaja
                     .Usuario = ClsVariablesSesion.Instancia.Usuario
                     .usuario_id = ClsVariablesSesion.Instancia.Usuario.entidad_id
                     iClsLote.CerrarLote()
-                    gettrn.Commit()
                 End With
             Next
+            gettrn.Commit()
         Catch ex As Exception
-            ' Exceptions are caught here and not rethrown or shown, so the caller gets no failure
+            ' Exceptions are caught here and shown but not rethrown, so the caller gets no failure
             ' signal.
             gettrn.Rollback()
+            MessageBox.Show("Ha ocurrido un error al intentar cerrar los lotes." & vbCrLf & vbCrLf & ex.Message, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
@@ -795,7 +796,6 @@ Public Class ClsCaja
             Else
                 mc.fechahora = pro.lstMovimientos.First().fechahora
             End If
-            mc.fechahora = pro.lstMovimientos.Find(Function(x) x.Movimiento_estado.efecto = "EGRESO").fechahora
 
             mc.producto_id = pro.ProductoId
             mc.deposito_id = pro.DepositoId
@@ -1185,6 +1185,7 @@ Public Class ClsCaja
 
         'Cargo las diferencias . Crea las entidades necesarias (lstCFPDiferencias) para las diferencias que existan respecto de los saldos del sistema con los que se ingresaron.
         CargarLstDiferencias(cajaOp, TransfSaldos)
+        CajaOperacion = cajaOp
 
         ' Routing rules: a shortfall (dif > 0) at or above the tolerance becomes a supplier
         ' advance, or an exception when blocking is configured. A shortfall below the tolerance
@@ -1451,12 +1452,9 @@ Public Class ClsCaja
         OP.proveedor_id = prov.id
         If parametro.GetValor("USA COMUNICACIONES", "0", "Si el sistema utiliza o no comunicaciones en los procesos.", , "INTERNO") Then
             If com Is Nothing Then com = CrearComunicacion(prov.Entidad, "PROVEEDOR", "DIFERENCIA DE CAJA")
-            OP.Comunicacion_linea = CrearComunicacionLinea(prov.Entidad, com, "FALTANTE DE CAJA MENOR A TOLERANCIA", "Orden de Pago por Faltante de Caja Menor a la Tolerancia")
+            OP.Comunicacion_linea = CrearComunicacionLinea(prov.Entidad, com, "FALTANTE DE CAJA MAYOR A TOLERANCIA", "Orden de Pago por Faltante de Caja Mayor a la Tolerancia")
             OP.comunicacion_linea_id = OP.Comunicacion_linea.id
         End If
-
-        OP.Proceso = New proceso("PAGO PROVEEDOR", IIf(OP.pto_vta_id > 0, OP.vNroOrden, OP.nro_orden), OP.fechahora, "")
-        OP.proceso_id = OP.Proceso.Insert(getConn, gettrn)
 
         OP.empresa_id = cajaOp.Caja.Sucursal.empresa_id
         OP.pto_vta_id = ptoVta.id
@@ -1465,6 +1463,9 @@ Public Class ClsCaja
         Else
             OP.nro_orden = OP.ReturnLastNro()
         End If
+
+        OP.Proceso = New proceso("PAGO PROVEEDOR", IIf(OP.pto_vta_id > 0, OP.vNroOrden, OP.nro_orden), OP.fechahora, "")
+        OP.proceso_id = OP.Proceso.Insert(getConn, gettrn)
 
         OP.Insert(getConn, gettrn)
 
@@ -1663,8 +1664,8 @@ Public Class ClsCaja
         cl.motivo_id = motivo.getMotivoId(strMot, 0, "")
         cl.Comunicacion = com
         cl.comunicacion_id = com.id
-        ' The sucursal comes from this instance's CajaOperacion property, not from the caja
-        ' operación passed to the closing methods.
+        ' The sucursal comes from this instance's CajaOperacion property, which
+        ' RegistrarDiferencias sets to the caja operación being closed.
         cl.sucursal_id = CajaOperacion.Caja.sucursal_id
         cl.usuario_id = ClsVariablesSesion.Instancia.Usuario.id
         cl.Insert(getConn, gettrn)
