@@ -163,7 +163,7 @@ Public Class ClsCheque
     End Sub
 
     Public Sub FindCheque(ByVal desde As Date, ByVal hasta As Date, ByVal texto As String, ByVal buscarPorVencimiento As Boolean, Optional ByVal Rechazados As Boolean? = False, Optional ByVal chequeCompAnulados As Boolean = False)
-        lst_Cheques = modEntities.cheque.FillListByFiltros(desde, hasta, buscarPorVencimiento, String.Empty, Proveedor.id, Cliente.id, Rechazados, 0, BancoSucursalCuenta.id, String.Empty, Nothing, Nothing, 0, False).Where(Function(c) Not lstBlkCheque.Exists(Function(x) x.id = c.id)).ToList
+        lst_Cheques = modEntities.cheque.FillListByFiltros(desde, hasta, buscarPorVencimiento, String.Empty, Proveedor.id, Cliente.id, Rechazados, 0, BancoSucursalCuenta.id, texto, Nothing, Nothing, 0, False).Where(Function(c) Not lstBlkCheque.Exists(Function(x) x.id = c.id)).ToList
         ' Relations must be loaded before the voided-voucher filter, which reads each cheque's
         ' latest branch movement.
         modEntities.cheque.CargarRelaciones(lst_Cheques, getConn)
@@ -203,6 +203,7 @@ Public Class ClsCheque
             Else
                 ' Existing movements are all inserted pointing at the same debit line.
                 For Each chqMov In Cheque.lstChequeMovimiento
+                    chqMov.cheque_id = Cheque.id
                     chqMov.libro_diario_id = [lib].id
                     chqMov.Insert(getConn, gettrn)
                 Next
