@@ -133,7 +133,7 @@ Partial Public Class ClsCobranzas
             Dim ser = ClsEnumerados.Instancia.lstServicio.Find(Function(x) x.tipo.Contains("INTERES MORA"))
             Dim porcentaje = CDec(ser.getAdicional("porcentaje"))
 
-            For Each l In lst
+            For Each l In lstCuotasVencidas
                 Dim dias As Long = DateDiff(DateInterval.Day, l.vencimiento, ClsVariablesSesion.Instancia.FechaHoy)
                 ' porcentaje is a monthly percent spread over 30-day months. At 3% and 15 days the
                 ' factor is 15 * 3 / 30 / 100 = 0.015.
