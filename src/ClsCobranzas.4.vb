@@ -93,9 +93,9 @@ Partial Public Class ClsCobranzas
             ' granted, the maximum is set to 0, which ends the loop. Without permission the amount
             ' is asked for again, and cancelling leaves the receipt unchanged.
             While Math.Round(CDec(frm.Tag), 2) > Math.Round(vQuitaMax, 2) And (vQuitaMax <> 0 Or primeraVez)
-                primeraVez = False
                 MessageBox.Show("Para cargar una quita superior a " & Math.Round(vQuitaMax, 2) & " se requiere autorización.", "Atención")
                 If ClsPermisos.EstaAutorizadoPara(ClsVariablesSesion.Instancia.Usuario, "AUMENTAR QUITA", True, "", "Creado dinamicamente, agregar descripcion") Then
+                    primeraVez = False
                     vQuitaMax = 0
                 Else
                     frm = New FrmIngresar("Indique la quita de interés (máximo " & Math.Round(vQuitaMax, 2) & "):", "Monto", vValSugerido, "D"c, vTotalDeuda, True, True)
