@@ -116,6 +116,10 @@ Partial Public Class ClsCobranzas
         Dim calc = New modTarjeta.ClsCalculos(ClsVariablesSesion.Instancia)
         Dim FechaOp = ClsMain.FechaHora
         With Recibo
+            ' Here the prefix is the point-of-sale nro padded to 4 digits, so 3 and 125 give
+            ' "0003-00000125".
+            If .isExist Then .nro_recibo = CerosAIzq(.PtoVta.nro, 4, "0", True) & "-" & CerosAIzq(Me.ReturnLastNro(), 8, "0", True)
+
             ' The process is inserted first because its id is stored on the receipt, its payments
             ' and their movements.
             .Proceso = New proceso("COBRANZA", Recibo.nro_recibo, .fechahora, "")
@@ -123,9 +127,6 @@ Partial Public Class ClsCobranzas
             .Proceso.comprobante = Recibo.nro_recibo
             .proceso_id = .Proceso.Insert(getConn, gettrn)
 
-            ' Here the prefix is the point-of-sale nro padded to 4 digits, so 3 and 125 give
-            ' "0003-00000125".
-            If .isExist Then .nro_recibo = CerosAIzq(.PtoVta.nro, 4, "0", True) & "-" & CerosAIzq(Me.ReturnLastNro(), 8, "0", True)
             .Insert(getConn, gettrn)
 
             If Orden.id > 0 Then
@@ -227,7 +228,7 @@ Partial Public Class ClsCobranzas
 
                     ElseIf .Forma_pago.tipo = "MERCADOPAGO QR" Then
                         .PagoCuenta.pago_id = .id
-                        .PagoCuenta.Insert(getConn, gettrn)
+                        If .PagoCuenta.banco_sucursal_cuenta_id <= 0 Then .PagoCuenta.Insert(getConn, gettrn)
 
                     ElseIf .Forma_pago.tipo = "PAGOTIC" Then
                         .PagoDigital.pago_id = .id
