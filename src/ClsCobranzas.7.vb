@@ -65,10 +65,10 @@ Partial Public Class ClsCobranzas
         Next
 
         'SI ES DESDE UNA ORDEN
-        Dim vOrden As New modEntities.orden()
-        If vOrden.id > 0 Then
-            Orden.recibo_id = reciboAEliminar.id
-            Orden.Update(getConn, gettrn)
+        Dim vOrden As modEntities.orden = modEntities.orden.FillList(getConn).Find(Function(o) o.recibo_id = reciboAEliminar.id)
+        If vOrden IsNot Nothing Then
+            vOrden.recibo_id = 0
+            vOrden.Update(getConn, gettrn)
         End If
 
         For Each _ReciboLinea In reciboAEliminar.lst_ReciboLinea
@@ -263,7 +263,7 @@ Partial Public Class ClsCobranzas
 
 
                 Else
-                    If modEntities.ClsEnumerados.Instancia.lstPtoVtaSucursal.Find(Function(Pdv) Pdv.vNro = XReciboNro) IsNot Nothing Then
+                    If modEntities.ClsEnumerados.Instancia.lstPtoVtaSucursal.Find(Function(Pdv) Pdv.vNro = Dpto_codIngre) IsNot Nothing Then
                         MessageBox.Show("El punto de venta: " & Dpto_codIngre.Trim & " no es compatible.", "Atención")
                     Else
                         MessageBox.Show("No se encontro el punto de venta " & Dpto_codIngre & " o el " & Dpto_codArchi & " en la sucursal actual.", "Atención")
