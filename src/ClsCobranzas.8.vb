@@ -222,7 +222,7 @@ Partial Public Class ClsCobranzas
                 For Each ur As usuario_rol In usu.lst_UsuarioRol
                     If ur.Rol.getAdicional("PERMISOS") IsNot Nothing Then
                         If ur.Rol.getAdicional("PERMISOS").Contains("COBRADOR RENDICION") Then
-                            If Not lstCobradorId.Contains(usu.entidad_id) Then
+                            If Not lstCobradorId.Contains(usu.id) Then
                                 lstCobradorId.Add(usu.id)
                             End If
                         End If
