@@ -101,6 +101,7 @@ Public Class ClsCuentaDigital
             End With
             gettrn.Commit()
         Catch ex As Exception
+            gettrn.Rollback()
             MessageBox.Show(ex.Message)
         End Try
     End Sub
