@@ -206,6 +206,7 @@ Public Class ClsDevengamientos : Inherits ClsMain
             ' or cancelled.
             lstDevengamiento.Add(CType(objSeleccionarDevengamientos.Tag, devengamiento))
         End If
+        objSeleccionarDevengamientos.Dispose()
 
         ' Ids are deduplicated, so the run added again by the pick is queried only once.
         With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
@@ -236,6 +237,7 @@ Public Class ClsDevengamientos : Inherits ClsMain
         If objSeleccionarDevengamientos.ShowDialog = Windows.Forms.DialogResult.OK Then
             lstDevengamiento.Add(CType(objSeleccionarDevengamientos.Tag, devengamiento))
         End If
+        objSeleccionarDevengamientos.Dispose()
 
         With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstDevengamientoProceso = .ToList
@@ -260,6 +262,7 @@ Public Class ClsDevengamientos : Inherits ClsMain
         If objSeleccionarDevengamientos.ShowDialog = Windows.Forms.DialogResult.OK Then
             lstDevengamiento.Add(CType(objSeleccionarDevengamientos.Tag, devengamiento))
         End If
+        objSeleccionarDevengamientos.Dispose()
 
         With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstDevengamientoProceso = .ToList
@@ -283,6 +286,7 @@ Public Class ClsDevengamientos : Inherits ClsMain
         If objSeleccionarDevengamientos.ShowDialog = Windows.Forms.DialogResult.OK Then
             lstDevengamiento.Add(CType(objSeleccionarDevengamientos.Tag, devengamiento))
         End If
+        objSeleccionarDevengamientos.Dispose()
 
         With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstDevengamientoProceso = .ToList
@@ -306,6 +310,7 @@ Public Class ClsDevengamientos : Inherits ClsMain
         If objSeleccionarDevengamientos.ShowDialog = Windows.Forms.DialogResult.OK Then
             lstDevengamiento.Add(CType(objSeleccionarDevengamientos.Tag, devengamiento))
         End If
+        objSeleccionarDevengamientos.Dispose()
 
         With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstDevengamientoProceso = .ToList
