@@ -430,7 +430,7 @@ Public Class ClsGastos
                 .forma_pago_id = FormaPagoProveedor.id
                 ' The supplier payment amount is the peso total converted into the payment form's
                 ' currency.
-                .importe = FormaPagoProveedor.Moneda.Cotizar(Gasto.v_totalPeso)
+                .importe = FormaPagoProveedor.Moneda.CotizarDePeso(Gasto.v_totalPeso)
                 .orden_pago_id = OrdenPago.id
                 .proceso_id = OrdenPago.proceso_id
 
@@ -442,7 +442,7 @@ Public Class ClsGastos
 
             For Each gl In Gasto.lst_GastoLinea
                 'Verifico si la moneda es extrangera para la FormaPagoProveedor, notendra misma base en este caso, para generar la compra de moneda.
-                If Not FormaPagoProveedor.Moneda.TienenMismaBase(gl.Moneda) Then
+                If gl.EstadoFila <> "D" AndAlso Not FormaPagoProveedor.Moneda.TienenMismaBase(gl.Moneda) Then
                     CompraMonedaExtranjera(gl, FormaPagoProveedor, LstFormasPago)
                 End If
             Next
