@@ -59,6 +59,10 @@ Public Class ClsImpuesto
             End With
             gettrn.Commit()
         Catch ex As Exception
+            Try
+                gettrn.Rollback()
+            Catch
+            End Try
             ' Errors stop here: the message is shown and the caller receives no exception.
             MessageBox.Show(ex.Message)
         End Try
