@@ -103,8 +103,8 @@ Public Class ClsLibroIva_Ant
         For Each ld In lstLDPend
             ' Zeroing proceso_id puts every earlier pending entry into one grid row, labelled by
             ' CargarDatosFijos. Setting vencimiento to the day before desde sorts that row first.
-            ' In PersistirConciliacionIva, a date change on one of these entries is copied to
-            ' every proceso_id 0 entry with the same cuenta_id.
+            ' In PersistirConciliacionIva, date changes on these entries are not saved, since
+            ' their fields no longer hold the stored values.
             ld.proceso_id = 0
             ld.vencimiento = desde.AddDays(-1)
             ld.comprobante = "Pendiente de operaciones anteriores"
@@ -201,7 +201,7 @@ Public Class ClsLibroIva_Ant
         ' stamped but no usuario_id yet. The line is then inserted and claimed by the current
         ' user.
         For Each ld In lstLibroDiario.Where(Function(l) l.EstadoFila = "U" Or (l.Libro_Iva_Linea.fechahora <> CDate("1900-01-01 00:00:00") And l.Libro_Iva_Linea.usuario_id = 0)).ToList
-            If ld.EstadoFila = "U" Then
+            If ld.EstadoFila = "U" AndAlso ld.proceso_id <> 0 Then
                 Dim obsLog As String = "MODIFICACION FECHA LIBRO DIARIO DESDE CONCILIACIÓN IVA COMPRA. Comprob:" & ld.comprobante & ". Nueva Fecha: " & ld.vencimiento & ". Usuario: " & CType(ClsVariablesSesion.Instancia.Usuario, modEntities.entidad).AyN
                 Dim log As New modEntities.log("MODIFICACION LIBRO DIARIO", "libro_diario", ld.id, obsLog)
                 log.Insert(getConn, gettrn)
@@ -250,13 +250,14 @@ Public Class ClsLibroIva_Ant
         table.Rows.Clear()
         If lista Is Nothing Then lista = lstLibroDiario
 
-        Dim mframe As Form = New Form
+        Dim mframe As Form
         Dim pb As New ProgressBar
         Dim la As New Label
         mframe = FuncUtiles.FormularioProgreso(pb, la)
         pb.Value = 0
         pb.Maximum = lista.Count
         mframe.Show()
+        Try
 
         ' GroupBy keeps the order in which groups first appear, so rows follow each process's
         ' earliest vencimiento. Group.First is that earliest entry.
@@ -273,7 +274,10 @@ Public Class ClsLibroIva_Ant
             ' Progress advances by entry count, so it ends at lista.Count, the maximum.
             pb.Value += agrupado.Group.Count
         Next
-        mframe.Close()
+        Finally
+            mframe.Close()
+            mframe.Dispose()
+        End Try
         Return table
     End Function
 
