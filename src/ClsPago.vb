@@ -231,17 +231,17 @@ Public Class ClsPago
                 ' And binds tighter than Or, so this reads (credit note and wrong sign) Or (other
                 ' type and wrong sign). A credit note ends negative, or positive when it is
                 ' change; other types end positive, or negative when it is change.
-                If (.tipo_factura = "NOTA DE CREDITO" And (Pago.importe > 0 Xor Pago.vuelto)) _
-                        Or .tipo_factura <> "NOTA DE CREDITO" And (Pago.importe < 0 Xor Pago.vuelto) Then
+                If (.tipo_factura = "NOTA DE CREDITO" And (p.importe > 0 Xor p.vuelto)) _
+                        Or .tipo_factura <> "NOTA DE CREDITO" And (p.importe < 0 Xor p.vuelto) Then
                     ' For example, a credit note of 100 without change becomes -100, and a 100
                     ' change on an invoice becomes -100. A zero amount stays zero.
-                    Pago.importe *= -1
+                    p.importe *= -1
                 End If
             End With
         Else
             ' With no invoice type, the amount is positive unless it is change.
-            If Pago.importe < 0 Xor Pago.vuelto Then
-                Pago.importe *= -1
+            If p.importe < 0 Xor p.vuelto Then
+                p.importe *= -1
             End If
         End If
     End Sub
@@ -348,13 +348,13 @@ Public Class ClsPago
         Get
             If _lstPlanFinEmpresa Is Nothing Then
                 _lstPlanFinEmpresa = New List(Of planes_financiacion)
-                _lstPlanesFinanciacion = ClsEnumerados.Instancia.lst_PlanesFinanciacion.
+                _lstPlanFinEmpresa = ClsEnumerados.Instancia.lst_PlanesFinanciacion.
                                          Where(Function(p) p.empresa_id = ClsVariablesSesion.Instancia.Empresa.id).ToList
             End If
-            Return _lstPlanesFinanciacion
+            Return _lstPlanFinEmpresa
         End Get
         Set(value As List(Of planes_financiacion))
-            _lstPlanesFinanciacion = value
+            _lstPlanFinEmpresa = value
         End Set
     End Property
     Public Function PlanesFinanciacion(ByVal Importe As Decimal, ByVal formaPago As forma_pago) As List(Of planes_financiacion)
