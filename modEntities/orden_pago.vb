@@ -163,7 +163,7 @@ Public Class orden_pago
                           sql &= " AND " & condicion.Replace("@p", "@p" & valores.Count)
                           valores.Add(valor)
                       End Sub
-        If Not String.IsNullOrWhiteSpace(numero) Then agregar("CAST(op.nro_orden AS UNSIGNED) = CAST(@p AS UNSIGNED)", numero.Trim)
+        If Not String.IsNullOrWhiteSpace(numero) AndAlso numero.Trim <> "0" Then agregar("CAST(op.nro_orden AS UNSIGNED) = CAST(@p AS UNSIGNED)", numero.Trim)
         If usuario_id > 0 Then agregar("op.usuario_id = @p", usuario_id)
         If taller_id > 0 Then agregar("EXISTS (SELECT 1 FROM orden_pago_linea l JOIN orden o ON o.id = l.orden_id WHERE l.orden_pago_id = op.id AND o.taller_id = @p)", taller_id)
         If desde > Date.MinValue Then agregar("op.fechahora >= @p", desde.Date)

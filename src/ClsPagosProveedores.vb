@@ -256,7 +256,7 @@ Public Class ClsPagosProveedores
 
                     Dim NLinea As New orden_pago_linea
                     With NLinea
-                        .fecha = .fecha
+                        .fecha = OrdenPago.fechahora
                         .descripcion = IxM.SimbNom
                         ' Amount is the rounded apagar total plus retentions converted by the
                         ' first payment's quote. Example: apagar 100 with 50 retained at a quote
@@ -377,7 +377,7 @@ Public Class ClsPagosProveedores
         Dim _hasta As Date = If(fecha, hasta, Nothing)
 
         lst_OrdenPago.Clear()
-        lst_OrdenPago = orden_pago.FillListByFilter(getConn, numero, usuario_id, taller_id, desde, hasta, 0, Nothing, Nothing)
+        lst_OrdenPago = orden_pago.FillListByFilter(getConn, _numero, _usuario, _taller, _desde, _hasta, 0, Nothing, Nothing)
 
     End Sub
 
@@ -591,6 +591,7 @@ Public Class ClsPagosProveedores
         ' order. Any other currency only takes lines that share its base.
         For Each IxM In (From i In OrdenPago.ImporteXMonedas Where M.id = 1 Or i.moneda.TienenMismaBase(M)).ToList
             If IxM.lstPagoProv.Count > 0 Then
+                Dim inicio As Integer = LstAsientos.Count
                 For Each Pr In IxM.lstPagoProv
                     FechaPago = Pr.fecha
                     ' Contains here is case-sensitive, unlike the = comparisons with "PROPIO".
@@ -641,11 +642,11 @@ Public Class ClsPagosProveedores
                 Else 'las cuentas estan en cada moneda
                     Monto = IxM.lstPagoProv.Sum(Function(x) x.apagar)
                 End If
-                ' tmpDiff is measured against every credit already in LstAsientos. By this point
-                ' that includes credits from earlier ImporteXMonedas in this loop. Only a gap of
+                ' tmpDiff is measured against the credits added for this line's payments only.
+                ' Only a gap of
                 ' 0.03 or less in either direction is folded into Monto; larger gaps are left as
                 ' they are.
-                Dim tmpDiff As Decimal = Monto - LstAsientos.Sum(Function(x) x.haber)
+                Dim tmpDiff As Decimal = Monto - LstAsientos.Skip(inicio).Sum(Function(x) x.haber)
                 If Math.Abs(tmpDiff) <= 0.03 Then
                     Monto += tmpDiff
                 End If
