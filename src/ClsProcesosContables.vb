@@ -136,6 +136,8 @@ Public Class ClsProcesosContables
         While t1.Status <> TaskStatus.RanToCompletion
             Application.DoEvents()
             If t1.IsFaulted Then
+                ClsL.CerrarBarraProgreso()
+                If frm IsNot Nothing Then frm.Enabled = True
                 Throw t1.Exception
             End If
         End While
@@ -279,6 +281,12 @@ Public Class ClsProcesosContables
         For Each ld In Tr.Proceso.lst_libro_diario
             ld.Delete(getConn, gettrn)
         Next
+        For Each bm In Tr.ProcesoRecibido.lstBilleteMovimiento
+            bm.Delete(getConn, gettrn)
+        Next
+        For Each bm In Tr.Proceso.lstBilleteMovimiento
+            bm.Delete(getConn, gettrn)
+        Next
         Tr.Delete(getConn, gettrn)
         Tr.ProcesoRecibido.Delete(getConn, gettrn)
         Tr.Proceso.Delete(getConn, gettrn)
@@ -360,10 +368,11 @@ Public Class ClsProcesosContables
                     ' When the unreconciled balance covers only part of the amount, the line is
                     ' split. This line keeps the unreconciled part and stays unreconciled, and a
                     ' clone carries the rest marked reconciled. For example, importe 1000 with
-                    ' saldo 600 leaves this line at 600 and adds a reconciled line of 400. A zero,
-                    ' negative or sufficient balance leaves the line whole and marks it
-                    ' reconciled.
-                    If saldo > 0 AndAlso saldo < Tr_linea.importe Then
+                    ' saldo 600 leaves this line at 600 and adds a reconciled line of 400. A zero
+                    ' balance moves the whole amount to the reconciled clone. A negative balance
+                    ' leaves the line whole and marks it reconciled; a sufficient balance leaves
+                    ' it whole and unreconciled.
+                    If saldo >= 0 AndAlso saldo < Tr_linea.importe Then
                         Dim nuevaLinea As New transferencia_linea
                         nuevaLinea = Tr_linea.Clone()
                         Tr_linea.importe = saldo
@@ -377,7 +386,7 @@ Public Class ClsProcesosContables
                         Tr_linea.CajaFormaPago.transferencia_linea_id = nuevaLinea.id
                         Tr_linea.CajaFormaPago.Update(getConn, gettrn)
                         Nuevo_Tr_linea.Add(nuevaLinea)
-                    Else
+                    ElseIf saldo < 0 Then
                         Tr_linea.conciliado = True
                     End If
                 End If
@@ -674,8 +683,8 @@ Public Class ClsProcesosContables
             Else
                 Transferencia.ProcesoRecibido = proceso
                 Transferencia.ProcesoRecibido.fecha_operacion = FechaHoy
-                If .ProcesoRecibido.id = 0 Then .ProcesoRecibido.Insert(getConn, gettrn)
                 .ProcesoRecibido.caja_operacion_id = ClsVariablesSesion.Instancia.CajaOperacion.id
+                If .ProcesoRecibido.id = 0 Then .ProcesoRecibido.Insert(getConn, gettrn) Else .ProcesoRecibido.Update(getConn, gettrn)
                 Transferencia.proceso_recibido_id = proceso.id
             End If
             .fechahora_recibido = modEntities.ClsMain.FechaHora
