@@ -52,6 +52,7 @@ Public Class ClsZalritix
                             ' After the rollback the loop goes on with the next payment.
                             ClsVariablesSesion.Instancia.getTrn.Rollback()
                             EscribirLinea($"No se pudo crear el recibo. Detalles: {vbCrLf}{ex.Message}")
+                            strErrores &= $"Factura Nro {fact.nro_factura}: No se pudo crear el recibo. Detalles: {ex.Message}{vbCrLf}"
                         End Try
                         If exito Then
                             EscribirLinea($"*** EXITO! Creado el Recibo Nro {rec.nro_recibo}.")
