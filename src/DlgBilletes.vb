@@ -53,10 +53,10 @@ Public Class DlgBilletes
                         Where b.nro_serie.ToLower.Contains(txtNSerie.Text.ToLower)
                         Select b).ToList
 
-            ' Binds the grid straight to the filtered list, replacing bgsBilletes as its source.
-            dgvBilletes.DataSource = Result
+            ' Feeds the filtered list through bgsBilletes, which stays the grid's source.
+            bgsBilletes.DataSource = Result
         Else
-            dgvBilletes.DataSource = cls.lstBillete
+            bgsBilletes.DataSource = cls.lstBillete
         End If
     End Sub
 
@@ -85,7 +85,7 @@ Public Class DlgBilletes
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
 
         ' Any total up to the limit is accepted, even one shown in red.
-        If Me.TotalSeleccion > Limite Then
+        If Limite > 0 AndAlso Me.TotalSeleccion > Limite Then
             MessageBox.Show("El total no puede ser superior a: " & Limite)
             Exit Sub
         End If
