@@ -156,9 +156,9 @@ Public Class DlgLotesFiscales
             If Cls.FiscalLote.Fiscal.vEsFiscal Then
                 If Cls.FiscalLote.Fiscal.Pto_vta.PtoVtaFiscal.marca = "EPSON_TICKET" Then
                     Dim ClsFiscalTK As New ClsFiscalEPSONTICKET(Cls.FiscalLote.Fiscal.Pto_vta)
-                    If Not ClsFiscalTK.ControlarSiTieneFiscal() Then
+                    If ClsFiscalTK.ControlarSiTieneFiscal() Then
                         If Not ClsFiscalTK.BuscarUltimoNroGenerado("", "LOTE") + 1 = .nro_lote Then
-                            MessageBox.Show("El ultimo numero de lote en la Fiscal es el " & Cls.iFiscal.getUltimoCierreZ + 1 _
+                            MessageBox.Show("El ultimo numero de lote en la Fiscal es el " & ClsFiscalTK.BuscarUltimoNroGenerado("", "LOTE") + 1 _
                             & " el que esta intentado cerrar es el " & .nro_lote, "No Coincide el Nro del sistema con la impresora", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
                         End If
@@ -317,6 +317,7 @@ Public Class DlgLotesFiscales
                 ' new lot is filled.
                 If .Fiscal.LotesAbiertos.Count > 0 Then
                     MessageBox.Show("Ya existe un lote abierto para la controladora fiscal indicada.")
+                    dgvLotes_SelectionChanged(Nothing, Nothing)
                     Exit Sub
                 End If
 
@@ -338,6 +339,7 @@ Public Class DlgLotesFiscales
                     Cls.gettrn.Rollback()
 
                     MessageBox.Show("Ha ocurrido un error." & vbCrLf & ex.Message)
+                    dgvLotes_SelectionChanged(Nothing, Nothing)
                 End Try
 
                 If bCheck Then

@@ -5,11 +5,11 @@ Public Class DlgLotesFiscalesTests
     Inherits Base
 
     ''' <summary>A fiscal point of sale of branch 1 with its printer, and an open lot of that number.</summary>
-    Private Function NuevoLote(nro As Integer) As fiscal_lote
+    Private Function NuevoLote(nro As Integer, Optional marca As String = "EPSON") As fiscal_lote
         Dim sufijo = Guid.NewGuid.ToString("N").Substring(0, 6)
         Dim p As New pto_vta With {.sucursal_id = 1, .nro = 50, .descripcion = "PV FISCAL " & sufijo, .fiscal = True}
         p.Insert(Sesion.getConn, Nothing)
-        Dim f As New fiscal With {.nombre = "FISCAL " & sufijo, .numero = "9", .pto_vta_id = p.id, .marca = "EPSON", .modelo = 1, .puerto = 1, .baudios = 9600}
+        Dim f As New fiscal With {.nombre = "FISCAL " & sufijo, .numero = "9", .pto_vta_id = p.id, .marca = marca, .modelo = 1, .puerto = 1, .baudios = 9600}
         f.Insert(Sesion.getConn, Nothing)
         ClsEnumerados.Instancia.lst_Fiscal = Nothing
         Dim l As New fiscal_lote With {.fiscal_id = f.id, .nro_lote = nro}
@@ -77,6 +77,16 @@ Public Class DlgLotesFiscalesTests
         Dim drv As New modFiscal.ClsFiscal
         drv.ControlarSiTieneFiscal(l.Fiscal)
         Assert.Equal(0, drv.getUltimoCierreZ())
+        dlg.Close()
+
+        ' the same check on a ticket printer
+        Dim tk = NuevoLote(5, "EPSON_TICKET")
+        dlg = Abrir(tk)
+        Using d As New Dialogos(DialogResult.OK)
+            dlg.btnCerrarLote.PerformClick()
+            Assert.Contains("El ultimo numero de lote en la Fiscal es el 1 el que esta intentado cerrar es el 5", d.Mensajes.Single())
+        End Using
+        Assert.False(Cerrado(tk))
         dlg.Close()
     End Sub
 
