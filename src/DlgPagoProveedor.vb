@@ -10,6 +10,7 @@ Public Class DlgPagoProveedor
     Dim BSCheque As BindingSource
 
     Dim soloLec As Boolean = False
+    Dim cargandoPago As Boolean = False
     ''' <summary>
     ''' An advance already applied elsewhere; it is subtracted from the supplier balance before
     ''' offering it.
@@ -50,8 +51,10 @@ Public Class DlgPagoProveedor
         ' forma_pago_id > 0 means an existing payment was passed in. The handler is then called
         ' directly so the panels match the loaded method.
         If Cls.PagoProv.forma_pago_id > 0 Then
+            cargandoPago = True
             CargarPagoProv()
             SeleccionarFormaPago(Nothing, Nothing)
+            cargandoPago = False
         End If
 
         If soloLec Then
@@ -78,17 +81,17 @@ Public Class DlgPagoProveedor
                 If (sldProveedor.First.v_Importe - AnticiposSeleccionados) > 0 Then
                     ' The prompt appears only when the balance exceeds the advance already chosen.
                     ' For example, a balance of 1000 with 400 chosen gives 600 > 0, so it asks,
-                    ' but the message and the amount still use the full 1000.
-                    If MessageBox.Show("El proveedor tiene un saldo en anticipo por " & String.Format("{0:c}", sldProveedor.First.v_Importe) & Chr(13) & Chr(10) & "Desea tomarlo para el pago?", "Saldo en Anticipos", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = System.Windows.Forms.DialogResult.Yes Then
+                    ' and the message and the amount use the remaining 600.
+                    If MessageBox.Show("El proveedor tiene un saldo en anticipo por " & String.Format("{0:c}", sldProveedor.First.v_Importe - AnticiposSeleccionados) & Chr(13) & Chr(10) & "Desea tomarlo para el pago?", "Saldo en Anticipos", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = System.Windows.Forms.DialogResult.Yes Then
                         lblSaldo.Visible = True
-                        lblSaldo.Text = String.Format("Saldo {0:c}", sldProveedor.First.v_Importe)
+                        lblSaldo.Text = String.Format("Saldo {0:c}", sldProveedor.First.v_Importe - AnticiposSeleccionados)
                         ' btnAceptar reads this value as the upper limit for an advance payment.
-                        lblSaldo.Tag = sldProveedor.First.v_Importe
+                        lblSaldo.Tag = sldProveedor.First.v_Importe - AnticiposSeleccionados
                         ' Changing the selection runs SeleccionarFormaPago, which hides lblSaldo
                         ' and, in the ANTICIPO case, fills it again from a new balance lookup. The
                         ' match here uses Contains, while the count above uses equality.
                         cbxFormaPago.SelectedValue = ClsEnumerados.Instancia.Formas_Pago.Where(Function(f) f.aplicable.ToUpper.Contains("PROVEEDOR") And f.tipo.ToUpper.Contains("ANTICIPO")).ToList.First.id
-                        txtImporte.Text = sldProveedor.First.v_Importe
+                        txtImporte.Text = sldProveedor.First.v_Importe - AnticiposSeleccionados
                     End If
 
                 End If
@@ -128,6 +131,7 @@ Public Class DlgPagoProveedor
 
     Private Sub SeleccionarFormaPago(sender As Object, e As EventArgs) Handles cbxFormaPago.SelectedIndexChanged
         lblSaldo.Visible = False
+        lblSaldo.Tag = Nothing
         ' The list must not be empty. The selected item must be a forma_pago, or the cast or the
         ' .tipo access throws.
         With DirectCast(cbxFormaPago.SelectedItem, modEntities.forma_pago)
@@ -145,6 +149,10 @@ Public Class DlgPagoProveedor
                     Me.cbxCuenta.ValueMember = "id"
                     Me.cbxCuenta.DataSource = ClsEnumerados.Instancia.lst_CuentasBancarias.Where(Function(cb) cb.moneda_id = .moneda_id).ToList()
 
+                    If cargandoPago Then
+                        cbxCuenta.SelectedValue = Cls.PagoProv.ChequeMovimiento.Cheque.banco_sucursal_cuenta_id
+                        Exit Select
+                    End If
                     dtpEmision.Value = ClsMain.FechaHora
                     dtpVencimiento.Value = ClsMain.FechaHora
 
@@ -161,6 +169,10 @@ Public Class DlgPagoProveedor
                     Me.cbxCuenta.ValueMember = "id"
                     Me.cbxCuenta.DataSource = ClsEnumerados.Instancia.lst_CuentasBancarias.Where(Function(cb) cb.moneda_id = .moneda_id).ToList()
 
+                    If cargandoPago Then
+                        cbxCuenta.SelectedValue = Cls.PagoProv.ChequeMovimiento.Cheque.banco_sucursal_cuenta_id
+                        Exit Select
+                    End If
                     dtpEmision.Value = ClsMain.FechaHora
                     dtpVencimiento.Value = ClsMain.FechaHora
 
@@ -177,6 +189,7 @@ Public Class DlgPagoProveedor
                     cbxCuenta.Visible = False
 
                     'carga de datos
+                    If cargandoPago Then Exit Select
                     Dim frmCheque As Form = ClsPermisos.loadForm(New DlgCheque(New List(Of cheque)), True)
                     If frmCheque.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                         ' The picked cheque comes back in the dialog's Tag. It is marked "U"
@@ -204,6 +217,7 @@ Public Class DlgPagoProveedor
                     cbxCuenta.Visible = False
 
                     'carga de datos
+                    If cargandoPago Then Exit Select
                     Dim frmCheque As Form = ClsPermisos.loadForm(New DlgCheque(New List(Of cheque)), True)
                     If frmCheque.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                         Cls.PagoProv.ChequeMovimiento.Cheque = DirectCast(frmCheque.Tag, modEntities.cheque)
@@ -216,6 +230,10 @@ Public Class DlgPagoProveedor
                     End If
 
                 Case "ANTICIPO"
+                    GBCheque.Visible = False
+                    txtImporte.Enabled = True
+                    Me.Height = 220
+                    If Cls.PagoProv.ChequeMovimiento IsNot Nothing Then Cls.PagoProv.ChequeMovimiento.Cheque = Nothing
                     'Buscar saldos en la cuenta
                     Dim forma_pago_id As String = DirectCast(cbxFormaPago.SelectedItem, modEntities.forma_pago).cuenta_id
                     Dim sldProveedor As New List(Of libro_diario)
@@ -223,12 +241,13 @@ Public Class DlgPagoProveedor
                     'Si el proveedor tiene saldos
                     If sldProveedor.Count > 0 Then
                         lblSaldo.Visible = True
-                        lblSaldo.Text = String.Format("Saldo {0:c}", sldProveedor.First.v_Importe)
-                        lblSaldo.Tag = sldProveedor.First.v_Importe
+                        lblSaldo.Text = String.Format("Saldo {0:c}", sldProveedor.First.v_Importe - AnticiposSeleccionados)
+                        lblSaldo.Tag = sldProveedor.First.v_Importe - AnticiposSeleccionados
                     Else
                         MessageBox.Show("El proveedor no tiene anticipos", "Atencion", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
                 Case Else
+                    If Cls.PagoProv.ChequeMovimiento IsNot Nothing Then Cls.PagoProv.ChequeMovimiento.Cheque = Nothing
                     GBCheque.Visible = False
                     txtImporte.Enabled = True
                     Me.Height = 220
@@ -270,6 +289,10 @@ Public Class DlgPagoProveedor
         ' given for own cheques.
         If ValidateChildren Then
             Try
+                If DirectCast(cbxFormaPago.SelectedItem, modEntities.forma_pago).tipo.ToUpper = "ANTICIPO" AndAlso If(IsNumeric(lblSaldo.Tag), CDec(lblSaldo.Tag), 0D) < If(IsNumeric(txtImporte.Text), CDec(txtImporte.Text), CDec(Cls.PagoProv.importe)) Then
+                    MessageBox.Show("El importe no puede ser superior al Anticipo", "Atencion", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                    Exit Sub
+                End If
                 With Cls.PagoProv
                     .Forma_pago = cbxFormaPago.SelectedItem
                     .forma_pago_id = .Forma_pago.id
@@ -306,10 +329,9 @@ Public Class DlgPagoProveedor
                         'ok
                     ElseIf .Forma_pago.tipo.ToUpper = "ANTICIPO" Then
                         If IsNumeric(lblSaldo.Tag) Then
-                            ' The check runs only when lblSaldo.Tag holds a balance; with no
-                            ' balance found the amount is not limited. With a balance of 500 and
-                            ' an amount of 600 the dialog stays open, but the fields above are
-                            ' already written to PagoProv.
+                            ' The amount was already checked against lblSaldo.Tag before any
+                            ' field was written, with no balance counting as zero; this repeats
+                            ' that check.
                             If CDec(lblSaldo.Tag) < .importe Then
                                 MessageBox.Show("El importe no puede ser superior al Anticipo", "Atencion", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                                 Exit Sub
