@@ -131,8 +131,7 @@ Public Class DlgTransferencias
             cls.lstTransferenciasLineasSelecc = objeto.lstTL
 
         Else
-            cls.Transferencia = Nothing
-            bgsLineas.DataSource = Nothing
+            cls.lstTransferenciasLineasSelecc = Nothing
         End If
     End Sub
 
@@ -245,6 +244,7 @@ Public Class DlgTransferencias
                 MessageBox.Show("La operación se ha realizado con éxito.", "Éxito")
                 cls.lstTransferencias.Remove(cls.Transferencia)
                 bgsTransferencias.ResetBindings(False)
+                FiltrarTransferencias()
             Catch exNet As Exception
                 cls.gettrn.Rollback()
                 MessageBox.Show("Ha ocurrido un error al intentar guardar los cambios." + vbCrLf + exNet.Message)
@@ -346,16 +346,16 @@ Public Class DlgTransferencias
                         l.Insert(cls.getConn, cls.gettrn)
                         transf = Nothing
                         cls.EliminarTransferencia(dgvTransferencias.CurrentRow.DataBoundItem)
+                        ok = True
                     End If
                     cls.gettrn.Commit()
-                    ok = True
                 Catch ex As Exception
                     cls.gettrn.Rollback()
                     MessageBox.Show(ex.Message)
                 End Try
                 If ok Then
 
-                    lklBuscar_LinkClicked(sender, Nothing)
+                    lklBuscar_LinkClicked(If(colCheck.Visible, lklRecibidas, lklRealizadas), Nothing)
                     MessageBox.Show("La operación se ha realizado con éxito.", "Éxito")
                 End If
             End If

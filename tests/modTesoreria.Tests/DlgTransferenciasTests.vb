@@ -47,6 +47,11 @@ Public Class DlgTransferenciasTests
                 dlg.btnConfirmar.PerformClick()
                 Assert.Contains("La operación se ha realizado con éxito.", d.Mensajes)
             End Using
+            ' it leaves the pending list; shown with the confirmed ones after a new search
+            Assert.Null(Fila(dlg, t))
+            dlg.lklConfirmadas.LinkVisited = True
+            Ver(dlg, dlg.lklRecibidas)
+            Elegir(dlg, t)
             ' reprint and the entry report (F12)
             dlg.btnImprimir.PerformClick()
             Dim rpt = Application.OpenForms.Cast(Of Form).Last(Function(x) x.Name = "FrmConsultaReports")
