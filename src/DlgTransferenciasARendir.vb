@@ -181,12 +181,12 @@ Public Class DlgTransferenciasARendir
             lstPagoCuenta = lstPagoCuenta.FindAll(Function(x) lstBlackList.Exists(Function(y) y.id = x.id) = False)
         End If
 
-        ' When nothing matches, the grid keeps its previous data source and only the message
-        ' changes.
+        ' When nothing matches, the grid is emptied and the message is shown.
         If lstPagoCuenta.Any Then
             dgvTransferencias.DataSource = New SortList(Of pago_cuenta)((From pg As pago_cuenta In lstPagoCuenta
                                                                          Order By pg.fechahora).ToList)
         Else
+            dgvTransferencias.DataSource = New SortList(Of pago_cuenta)(lstPagoCuenta)
             lblResultadosBusqueda.Text = $"{modRecursos.My.Resources.Resources.SIN_RESULTADOS}"
             lblResultadosBusqueda.Visible = True
             ' The timer fires after 3000 ms and hides the message once.
