@@ -28,6 +28,8 @@ Public Class FrmAdmCobranzas
     Dim foreColorCelda As Color
     Dim selForeColCelda As Color
     Dim selBackColCelda As Color
+    Dim rangoDesde As Date? = Nothing
+    Dim rangoHasta As Date? = Nothing
 
     ''' <summary>
     ''' Raised after a receipt is added, voided, deleted or reconciled, so listeners can reload.
@@ -35,6 +37,8 @@ Public Class FrmAdmCobranzas
     Public Event RefreshNeeded(ByVal motivo As ClsEnumerados.MotivoRefresh)
 
     Public Sub Iniciar(ByVal desde As Date, ByVal hasta As Date)
+        rangoDesde = desde
+        rangoHasta = hasta
         setFechas(desde, hasta)
         Me.FrmAdmCobranzas_Load(Me, Nothing)
     End Sub
@@ -72,6 +76,7 @@ Public Class FrmAdmCobranzas
         Dim hasta = ClsCobr.[LastDay](ClsMain.FechaHoy.AddMonths(1))
         Me.dtpDesdeRecibo.Value = desde
         Me.dtpHastaRecibo.Value = hasta
+        If rangoDesde.HasValue AndAlso rangoHasta.HasValue Then setFechas(rangoDesde.Value, rangoHasta.Value)
         With Me.cbxSucursal
             .ValueMember = "id"
             .DisplayMember = "nombre"
@@ -133,7 +138,9 @@ Public Class FrmAdmCobranzas
         Next
         For Each r As DataGridViewRow In dgvRecibos.Rows
             If CType(r.DataBoundItem, recibo).id = unRecibo.id Then
+                dgvRecibos.CurrentCell = r.Cells(dgvRecibos.Columns.GetFirstColumn(DataGridViewElementStates.Visible).Index)
                 r.Selected = True
+                dgvRecibos_SelectionChanged(Nothing, Nothing)
                 Exit For
             End If
         Next
@@ -166,7 +173,7 @@ Public Class FrmAdmCobranzas
     Private Sub btnAnularRecibo_Click(sender As Object, e As EventArgs) Handles btnAnularRecibo.Click
         If ClsPermisos.EstaAutorizadoPara(ClsVariablesSesion.Instancia.Usuario, "ANULAR_RECIBO", True, "", "Creado dinamicamente, agregar descripcion") Then
             If Me.dgvRecibos.SelectedRows.Count = 1 Then
-                If MessageBox.Show("Esta seguro que desea anular el recibo nro: " & ClsCobr.Recibo.nro_recibo & " por un importe total de $" & String.Format("{0:C2}", ClsCobr.Recibo.v_total), "Anular Recibo", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.OK Then
+                If MessageBox.Show("Esta seguro que desea anular el recibo nro: " & ClsCobr.Recibo.nro_recibo & " por un importe total de " & String.Format("{0:C2}", ClsCobr.Recibo.v_total), "Anular Recibo", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.OK Then
                     Dim Anulado As Boolean = False
                     ' The transaction starts before the Try, so a failure while starting it is not
                     ' rolled back here. The flag is set only after Commit, so the success message
@@ -308,6 +315,7 @@ Public Class FrmAdmCobranzas
                 End With
             End If
         End If
+        au.Dispose()
     End Sub
     Private Sub btnModificarFechaRecibo_Click(sender As Object, e As EventArgs) Handles btnModificarFechaRecibo.Click
         If ClsPermisos.EstaAutorizadoPara(ClsVariablesSesion.Instancia.Usuario, "MODIFICAR FECHA RECIBO", True, "", "Creado dinamicamente, agregar descripcion") Then
