@@ -152,17 +152,19 @@ Public Class FrmAdministrarPrestamos
 
     Private Sub btnSolicitarPrestamo_Click(sender As Object, e As EventArgs) Handles btnSolicitarPrestamo.Click, btnSolicitarPrestamoPrueba.Click
         ' True for the normal item, False for the PRUEBA item.
-        Dim frm As New FrmPrestamo("SOLICITADO", sender Is btnSolicitarPrestamo)
+        Using frm As New FrmPrestamo("SOLICITADO", sender Is btnSolicitarPrestamo)
         If frm.ShowDialog = DialogResult.OK Then
             btnBuscar_Click(Nothing, Nothing)
         End If
+        End Using
     End Sub
 
     Private Sub btnOtorgarPrestamo_Click(sender As Object, e As EventArgs) Handles btnOtorgarPrestamo.Click, btnOtorgarPrestamoPrueba.Click
-        Dim frm As New FrmPrestamo("OTORGADO", sender Is btnOtorgarPrestamo)
+        Using frm As New FrmPrestamo("OTORGADO", sender Is btnOtorgarPrestamo)
         If frm.ShowDialog = DialogResult.OK Then
             btnBuscar_Click(Nothing, Nothing)
         End If
+        End Using
     End Sub
 
     Private Sub dgvPrestamos_DataBindingComplete(sender As System.Object, e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles dgvPrestamos.DataBindingComplete
