@@ -107,6 +107,7 @@ Public Class FrmAgregarRecargo
                 ElseIf Me.Impuesto Then
                     .cuenta_id = DirectCast(cbxTipoGasto.SelectedItem, impuesto).cuenta_id
                 ElseIf Me.Anticipo Then
+                    If cbxTipoGasto.SelectedItem Is Nothing Then Exit Sub
                     .cuenta_id = DirectCast(cbxTipoGasto.SelectedItem, cuenta).id
                     .moneda_id = DirectCast(cbxTipoGasto.SelectedItem, cuenta).moneda_id
                 End If
