@@ -141,7 +141,7 @@ Public Class FrmBanco
 
     Private Sub txtNombre_TextChanged(sender As Object, e As EventArgs) Handles txtNombre.TextChanged
         If txtNombre.Text <> "" And erpError.GetError(txtNombre) <> "" Then
-            erpError.Dispose()
+            erpError.SetError(txtNombre, "")
         End If
     End Sub
 
