@@ -92,7 +92,7 @@ Public Class FrmBancoConciliacion
         If btnModificarGasto.DropDownItems.Count = 0 Then
             cmsConciliacion.Items.Remove(btnModificarGasto)
         End If
-        If cmsConciliacion.Items.Count = 0 Then
+        If Not cmsConciliacion.Items.Contains(btnModificarGasto) AndAlso Not cmsConciliacion.Items.Contains(btnEliminarGasto) Then
             cmsConciliacion.Items.Remove(btnSeparadorGastos)
         End If
     End Sub
@@ -770,7 +770,7 @@ Public Class FrmBancoConciliacion
             bgsMovimientos.Position = 0
             bgsMovimientos.DataSource = lst.OrderBy(Function(x) x.id).ToList
             lblCantidad.Text = "Cant. Operaciones: " & lst.Count
-            btnIniciar.Enabled = lst.Count > 0 And Not gbxBuscar.Enabled
+            btnIniciar.Enabled = lst.Count > 0 And gbxBuscar.Enabled
             PintarGrilla()
 
             ' Selection is restored by position, not by item, so after the list changes a
@@ -913,8 +913,7 @@ Public Class FrmBancoConciliacion
             Habilitar(False)
 
             Filtrar()
-            ' Overrides the value set in Filtrar, which is False whenever the search box is
-            ' enabled.
+            ' Repeats the value set in Filtrar, since the search box is enabled at this point.
             btnIniciar.Enabled = (bgsMovimientos.Count > 0)
             erpAdvertencia.SetError(Me.btnBuscar, Nothing)
         Finally
