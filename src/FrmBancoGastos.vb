@@ -324,6 +324,9 @@ Public Class FrmBancoGastos
                     If .centro_costo_id > 0 Then
                         cbxCentroCostos.SelectedValue = .centro_costo_id
                         cbxCentroCostos.Enabled = False
+                    ElseIf Not cbxCentroCostos.Enabled Then
+                        cbxCentroCostos.SelectedValue = 0
+                        cbxCentroCostos.Enabled = True
                     End If
                 End With
             End If
