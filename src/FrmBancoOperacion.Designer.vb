@@ -387,7 +387,7 @@ Partial Class FrmBancoOperacion
         'dtpFechaHora
         '
         Me.dtpFechaHora.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.dtpFechaHora.CustomFormat = "dd/MM/yy hh:mm"
+        Me.dtpFechaHora.CustomFormat = "dd/MM/yy HH:mm"
         Me.dtpFechaHora.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtpFechaHora.Location = New System.Drawing.Point(364, 17)
         Me.dtpFechaHora.Name = "dtpFechaHora"
