@@ -44,8 +44,9 @@ Public Class FrmBancoOperacion
             Dim caracter As String
             If CStr(LR2).Count > 0 Then
                 caracter = CStr(LR2).First
-                Dim G As Graphics = Graphics.FromImage(New Bitmap(1, 1))
-                Dim SZF As SizeF = G.MeasureString(caracter, cbxBancoCuentaOrigen.Font)
+                Using bmp As New Bitmap(1, 1), G As Graphics = Graphics.FromImage(bmp)
+                    Dim SZF As SizeF = G.MeasureString(caracter, cbxBancoCuentaOrigen.Font)
+                End Using
             End If
             With cbxBancoCuentaOrigen
                 ' Size here is the form's own size, so both bank drop-downs open as wide as the
@@ -99,10 +100,11 @@ Public Class FrmBancoOperacion
             .importe = CDec(txtImporte.Text)
             ' The current bill list is passed in so earlier entries are kept. On OK, the list
             ' returned in Tag replaces it.
-            Dim f As Form = New FrmBilletes(fdp.Moneda, .importe, .v_lst_Billete, True, Nothing, False)
-            If f.ShowDialog = DialogResult.OK Then
-                .v_lst_Billete = f.Tag
-            End If
+            Using f As Form = New FrmBilletes(fdp.Moneda, .importe, .v_lst_Billete, True, Nothing, False)
+                If f.ShowDialog = DialogResult.OK Then
+                    .v_lst_Billete = f.Tag
+                End If
+            End Using
         End With
     End Sub
 
@@ -131,7 +133,7 @@ Public Class FrmBancoOperacion
     Private Sub btnBuscarCheques_Click(sender As Object, e As EventArgs) Handles btnBuscarCheques.Click
         ' The cheques already in the list are passed to the dialog.
         Dim id = (From boc As banco_operacion_cheque In cls.BancoOperacion.lst_BancoOperacionCheque Where boc.cheque_id > 0 Select boc.Cheque).ToList
-        Dim frm As New DlgCheque(id)
+        Using frm As New DlgCheque(id)
         If frm.ShowDialog = DialogResult.OK Then
             With cls.BancoOperacionCheque
                 ' Tag holds either one cheque or a sequence of cheques.
@@ -155,6 +157,7 @@ Public Class FrmBancoOperacion
             ' and 2500 give 4000.
             txtImporte.Text = CStr(cls.BancoOperacion.lst_BancoOperacionCheque.Sum(Function(x) x.Cheque.importe))
         End If
+        End Using
     End Sub
 
     Private Sub rbtCuentaOrigen_CheckedChanged(sender As Object, e As EventArgs) Handles rbtCuentaOrigen.CheckedChanged
@@ -218,7 +221,7 @@ Public Class FrmBancoOperacion
     End Sub
 
     Private Function ValidarBilletesLinea() As Boolean
-        If cls.BancoOperacion.tipo = "DEPOSITO" Then
+        If cls.BancoOperacion.tipo = "DEPOSITO" AndAlso rbtCuentaOrigen.Checked Then
             Dim fp = modEntities.ClsEnumerados.Instancia.Formas_Pago.Find(Function(x As forma_pago) x.cuenta_id = cbxCuentaOrigen.SelectedItem.id)
             ' The bill count is enforced only for deposits from an EFECTIVO payment form whose
             ' moneda_id is not 1. The amount must equal the sum of the bill denominations. For
@@ -320,15 +323,17 @@ Public Class FrmBancoOperacion
         lklChequeTercero.LinkVisited = False
         lklOrigen.LinkVisited = False
         ActivarTipo()
-        Dim frm As New FrmCheque(0, True, modEntities.ClsVariablesSesion.Instancia)
+        Using frm As New FrmCheque(0, True, modEntities.ClsVariablesSesion.Instancia)
         If frm.ShowDialog = DialogResult.OK Then
             Dim boc As New banco_operacion_cheque
             boc.Cheque = frm.Tag
             txtImporte.Text = CStr(boc.Cheque.importe)
             txtImporte_Validating(Nothing, Nothing)
             lblChequePropio.Text = "Cheque Propio Nro:" & boc.Cheque.nro_cheque & " por " & CStr(boc.Cheque.importe)
+            cls.BancoOperacion.lst_BancoOperacionCheque.Clear()
             cls.BancoOperacion.lst_BancoOperacionCheque.Add(boc)
         End If
+        End Using
     End Sub
 
     Private Sub lklChequeTercero_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lklChequeTercero.LinkClicked
@@ -337,15 +342,17 @@ Public Class FrmBancoOperacion
         lklOrigen.LinkVisited = False
         ActivarTipo()
         Dim id = (From boc As banco_operacion_cheque In cls.BancoOperacion.lst_BancoOperacionCheque Where boc.cheque_id > 0 Select boc.Cheque).ToList
-        Dim frm As New DlgCheque(id)
+        Using frm As New DlgCheque(id)
         If frm.ShowDialog = DialogResult.OK Then
             Dim boc As New banco_operacion_cheque
             boc.Cheque = frm.Tag
             txtImporte.Text = CStr(boc.Cheque.importe)
             txtImporte_Validating(Nothing, Nothing)
             lblChequePropio.Text = "Cheque Tercero Nro:" & boc.Cheque.nro_cheque & " por " & CStr(boc.Cheque.importe)
+            cls.BancoOperacion.lst_BancoOperacionCheque.Clear()
             cls.BancoOperacion.lst_BancoOperacionCheque.Add(boc)
         End If
+        End Using
     End Sub
 
     ''' <summary>
@@ -517,7 +524,7 @@ Public Class FrmBancoOperacion
         Dim bsc = DirectCast(cbxBancoCuentaOrigen.SelectedItem, banco_sucursal_cuenta)
         ' The overdraft option is offered only when the origin bank account has a current
         ' agreement.
-        If bsc.lstBancoCuentaAcuerdo.Exists(Function(x As banco_cuenta_acuerdo) x.vVigente) Then
+        If cbxBancoCuentaOrigen.Visible AndAlso bsc.lstBancoCuentaAcuerdo.Exists(Function(x As banco_cuenta_acuerdo) x.vVigente) Then
             chkDescubierto.Visible = True
         Else
             chkDescubierto.Visible = False
@@ -539,7 +546,7 @@ Public Class FrmBancoOperacion
                 If v_saldoNeg <= 0 Then
                     v_saldoNeg *= -1
                     If (v_saldoNeg <= ba.tope) Then
-                        Dim fad As New modPermisos.FrmAutorizar(modEntities.ClsVariablesSesion.Instancia, "OPERACION BANCARIA AL DESCUBIERTO", "")
+                        Using fad As New modPermisos.FrmAutorizar(modEntities.ClsVariablesSesion.Instancia, "OPERACION BANCARIA AL DESCUBIERTO", "")
                         ' Users who already hold the permission pass silently. Others must
                         ' authorize in FrmAutorizar, and cancelling unticks the box.
                         If usuario_autorizado.EstaAutorizado("OPERACION BANCARIA AL DESCUBIERTO", "Permite realizar una operación bancaria al descubierto hasta el tope permitido, si existe un acuerdo con el banco.", 0) Then
@@ -553,8 +560,9 @@ Public Class FrmBancoOperacion
                                 chkDescubierto.Checked = False
                             End If
                         End If
+                        End Using
                     ElseIf v_saldoNeg > ba.tope And v_saldoNeg <= ba.tope_excedente Then
-                        Dim fad As New modPermisos.FrmAutorizar(modEntities.ClsVariablesSesion.Instancia, "OPERACION BANCARIA AL DESCUBIERTO EXCEDENTE", "")
+                        Using fad As New modPermisos.FrmAutorizar(modEntities.ClsVariablesSesion.Instancia, "OPERACION BANCARIA AL DESCUBIERTO EXCEDENTE", "")
                         If usuario_autorizado.EstaAutorizado("OPERACION BANCARIA AL DESCUBIERTO EXCEDENTE", "Permite realizar una operación bancaria al descubierto hasta el tope permitido, si existe un acuerdo con el banco.", 0) Then
                             ' no hago nada si está autorizado
                         Else
@@ -564,6 +572,7 @@ Public Class FrmBancoOperacion
                                 chkDescubierto.Checked = False
                             End If
                         End If
+                        End Using
                     ElseIf v_saldoNeg > ba.tope_excedente Then
                         chkDescubierto.Checked = False
                         ErrorProvider1.SetError(chkDescubierto, "No se pueden hacer operaciones al descubierto mayores a " & String.Format("{0:c}", ba.tope_excedente))
