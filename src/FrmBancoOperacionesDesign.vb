@@ -22,9 +22,9 @@ Partial Class FrmBancoOperaciones
         Cls = New ClsBancoOperacion()
         bgsCheques = New System.Windows.Forms.BindingSource()
         bgsTransfARendir = New System.Windows.Forms.BindingSource()
-        ' Runs before the session instance is replaced below, so it checks whichever user
-        ' Instancia holds on entry.
-        autVerSaldosBanco = modPermisos.ClsPermisos.EstaAutorizadoPara(modEntities.ClsVariablesSesion.Instancia.Usuario, "VER SALDOS BANCOS", False, "", "Creado dinamicamente, agregar descripcion")
+        ' Runs before the session instance is replaced below, so it checks the user of the
+        ' given session rather than whichever user Instancia holds on entry.
+        autVerSaldosBanco = modPermisos.ClsPermisos.EstaAutorizadoPara(clsVarSes.Usuario, "VER SALDOS BANCOS", False, "", "Creado dinamicamente, agregar descripcion")
         InitializeComponent()
         ' Replaces the shared session instance, so every later reader of Instancia sees clsVarSes,
         ' not just this form.
