@@ -151,7 +151,7 @@ Public Class FrmBancoSucursalCuenta
 
     Private Sub txtNro_TextChanged(sender As Object, e As EventArgs) Handles txtNro.TextChanged
         If erpError.GetError(txtNro) <> "" Then
-            erpError.Dispose()
+            erpError.SetError(txtNro, Nothing)
         End If
     End Sub
 
@@ -160,7 +160,8 @@ Public Class FrmBancoSucursalCuenta
     End Sub
 
     Private Sub btnBuscarCuenta_Click(sender As Object, e As EventArgs) Handles btnBuscarCuenta.Click
-        With New modCuentas.DlgCuenta(ClsVariablesSesion.Instancia)
+        Using dlg As New modCuentas.DlgCuenta(ClsVariablesSesion.Instancia)
+        With dlg
             If .ShowDialog = DialogResult.OK Then
                 Cls.BancoSucursalCuenta.Cuenta = .Tag
                 ' btnBuscarCuenta_Validating checks cuenta_id, so the id must be set together with
@@ -169,6 +170,7 @@ Public Class FrmBancoSucursalCuenta
                 txtCuenta.Text = Cls.BancoSucursalCuenta.Cuenta.v_IdDescripcion
             End If
         End With
+        End Using
     End Sub
 
     Private Sub btnBuscarCuenta_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles btnBuscarCuenta.Validating
@@ -279,9 +281,9 @@ Public Class FrmBancoSucursalCuenta
     Private Sub btnAgregarAcuerdo_Click(sender As Object, e As EventArgs) Handles btnAgregarAcuerdo.Click
         If AcuerdoValido() Then
 
-            ' "U" means Modificar was used. The grid was disabled then, so the selection could not
+            ' A disabled grid means Modificar was used, so the selection could not
             ' change.
-            If Cls.BancoCuentaAcuerdo.EstadoFila = "U" Then
+            If Not dgvAcuerdos.Enabled Then
                 btnAgregarAcuerdo.Image = My.Resources.Resources.add
                 ToolTip1.SetToolTip(btnAgregarAcuerdo, "Agregar Acuerdo")
                 dgvAcuerdos.Enabled = True
