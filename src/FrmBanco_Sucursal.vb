@@ -166,6 +166,7 @@ Public Class FrmBanco_Sucursal
                                                         Where bsc.EstadoFila <> "D").ToList
             bgsCuentas.ResetBindings(False)
         End If
+        frmTemp.Dispose()
     End Sub
 
     Private Sub btnModificarCuenta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModificarCuenta.Click
@@ -176,6 +177,7 @@ Public Class FrmBanco_Sucursal
                                                         Where bsc.EstadoFila <> "D").ToList
             bgsCuentas.ResetBindings(False)
         End If
+        frmTemp.Dispose()
     End Sub
 
     Private Sub txtNumero_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNumero.KeyPress
