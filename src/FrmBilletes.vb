@@ -127,6 +127,7 @@ Public Class FrmBilletes
             End If
 
             cls.lstBillete.Add(cls.Billete.Clone)
+            modificando = False
             btnCancelarBill_Click(Nothing, Nothing)
             bgsBilletes.ResetBindings(False)
             dgvBilletes_DataBindingComplete(Nothing, Nothing)
@@ -134,6 +135,10 @@ Public Class FrmBilletes
     End Sub
 
     Private Sub btnCancelarBill_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelarBill.Click
+        If modificando AndAlso cls.Billete IsNot Nothing Then
+            cls.lstBillete.Add(cls.Billete)
+            bgsBilletes.ResetBindings(False)
+        End If
         LimpiarBillete()
         modificando = False
         dgvBilletes.Enabled = True
@@ -143,7 +148,7 @@ Public Class FrmBilletes
         If bgsBilletes.Position > -1 Then
             cls.Billete = Nothing
             ' The note is taken out of the list while it is edited. Add puts the edited values
-            ' back, and cancelling leaves the note out.
+            ' back, and cancelling puts the original note back.
             cls.Billete = bgsBilletes(bgsBilletes.Position)
             cls.lstBillete.Remove(cls.Billete)
             bgsBilletes.ResetBindings(False)
@@ -177,7 +182,7 @@ Public Class FrmBilletes
     End Sub
 
     Private Sub txt_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtNroSerie.Validating, txtDenominacion.Validating
-        If CType(sender, TextBox).TextLength = 0 Or CType(sender, TextBox).TextLength = "0" Then
+        If CType(sender, TextBox).TextLength = 0 Or CType(sender, TextBox).Text = "0" Then
             ErrorProvider1.SetError(sender, "Indique el valor")
             e.Cancel = True
         Else
