@@ -60,6 +60,7 @@ Public Class FrmChequeTerecero
             txtPagueseA.Text = .paguese_a
             txtBanco.Text = .banco
             txtTitular.Text = .titular_cuenta
+            chkECheq.Checked = .e_cheq
         End With
     End Sub
     Private Sub txtImporte_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtImporte.KeyPress
@@ -122,6 +123,7 @@ Public Class FrmChequeTerecero
                 Catch ex As Exception
                     Cls.gettrn.Rollback()
                     MessageBox.Show(ex.Message)
+                    Exit Sub
                 End Try
 
                 ' Tag hands the cheque back to the caller that opened the dialog.
