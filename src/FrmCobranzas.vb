@@ -139,12 +139,12 @@ Partial Public Class FrmCobranzas
         Dim lstPtovta As List(Of pto_vta)
         If ClsVariablesSesion.Instancia.Usuario.CajaValida(False) AndAlso ClsVariablesSesion.Instancia.CajaOperacion.id > 0 Then
             lstPtovta = (From cpv In ClsVariablesSesion.Instancia.CajaOperacion.Caja.lstCajaPtoVta
-                         Where cpv.Pto_vta.conciliado = conciliadoRecibo AndAlso (bImprimeFiscal OrElse Not cpv.Pto_vta.vEsFiscal)
+                         Where cpv.Pto_vta.conciliado = conciliadoRecibo AndAlso (bImprimeFiscal.GetValueOrDefault(True) OrElse Not cpv.Pto_vta.vEsFiscal)
                          Select cpv.Pto_vta).ToList
         Else
             lstPtovta = (From pt In ClsEnumerados.Instancia.lstPtoVtaSucursal
                          Where pt.conciliado = conciliadoRecibo AndAlso pt.pto_vta_grupo_id = pto_vta_grupo.Cobranza AndAlso
-                               (bImprimeFiscal OrElse Not pt.vEsFiscal) AndAlso Not pt.v_FEWebService AndAlso Not pt.v_Baja).ToList
+                               (bImprimeFiscal.GetValueOrDefault(True) OrElse Not pt.vEsFiscal) AndAlso Not pt.v_FEWebService AndAlso Not pt.v_Baja).ToList
         End If
         If lstPtovta.Count = 0 Then
             MessageBox.Show("No hay puntos de venta disponibles para registrar el recibo. Consulte para que se le asignen los puntos de venta.", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Warning)

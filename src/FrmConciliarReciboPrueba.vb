@@ -4,11 +4,14 @@ Imports modComunicacion
 Imports modFunciones
 Public Class FrmConciliarReciboPrueba
     Private Cls As New ClsCobranzas
+    Private nroReciboOriginal As String
+    Private bCambiandoPtoVta As Boolean
 
     Sub New(ByVal variableSesion As ClsVariablesSesion, ByVal recibo As recibo)
         InitializeComponent()
         ClsVariablesSesion.Instancia = variableSesion
         Cls.Recibo = recibo
+        nroReciboOriginal = recibo.nro_recibo
         ' Load filters the points of sale by this flag and enables the type combo from it, so it
         ' must be set before the form is shown.
         Cls.Recibo.conciliado = True
@@ -42,12 +45,12 @@ Public Class FrmConciliarReciboPrueba
             If ClsVariablesSesion.Instancia.Usuario.CajaValida(False) AndAlso ClsVariablesSesion.Instancia.CajaOperacion.id > 0 Then
                 lstPtovta = (From cpv In ClsVariablesSesion.Instancia.CajaOperacion.Caja.lstCajaPtoVta
                              Where cpv.Pto_vta.conciliado = Cls.Recibo.conciliado AndAlso
-                                   (bImprimeFiscal OrElse Not cpv.Pto_vta.vEsFiscal)
+                                   (bImprimeFiscal.GetValueOrDefault(True) OrElse Not cpv.Pto_vta.vEsFiscal)
                              Select cpv.Pto_vta).ToList
             Else
                 lstPtovta = (From pt In ClsEnumerados.Instancia.lstPtoVtaSucursal
                              Where pt.conciliado = Cls.Recibo.conciliado AndAlso
-                                   (bImprimeFiscal OrElse Not pt.vEsFiscal) AndAlso
+                                   (bImprimeFiscal.GetValueOrDefault(True) OrElse Not pt.vEsFiscal) AndAlso
                                    Not pt.v_FEWebService).ToList
             End If
             .DataSource = lstPtovta
@@ -79,17 +82,19 @@ Public Class FrmConciliarReciboPrueba
         If cbxPtoVta.SelectedItem IsNot Nothing Then
             Dim pto_vta As pto_vta = CType(cbxPtoVta.SelectedItem, pto_vta)
             ' Changing SelectedIndex re-raises this event, so the neighbouring point is checked
-            ' and numbered in turn. Exit Sub skips a second lookup, and with a single point the
-            ' failed one stays selected and unnumbered.
+            ' and numbered in turn. Exit Sub skips a second lookup. A single point, or a neighbour
+            ' that fails too, stays selected and unnumbered.
             If pto_vta.vEsFiscal AndAlso pto_vta.PtoVtaFiscal.pto_vta_id > 0 Then
                 If Not Cls.iFiscal.ControlarSiTieneFiscal(pto_vta.PtoVtaFiscal) Then
                     MessageBox.Show("No puedo establecer la comunicacion con la impresora Fiscal", "Error Comunicacion", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    If cbxPtoVta.Items.Count > 1 Then
+                    If cbxPtoVta.Items.Count > 1 AndAlso Not bCambiandoPtoVta Then
+                        bCambiandoPtoVta = True
                         If cbxPtoVta.SelectedIndex = 0 Then
                             cbxPtoVta.SelectedIndex += 1
                         Else
                             cbxPtoVta.SelectedIndex -= 1
                         End If
+                        bCambiandoPtoVta = False
                     End If
                     Exit Sub
                 Else
@@ -116,9 +121,9 @@ Public Class FrmConciliarReciboPrueba
     End Sub
 
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
-        ' The provisional number is kept here because nro_recibo is overwritten below and
-        ' ConciliarRecibo needs the old one.
-        Dim newReciboConciliado As String = Cls.Recibo.nro_recibo
+        ' The provisional number is taken from the copy made at construction because nro_recibo
+        ' is overwritten below and ConciliarRecibo needs the old one.
+        Dim newReciboConciliado As String = nroReciboOriginal
 
         If MessageBox.Show(ClsVariablesSesion.Instancia.Usuario.Entidad.nombre & " estas seguro que deseas conciliar el Recibo Nro: " & newReciboConciliado & " al Recibo Nro.: " & cbxPtoVta.Text & "-" & txtNroRecibo.Text & "?",
                "Conciliación",
