@@ -67,20 +67,20 @@ Public Class FrmImpuesto
     End Sub
 
     Private Sub ModificarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ModificarToolStripMenuItem.Click
-        ' The U flag is set only when a row is selected.
+        ' Edit mode opens only when a row is selected.
         If bgsImpuesto.Position > -1 Then
             Cls.impuesto.EstadoFila = "U"c
             dgvImpuesto.Enabled = True
+            Habilitar(True)
         End If
-        Habilitar(True)
     End Sub
 
     Private Sub btnModificar_Click(sender As Object, e As EventArgs) Handles btnModificar.Click
         If bgsImpuesto.Position > -1 Then
             Cls.impuesto.EstadoFila = "U"c
             dgvImpuesto.Enabled = True
+            Habilitar(True)
         End If
-        Habilitar(True)
     End Sub
 
 
@@ -98,6 +98,7 @@ Public Class FrmImpuesto
     Private Sub btnCancelar_Click(sender As Object, e As EventArgs) Handles btnCancelar.Click
         limpiarCampos()
         Habilitar(False)
+        dgvImpuesto_SelectionChanged(Nothing, Nothing)
     End Sub
 
     Private Sub btnBorrar_Click(sender As Object, e As EventArgs) Handles btnBorrar.Click
