@@ -66,7 +66,7 @@ Public Class FrmLoteFiscal
 
             If .fiscal_id = 0 AndAlso root = 0 Then
                 cbxFiscal.SelectedItem = ClsFiscal.FiscalPorDefecto()
-            Else
+            ElseIf .fiscal_id <> 0 Then
                 ' Selecting the controller fires SelectedIndexChanged, which overwrites the batch
                 ' number with a new suggestion, so the stored number must be assigned after this
                 ' line.
