@@ -42,7 +42,7 @@ Public Class FrmMaterial
 
         txtCantidadHasta.Text = 0
         txtUtilidad.Text = 0
-        ErrorProvider1.SetError(txtUtilidad, Nothing)
+        ErrorProvider1.SetError(txtCantidadHasta, Nothing)
         ErrorProvider1.SetError(txtUtilidad, Nothing)
     End Sub
 
@@ -103,6 +103,7 @@ Public Class FrmMaterial
         ' "N" marks the row as new for PersistirMaterial.
         Cls.Material.EstadoFila = "N"c
         CargarMaterial()
+        dgvUtilidades.DataSource = Cls.Material.lst_MaterialUtilidad.FindAll(Function(x) x.EstadoFila <> "D").ToList
     End Sub
 
     Private Sub btnBuscar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscar.Click
