@@ -59,7 +59,7 @@ Public Class FrmOrdenPagoLiquidacion
     Private Sub FrmOrdenPago_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.F9 Then
             btnCancelar_Click(Nothing, Nothing)
-        ElseIf e.KeyCode = Keys.F10 Then
+        ElseIf e.KeyCode = Keys.F10 AndAlso btnAceptar.Enabled Then
             btnAceptar_Click(Nothing, Nothing)
         ElseIf e.KeyData = (Keys.Control Or Keys.A) Then
             btnAgregarPago_Click(Nothing, Nothing)
@@ -72,6 +72,7 @@ Public Class FrmOrdenPagoLiquidacion
     Private Sub dgvComprobantes_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvComprobantes.CellDoubleClick
         ' The grid is read-only, so double-clicking the check column is how a voucher is selected
         ' or unselected.
+        If e.RowIndex < 0 OrElse dgvComprobantes.CurrentCell Is Nothing Then Exit Sub
         If dgvComprobantes.CurrentCell.ColumnIndex = colSeleccionado.Index Then
             With CType(dgvComprobantes.CurrentRow.DataBoundItem, modEntities.libro_diario)
                 .v_Seleccionado = Not .v_Seleccionado
@@ -109,7 +110,7 @@ Public Class FrmOrdenPagoLiquidacion
 
     Private Sub dgvComprobantes_SelectionChanged(sender As Object, e As EventArgs) Handles dgvComprobantes.SelectionChanged
         If (DlgDetalleOrdenPago IsNot Nothing) Then
-            If DlgDetalleOrdenPago.Visible Then
+            If DlgDetalleOrdenPago.Visible AndAlso dgvComprobantes.CurrentRow IsNot Nothing Then
                 ' Keeps an open detail window following the current voucher row.
                 DlgDetalleOrdenPago.CargarDetalle(dgvComprobantes.CurrentRow.DataBoundItem)
             End If
