@@ -134,10 +134,13 @@ Public Class FrmPagoDetalle
             Dim pdActual As pago_detalle = Cls.PagoDetalle
             Dim pdAnterior As pago_detalle
             If pdActual.cuota > 1 Then
-                pdAnterior = Cls.lstPagoDetalle.Find(Function(x) x.cuota = pdActual.cuota - 1)
+                pdAnterior = Cls.lstPagoDetalle.Where(Function(x) x.cuota < pdActual.cuota).OrderByDescending(Function(x) x.cuota).FirstOrDefault()
 
-                pdAnterior.cuota += 1
-                pdActual.cuota -= 1
+                If pdAnterior IsNot Nothing Then
+                    Dim cuotaAnterior As Integer = pdAnterior.cuota
+                    pdAnterior.cuota = pdActual.cuota
+                    pdActual.cuota = cuotaAnterior
+                End If
             End If
 
             If Cls.lstPagoDetalle.Count > 0 Then Cls.lstPagoDetalle = (From pd As pago_detalle In Cls.lstPagoDetalle Order By pd.cuota).ToList
@@ -160,10 +163,13 @@ Public Class FrmPagoDetalle
             If Cls.lstPagoDetalle.Count > 0 Then maxCuota = Cls.lstPagoDetalle.Max(Function(x) x.cuota)
             ' With an empty list maxCuota is 0, so nothing is swapped.
             If pdActual.cuota < maxCuota Then
-                pdPosterior = Cls.lstPagoDetalle.Find(Function(x) x.cuota = pdActual.cuota + 1)
+                pdPosterior = Cls.lstPagoDetalle.Where(Function(x) x.cuota > pdActual.cuota).OrderBy(Function(x) x.cuota).FirstOrDefault()
 
-                pdPosterior.cuota -= 1
-                pdActual.cuota += 1
+                If pdPosterior IsNot Nothing Then
+                    Dim cuotaPosterior As Integer = pdPosterior.cuota
+                    pdPosterior.cuota = pdActual.cuota
+                    pdActual.cuota = cuotaPosterior
+                End If
             End If
 
             If Cls.lstPagoDetalle.Count > 0 Then Cls.lstPagoDetalle = (From pd As pago_detalle In Cls.lstPagoDetalle Order By pd.cuota).ToList
