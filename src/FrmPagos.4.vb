@@ -254,9 +254,9 @@ Partial Public Class FrmPagos
                         OrElse (cbxChequeBanco.SelectedValue = 0 _
                          And txtChequeBanco.Text.Trim.ToUpper = p.ChequeMovimiento.Cheque.banco.Trim.ToUpper))
 
-            ' The ordering is by the text of the number. Val of the last one plus 1 is proposed,
+            ' The ordering is by the value of the number. Val of the last one plus 1 is proposed,
             ' e.g. a last cheque "0457" gives 458.
-            Dim ultimoOrdenado = ultimo.OrderBy(Function(p) p.ChequeMovimiento.Cheque.nro_cheque)
+            Dim ultimoOrdenado = ultimo.OrderBy(Function(p) Val(p.ChequeMovimiento.Cheque.nro_cheque))
             If Not ultimoOrdenado Is Nothing AndAlso ultimoOrdenado.Count > 0 Then txtChequeNro.Text = Val(ultimoOrdenado.Last.ChequeMovimiento.Cheque.nro_cheque) + 1
         Else
             txtChequeImporte.Text = ch.importe
@@ -397,7 +397,7 @@ Partial Public Class FrmPagos
                     ElseIf sender Is txtChequeImporte Then
                         ' Empty, non-numeric or zero amounts are rejected.
                         If Not (Not String.IsNullOrWhiteSpace(txtChequeImporte.Text) AndAlso IsNumeric(txtChequeImporte.Text)) _
-                            OrElse Val(txtChequeImporte.Text) = 0 Then
+                            OrElse CDec(txtChequeImporte.Text) = 0 Then
                             erpError.SetError(sender, "Indique el importe")
                             e.Cancel = True
                         End If
