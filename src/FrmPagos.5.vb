@@ -282,9 +282,9 @@ Partial Public Class FrmPagos
             ' A duplicate-coupon error is handled only once CuponInvalido no longer reports it.
             ' Any other error is handled as soon as the text is a positive number.
             If erpError.GetError(txtCupon).Contains("repetido") Then
-                If Not CuponInvalido() Then erpError.Dispose()
+                If Not CuponInvalido() Then erpError.SetError(txtCupon, Nothing)
             Else
-                If erpError.GetError(txtCupon) <> "" Then erpError.Dispose()
+                If erpError.GetError(txtCupon) <> "" Then erpError.SetError(txtCupon, Nothing)
             End If
         End If
     End Sub
@@ -341,13 +341,12 @@ Partial Public Class FrmPagos
     Private Sub btoNuevoLote_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btoNuevoLote.Click
         Dim f As Form = New modTarjeta.FrmLote(ClsVariablesSesion.Instancia, Cls.Posnet)
         If f.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Cls.Lote = CType(f.Tag, lote)
-            ' Changing the posnet fires its SelectedIndexChanged, which rebinds the lots. The new
-            ' lot is added only after that.
-            If Cls.Lote.posnet_id <> Cls.Posnet.id Then
-                cbxPosnet.SelectedValue = Cls.Lote.posnet_id
-            End If
-            Cls.lstLotes.Add(Cls.Lote)
+            Dim nuevoLote As lote = CType(f.Tag, lote)
+            ' Changing the posnet fires its SelectedIndexChanged, which reloads its open lots (the
+            ' new one among them) and may pick another lot, as rebinding cbxLote does. The new
+            ' lot is added when missing and picked only after both.
+            If nuevoLote.posnet_id <> Cls.Posnet.id Then cbxPosnet.SelectedValue = nuevoLote.posnet_id
+            If Not Cls.lstLotes.Exists(Function(l) l.id = nuevoLote.id) Then Cls.lstLotes.Add(nuevoLote)
             With cbxLote
                 ' Clear the source first. Setting DataSource to the same list again does not make
                 ' the combo re-read it, and the list has just grown.
@@ -356,10 +355,12 @@ Partial Public Class FrmPagos
                 .ValueMember = "id"
                 .DataSource = Cls.lstLotes
             End With
-            cbxLote.SelectedItem = Cls.Lote
+            cbxLote.SelectedValue = nuevoLote.id
+            Cls.Lote = nuevoLote
             txtLote.Text = Cls.Lote.nro_lote
             Cls.Posnet.lst_Lote.Add(Cls.Lote)
         End If
+        f.Dispose()
     End Sub
 
     Private Sub cbxPlan_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cbxPlan.Validating

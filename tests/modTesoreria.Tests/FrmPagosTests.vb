@@ -87,6 +87,42 @@ Public Class FrmPagosTests
     End Sub
 
     <Fact>
+    Public Sub NuevoLoteDeOtroPosnetQuedaElegido()
+        Dim otro As New posnet With {.descripcion = "POSNET " & Guid.NewGuid.ToString("N").Substring(0, 6), .sucursal_id = 1}
+        otro.Insert(ClsMain.Conexion(), Nothing)
+        ' an open lot of posnet 1, whatever other tests closed
+        Dim nro = CInt(Valor("SELECT MAX(nro_lote) FROM lote WHERE posnet_id = 1")) + 1
+        Valor("INSERT INTO lote (nro_lote, posnet_id) VALUES (@p0, 1)", nro)
+        nro += 1
+        ClsEnumerados.Instancia.lst_PosnetSucursal = Nothing
+        Dim frm As FrmPagos
+        Using New Dialogos()
+            frm = Abrir(FrmPagoTests.ReciboNuevo(3000, ClienteNuevo(50000)))
+            ' a card payment on a lot of posnet 1
+            Elegir(frm, "TARJETA")
+            Importe(frm).Text = "1000"
+            frm.cbxPlan.SelectedItem = frm.cbxPlan.Items.Cast(Of tarjeta_cobro).First(Function(t) t.cuota = 1)
+            frm.txtCupon.Text = CStr(100 + New Random().Next(800))
+            frm.btnAgregarPago.PerformClick()
+            Assert.Equal("2000", Importe(frm).Text.Split(","c, "."c)(0))
+        End Using
+
+        ' from the other posnet, a new lot is opened on posnet 1
+        frm.cbxPosnet.SelectedValue = otro.id
+        Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                   Buscar(Of ComboBox)(f).SelectedValue = 1
+                                                   Buscar(Of TextBox)(f).Text = CStr(nro)
+                                                   Buscar(Of Button)(f, "Aceptar").PerformClick()
+                                               End Sub))
+            frm.btoNuevoLote.PerformClick()
+        End Using
+        Assert.Equal(1, CInt(frm.cbxPosnet.SelectedValue))
+        Assert.Equal(nro, CType(frm.cbxLote.SelectedItem, lote).nro_lote)
+        Assert.Equal(1, frm.cbxLote.Items.Cast(Of lote).Count(Function(l) l.nro_lote = nro))
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub ChequeYCuponRepetidosNoSeAgregan()
         Dim clienteId = ClienteNuevo(0)
         Dim r = FrmPagoTests.ReciboNuevo(9000, clienteId)
