@@ -126,9 +126,9 @@ Partial Public Class FrmPagos
 
         If Me.Cls.Factura.v_isPreFactura Then
             restringir_saldo_cta_cte = CType(formulario_configuracion.vGetPropiedad(Me.Name, "controlar_seleccion_cta_cte_prefactura", GetType(Boolean), True), Boolean)
+        Else
+            restringir_saldo_cta_cte = cfg_Configuracion.Param_BLOQUEA_CTACTE_SIN_CUPO
         End If
-
-        restringir_saldo_cta_cte = cfg_Configuracion.Param_BLOQUEA_CTACTE_SIN_CUPO
 
         ' Everything is re-enabled first, so an earlier block is lifted once the balance covers
         ' the amount.
@@ -274,7 +274,7 @@ Partial Public Class FrmPagos
 
             Me.pbxAutorizVencCtaCte.Tag = "DESBLOQUEADO"
 
-            Dim frmAutoriz As New FrmAutorizar(ClsVariablesSesion.Instancia, "VENCIMIENTO CTA CTE SUPERIOR AL TOPE", "")
+            Using frmAutoriz As New FrmAutorizar(ClsVariablesSesion.Instancia, "VENCIMIENTO CTA CTE SUPERIOR AL TOPE", "")
 
             ' A user already authorized skips the dialog because of OrElse. The form is created
             ' either way.
@@ -284,6 +284,7 @@ Partial Public Class FrmPagos
                 Me.ToolTip1.SetToolTip(Me.pbxAutorizVencCtaCte, "Bloquear vencimientos superiores al tope")
                 Me.pbxAutorizVencCtaCte.Image = My.Resources.Resources.lock_open
             End If
+            End Using
 
         Else
             Me.BloquearVencimientoCtaCte()
