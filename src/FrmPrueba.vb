@@ -24,7 +24,7 @@ Public Class FrmPrueba
 
 		If StrBus.Length > 0 Then
 			For Each dgvX As DataGridViewRow In _
-				(From f As DataGridViewRow In DataGridView1.Rows Where f.Index > StartIndex).ToList
+				(From f As DataGridViewRow In DataGridView1.Rows Order By If(f.Index > StartIndex, 0, 1), f.Index).ToList
 
 				For Each cell As DataGridViewCell In _
 					(From c As DataGridViewCell In dgvX.Cells Where c.Value IsNot Nothing And c.Visible()).ToList
@@ -37,7 +37,7 @@ Public Class FrmPrueba
 
 			Next
 
-			' Rows up to StartIndex are never searched; no later match falls back to row 0.
+			' Rows after StartIndex are searched first, then from the top; no match falls back to row 0.
 			Return 0
 
 		Else
