@@ -279,10 +279,11 @@ Public Class FrmRendicionCobranzasContratos
                                         Dim tmpListint As New List(Of Integer)
                                         tmpListint.Add(devId)
                                         If ClsDevComision.PersistirDevengamiento("RENDICION COBRANZAS COMISIONES", tmpListint, descrip) Then
+                                            Dim bolComOk As Boolean = True
 
                                             ' Each commission record gets its own transaction. On
                                             ' a failure that record is rolled back and the
-                                            ' exception is rethrown, so earlier records stay
+                                            ' error is recorded, so earlier records stay
                                             ' committed and later ones are not written.
                                             For Each rec In ClsCob.lstRecibos.FindAll(Function(x) x.lst_Comision_Devengada.Count = 0 AndAlso x.Proceso.lstLibroDiario.Any)
                                                 ClsDevComision.IniciarTrn()
@@ -291,11 +292,13 @@ Public Class FrmRendicionCobranzasContratos
                                                     ClsDevComision.gettrn.Commit()
                                                 Catch ex As Exception
                                                     ClsDevComision.gettrn.Rollback()
-                                                    Throw New Exception(ex.Message)
+                                                    ErrorRecibos &= String.Format("Error {0} Comisión Recibo: {1} {2}", ex.Message, rec.nro_recibo, vbCrLf)
+                                                    bolComOk = False
+                                                    Exit For
                                                 End Try
                                             Next
+                                            If bolComOk Then MessageBox.Show("La comisión se generó con éxito.", "Éxito", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                         End If
-                                        MessageBox.Show("La comisión se generó con éxito.", "Éxito", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     End If
                                 Else
                                     MessageBox.Show("El usuario " & cbxCobrador.Text & " no tiene un proveedor asociado. No se podrá realizar la Rendición de las Comisiones.", "Generar Rendiciones", MessageBoxButtons.OK)
@@ -404,6 +407,7 @@ Public Class FrmRendicionCobranzasContratos
         If lstRecibos.Any Then
             ' Only receipts whose point of sale has vEnviaMailAdic are emailed.
             For Each r In lstRecibos.FindAll(Function(x) x.PtoVta.vEnviaMailAdic).ToList
+                ClsCob.Recibo = r
                 ClsCob.ImprimirRecibo(True, True, False, False, False, False, False)
             Next
         End If
