@@ -168,6 +168,7 @@ Public Class FrmRetencion
             txtIdImpuesto.Text = .vidImpuestoAdic
 
         End With
+        MostrarCuenta()
 
     End Sub
 
@@ -197,6 +198,8 @@ Public Class FrmRetencion
                     ' saved as 0.
                     .vidImpuestoAdic = CInt(If(IsNumeric(txtIdImpuesto.Text), txtIdImpuesto.Text, 0))
                 End With
+            Else
+                Exit Sub
             End If
         End If
 
