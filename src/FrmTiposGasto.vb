@@ -40,11 +40,12 @@ Public Class FrmTiposGasto
             ' The placeholder is always in the list, so this always holds.
             If AnchuraMaxima.Count > 0 Then
                 Dim obtenerEl As String = AnchuraMaxima.First
-                Dim gs = Graphics.FromImage(New Bitmap(1, 1))
-                Dim m = gs.MeasureString(obtenerEl, .Font)
-                ' Adds a 30 px margin to the measured text, so a name measuring 250 px gives a
-                ' width of 280.
-                .DropDownWidth = m.Width + 30
+                Using bmp As New Bitmap(1, 1), gs As Graphics = Graphics.FromImage(bmp)
+                    Dim m = gs.MeasureString(obtenerEl, .Font)
+                    ' Adds a 30 px margin to the measured text, so a name measuring 250 px gives a
+                    ' width of 280.
+                    .DropDownWidth = m.Width + 30
+                End Using
             End If
         End With
 
@@ -135,12 +136,13 @@ Public Class FrmTiposGasto
     End Sub
 
     Private Sub btnBuscarCuenta_Click(sender As Object, e As EventArgs) Handles btnBuscarCuenta.Click
-        Dim c As New DlgCuenta(ClsVariablesSesion.Instancia)
-        If c.ShowDialog() = DialogResult.OK Then
-            Cls.Gasto_Tipo.Cuenta = c.Tag
-            Cls.Gasto_Tipo.cuenta_id = Cls.Gasto_Tipo.Cuenta.id
-            CargarCuenta()
-        End If
+        Using c As New DlgCuenta(ClsVariablesSesion.Instancia)
+            If c.ShowDialog() = DialogResult.OK Then
+                Cls.Gasto_Tipo.Cuenta = c.Tag
+                Cls.Gasto_Tipo.cuenta_id = Cls.Gasto_Tipo.Cuenta.id
+                CargarCuenta()
+            End If
+        End Using
     End Sub
 
     Private Sub btnNuevo_Click(sender As Object, e As EventArgs) Handles btnNuevo.Click
