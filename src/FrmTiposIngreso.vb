@@ -51,11 +51,12 @@ Public Class FrmTiposIngreso
             ' Calculate the width needed for the dropdown list based on the longest string in the collection
             Dim longestString As String = CType(.DataSource, List(Of centro_costo)).Select(Function(i) i.nombre).OrderByDescending(Function(nombre) nombre.Length).FirstOrDefault()
             If longestString IsNot Nothing Then
-                Dim g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
-                Dim textSize As SizeF = g.MeasureString(longestString, .Font)
-                ' Adds 30 pixels of room beyond the text, so a 250-pixel name gives a 280-pixel
-                ' list.
-                .DropDownWidth = textSize.Width + 30
+                Using bmp As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bmp)
+                    Dim textSize As SizeF = g.MeasureString(longestString, .Font)
+                    ' Adds 30 pixels of room beyond the text, so a 250-pixel name gives a 280-pixel
+                    ' list.
+                    .DropDownWidth = textSize.Width + 30
+                End Using
             End If
 
         End With
