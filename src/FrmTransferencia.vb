@@ -118,7 +118,7 @@ Public Class FrmTransferencia
     End Sub
     Private Sub CargarBilletes()
         With CType(dgvEfectivo.CurrentRow.DataBoundItem, transferencia_linea)
-            dgvEfectivo.CurrentCell.ToolTipText = ""
+            If .importe <= 0 Then dgvEfectivo.CurrentCell.ToolTipText = ""
             ' With an amount of zero or less, no dialog opens and the row's error text is not
             ' re-evaluated here.
             If (.importe > 0) Then
@@ -129,6 +129,7 @@ Public Class FrmTransferencia
                     .v_lst_Billete = frmb.Tag
                     dgvEfectivo.CurrentCell.ToolTipText = .vVerLstBilletes
                 End If
+                frmb.Dispose()
 
                 ' Re-checks on OK and on cancel alike, so a cancelled dialog still refreshes the
                 ' error for the current amount.
@@ -223,6 +224,7 @@ Public Class FrmTransferencia
     End Sub
     Private Sub dgvEfectivo_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles dgvEfectivo.EditingControlShowing
         Dim txt As TextBox = e.Control
+        RemoveHandler txt.KeyPress, AddressOf validarImporte
         AddHandler txt.KeyPress, AddressOf validarImporte
     End Sub
     Private Sub validarImporte(sender As Object, e As KeyPressEventArgs)
