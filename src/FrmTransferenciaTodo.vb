@@ -339,6 +339,7 @@ Public Class FrmTransferenciaTodo
     End Sub
 
     Private Sub dgvEfectivo_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvEfectivo.CellClick
+        If e.RowIndex < 0 Then Return
         If e.ColumnIndex = colEfDenominaciones.Index Then
             CargarDenominaciones(False, dgvEfectivo.Rows(e.RowIndex))
         ElseIf e.ColumnIndex = colEfBilletes.Index Then
@@ -758,6 +759,7 @@ Public Class FrmTransferenciaTodo
                     End If
                 Else
                     Cls.Transferencia.lst_TransferenciaLinea.RemoveAll(Function(x) x.vEsEfectivo)
+                    MostrarEfectivo()
                     Return
                 End If
             Else
@@ -769,6 +771,7 @@ Public Class FrmTransferenciaTodo
 
     Private Sub dgvEfectivo_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles dgvEfectivo.EditingControlShowing
         Dim a As TextBox = CType(e.Control, TextBox)
+        RemoveHandler a.KeyPress, AddressOf validarImporte
         AddHandler a.KeyPress, AddressOf validarImporte
     End Sub
 
