@@ -112,11 +112,7 @@ Public Class frmCredDeb
 
     End Sub
 
-    ''' <summary>
-    ''' KeyPress fires before the typed character reaches the text, so the filter uses the previous
-    ''' text.
-    ''' </summary>
-    Private Sub txtBuscar_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtBuscar.KeyPress
+    Private Sub txtBuscar_TextChanged(sender As Object, e As EventArgs) Handles txtBuscar.TextChanged
         Filtrar()
     End Sub
 
@@ -124,7 +120,7 @@ Public Class frmCredDeb
         If dgvCredDeb.CurrentRow IsNot Nothing Then
             Cls.CredDebTipo = CType(dgvCredDeb.CurrentRow.DataBoundItem, cred_deb_tipo)
             ' Saving stays disabled while the grid is locked during "nuevo".
-            btnGuardar.Enabled = dgvCredDeb.Enabled
+            btnGuardar.Enabled = dgvCredDeb.Enabled AndAlso GroupBox1.Enabled
             lblNroCuenta.Text = (Cls.CredDebTipo.cuenta_id)
         Else
             Cls.CredDebTipo = Nothing
@@ -148,7 +144,6 @@ Public Class frmCredDeb
     End Sub
 
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
-        dgvCredDeb.Enabled = True
         ' ValidateChildren runs the description and account Validating handlers. Because
         ' AutoValidate allows focus to move away from an invalid control, this call is what
         ' actually blocks the save.
@@ -176,16 +171,16 @@ Public Class frmCredDeb
 
             End Try
             If ok Then
+                dgvCredDeb.Enabled = True
                 Filtrar()
                 btnCancelar_Click(Nothing, Nothing)
 
+                ' After a save any search filter is dropped.
+                bgsCredDeb.DataSource = ClsEnumerados.Instancia.lst_credDebTipo
+                bgsCredDeb.ResetBindings(False)
             End If
 
         End If
-
-        ' This runs whether or not validation passed, so any search filter is dropped.
-        bgsCredDeb.DataSource = ClsEnumerados.Instancia.lst_credDebTipo
-        bgsCredDeb.ResetBindings(False)
     End Sub
 
     Private Sub frmCredDeb_Load(sender As Object, e As EventArgs) Handles MyBase.Load
