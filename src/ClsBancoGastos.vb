@@ -311,12 +311,12 @@ Public Class ClsBancoGastos
                     Throw New Exception("El gasto no se puede modificar. Consulte con el administrador del sistema.")
                 End If
 
-                Dim linea_diffed As New banco_gasto_linea
+                Dim lineaGuardada As New banco_gasto_linea
                 ' Loaded before the Update below, so the diff and the old account id used further
                 ' down reflect the stored, pre-change line.
-                linea_diffed.FillBybanco_gasto_linea(BancoGastoLinea.id, getConn)
+                lineaGuardada.FillBybanco_gasto_linea(BancoGastoLinea.id, getConn)
 
-                Dim dDiff As New ClsDiffObject(linea_diffed, BancoGastoLinea)
+                Dim dDiff As New ClsDiffObject(lineaGuardada, BancoGastoLinea)
                 Dim nLog As New modEntities.log("MODIFICACION GASTO BANCARIO", "banco_gasto_linea", .id,
                                                                            IIf(.Banco_gasto.vEsCredito, "Crédito", "Débito") & " en " & .Banco_gasto.Banco_sucursal_cuenta.v_Descripcion & " Detalle: " & .v_tipo_o_impuesto & " $" & .importe & ". Cambios: " & dDiff.vDiferenciasEnLinea)
 
@@ -324,32 +324,32 @@ Public Class ClsBancoGastos
 
                 .Update(getConn, gettrn)
 
-                For Each elPrimerLibro In .Proceso.lst_libro_diario
-                    Dim nuevo_importe = IIf(elPrimerLibro.moneda_id = .Banco_gasto.Banco_sucursal_cuenta.Cuenta.moneda_id, .importe,
-                    IIf(elPrimerLibro.moneda_id = 1, .vImportePesosAdic, elPrimerLibro.Moneda.CotizarDePeso(.vImportePesosAdic)))
+                For Each ld In .Proceso.lst_libro_diario
+                    Dim nuevo_importe = IIf(ld.moneda_id = .Banco_gasto.Banco_sucursal_cuenta.Cuenta.moneda_id, .importe,
+                    IIf(ld.moneda_id = 1, .vImportePesosAdic, ld.Moneda.CotizarDePeso(.vImportePesosAdic)))
 
                     ' Only a side already holding a positive amount is rewritten. Rows with both
                     ' sides zero or negative keep their old amounts.
-                    If elPrimerLibro.debe > 0 Then
-                        elPrimerLibro.debe = nuevo_importe
-                    ElseIf elPrimerLibro.haber > 0 Then
-                        elPrimerLibro.haber = nuevo_importe
+                    If ld.debe > 0 Then
+                        ld.debe = nuevo_importe
+                    ElseIf ld.haber > 0 Then
+                        ld.haber = nuevo_importe
                     End If
 
                     ' Only entries on the line's old account are re-pointed. The bank-side entry
                     ' keeps its account and entity.
-                    If elPrimerLibro.cuenta_id = linea_diffed.vCuenta.id Then
+                    If ld.cuenta_id = lineaGuardada.vCuenta.id Then
 
                         If .gasto_tipo_id > 0 Then
-                            elPrimerLibro.cuenta_id = .Gasto_tipo.cuenta_id
+                            ld.cuenta_id = .Gasto_tipo.cuenta_id
                         ElseIf .impuesto_id > 0 Then
-                            elPrimerLibro.cuenta_id = .Impuesto.cuenta_id
+                            ld.cuenta_id = .Impuesto.cuenta_id
                         End If
 
                         If .centro_costo_id > 0 Then
-                            elPrimerLibro.entidad_id = .centro_costo_id
+                            ld.entidad_id = .centro_costo_id
                         Else
-                            elPrimerLibro.entidad_id = modEntities.ClsVariablesSesion.Instancia.Sucursal.entidad_id
+                            ld.entidad_id = modEntities.ClsVariablesSesion.Instancia.Sucursal.entidad_id
                         End If
 
                     End If

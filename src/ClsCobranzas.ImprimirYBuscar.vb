@@ -212,9 +212,9 @@ Partial Public Class ClsCobranzas
 
     Public Function BuscarRecibosPendientes(ByVal usuario As usuario, ByVal nroRecibo As String, cualquierCobrador As Boolean) As List(Of modEntities.recibo)
 
-        Dim lstCuentaId As New List(Of Integer)
+        Dim lstIdsExcluir As New List(Of Integer)
         ' The ids of receipts already loaded in lstRecibos are passed to the query.
-        lstCuentaId = (From r In Me.lstRecibos Select r.id).Distinct.Distinct.ToList
+        lstIdsExcluir = (From r In Me.lstRecibos Select r.id).Distinct.Distinct.ToList
 
         Dim lstCobradorId As New List(Of Integer)
         If cualquierCobrador Then
@@ -239,7 +239,7 @@ Partial Public Class ClsCobranzas
             nroRecibo = FuncUtiles.CerosAIzq(nroRecibo.Trim.Substring(0, s), 4, "0", True) & "-" & FuncUtiles.CerosAIzq(nroRecibo.Trim.Substring(s + 1), 8, "0", True)
         End If
 
-        Dim lst As List(Of recibo) = recibo.FillListByPendientes(ClsVariablesSesion.Instancia.getConn, nroRecibo, lstCobradorId, lstCuentaId, Nothing, Date.MinValue, Date.MinValue)
+        Dim lst As List(Of recibo) = recibo.FillListByPendientes(ClsVariablesSesion.Instancia.getConn, nroRecibo, lstCobradorId, lstIdsExcluir, Nothing, Date.MinValue, Date.MinValue)
 
         For Each reciboPendiente As recibo In lst
             Dim Facturas As List(Of String) = (From rl As recibo_linea In reciboPendiente.lst_ReciboLinea Where rl.factura_id > 0 Select rl.Factura.nro_factura).Distinct.ToList

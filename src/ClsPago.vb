@@ -416,8 +416,8 @@ Public Class ClsPago
         Dim DTFormatInfo As System.Globalization.DateTimeFormatInfo = System.Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat
         ' This is always 5, so the list holds six entries: the current month and the next five, as
         ' "MONTHNAME YEAR" in the current culture.
-        Dim ContFaleas As Integer = DateDiff(DateInterval.Month, FechaHoy, FechaHoy.AddMonths(5))
-        For i As Integer = 0 To ContFaleas
+        Dim cantMeses As Integer = DateDiff(DateInterval.Month, FechaHoy, FechaHoy.AddMonths(5))
+        For i As Integer = 0 To cantMeses
             lstFechas.Add(DTFormatInfo.GetMonthName(FechaHoy.AddMonths(i).Month.ToString).ToUpper & " " & FechaHoy.AddMonths(i).Year.ToString)
         Next
         Return lstFechas

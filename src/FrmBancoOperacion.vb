@@ -37,13 +37,13 @@ Public Class FrmBancoOperacion
         dgvCheques.AutoGenerateColumns = False
         ' All bindings and the initial type setup happen only when bank balances come back.
         ' Otherwise the combos stay unbound.
-        Dim buf = cls.SaldosBancos(False)
-        If buf IsNot Nothing Then
-            Dim LR = From i In buf Select i.v_bancoSaldo
-            Dim LR2 = (From v_bancoSaldo In LR Order By v_bancoSaldo.Length Descending).First
+        Dim saldos = cls.SaldosBancos(False)
+        If saldos IsNot Nothing Then
+            Dim textosSaldo = From i In saldos Select i.v_bancoSaldo
+            Dim textoMasLargo = (From v_bancoSaldo In textosSaldo Order By v_bancoSaldo.Length Descending).First
             Dim caracter As String
-            If CStr(LR2).Count > 0 Then
-                caracter = CStr(LR2).First
+            If CStr(textoMasLargo).Count > 0 Then
+                caracter = CStr(textoMasLargo).First
                 Using bmp As New Bitmap(1, 1), G As Graphics = Graphics.FromImage(bmp)
                     Dim SZF As SizeF = G.MeasureString(caracter, cbxBancoCuentaOrigen.Font)
                 End Using
@@ -56,13 +56,13 @@ Public Class FrmBancoOperacion
                 .DisplayMember = "v_bancoSaldo"
                 ' Each combo gets its own ToList. Binding both combos to one list instance would
                 ' make them share a currency manager and move their selections together.
-                .DataSource = (From s In buf).ToList
+                .DataSource = (From s In saldos).ToList
             End With
             With cbxBancoCuentaDestino
                 .DropDownWidth = Size.Width
                 .ValueMember = "id"
                 .DisplayMember = "v_bancoSaldo"
-                .DataSource = (From s In buf).ToList
+                .DataSource = (From s In saldos).ToList
             End With
             With cbxCuentaOrigen
                 .ValueMember = "cuenta_id"
@@ -132,8 +132,8 @@ Public Class FrmBancoOperacion
 
     Private Sub btnBuscarCheques_Click(sender As Object, e As EventArgs) Handles btnBuscarCheques.Click
         ' The cheques already in the list are passed to the dialog.
-        Dim id = (From boc As banco_operacion_cheque In cls.BancoOperacion.lst_BancoOperacionCheque Where boc.cheque_id > 0 Select boc.Cheque).ToList
-        Using frm As New DlgCheque(id)
+        Dim cheques = (From boc As banco_operacion_cheque In cls.BancoOperacion.lst_BancoOperacionCheque Where boc.cheque_id > 0 Select boc.Cheque).ToList
+        Using frm As New DlgCheque(cheques)
         If frm.ShowDialog = DialogResult.OK Then
             With cls.BancoOperacionCheque
                 ' Tag holds either one cheque or a sequence of cheques.
@@ -341,8 +341,8 @@ Public Class FrmBancoOperacion
         lklChequePropio.LinkVisited = False
         lklOrigen.LinkVisited = False
         ActivarTipo()
-        Dim id = (From boc As banco_operacion_cheque In cls.BancoOperacion.lst_BancoOperacionCheque Where boc.cheque_id > 0 Select boc.Cheque).ToList
-        Using frm As New DlgCheque(id)
+        Dim cheques = (From boc As banco_operacion_cheque In cls.BancoOperacion.lst_BancoOperacionCheque Where boc.cheque_id > 0 Select boc.Cheque).ToList
+        Using frm As New DlgCheque(cheques)
         If frm.ShowDialog = DialogResult.OK Then
             Dim boc As New banco_operacion_cheque
             boc.Cheque = frm.Tag

@@ -75,12 +75,12 @@ Public Class FrmBancoSucursalCuenta
             nudDiaCierre.Value = CDec(val)
         End If
 
-        Dim emc As String = parametro.GetValor("CUENTA MADRE PROVEEDOR", "21100000", "Cuenta madre de la deuda con proveedor (Pasivo)", ClsEnumerados.Acceso.INTERNO, "CONTABLE")
+        Dim cuentaMadre As String = parametro.GetValor("CUENTA MADRE PROVEEDOR", "21100000", "Cuenta madre de la deuda con proveedor (Pasivo)", ClsEnumerados.Acceso.INTERNO, "CONTABLE")
 
         ' If the parameter is not numeric, the hint keeps its base text.
-        If emc IsNot Nothing AndAlso IsNumeric(emc) Then 'hayamos o no cuenta madre, seguimos,
+        If cuentaMadre IsNot Nothing AndAlso IsNumeric(cuentaMadre) Then 'hayamos o no cuenta madre, seguimos,
             'buscamos la cuenta madre
-            Dim cm As cuenta = ClsEnumerados.Instancia.Cuentas.Find(Function(x) x.id = CDbl(emc))
+            Dim cm As cuenta = ClsEnumerados.Instancia.Cuentas.Find(Function(x) x.id = CDbl(cuentaMadre))
             'si pudimos obtenerla, la indicamos en el texto de ayuda
             If cm IsNot Nothing Then
                 lblTarjetaCuenta.Text += " Debe ser hija de la cuenta " & cm.v_IdDescripcion.Trim

@@ -271,8 +271,8 @@ Public Class FrmCierreCaja
             If controlarReposicionesHabitaciones Then
                 ' The result is kept on Cls so btnVerReposicionesPteHabitaciones_Click lists the
                 ' same rows without querying again.
-                Dim rotID = ClsVariablesSesion.Instancia.CajaOperacion.apertura
-                Cls.lstReposicionesPendientesHabitaciones = Cls.GetReposicionesPendientesHabitaciones(rotID, ClsVariablesSesion.Instancia.FechaHoy, 0)
+                Dim apertura = ClsVariablesSesion.Instancia.CajaOperacion.apertura
+                Cls.lstReposicionesPendientesHabitaciones = Cls.GetReposicionesPendientesHabitaciones(apertura, ClsVariablesSesion.Instancia.FechaHoy, 0)
 
                 ' Pending restocks never add to strError, so they warn but do not block closing.
                 If Cls.lstReposicionesPendientesHabitaciones.Any Then

@@ -50,17 +50,17 @@ Public Class FrmOperacionesBancarias
 
     Private Sub FiltrarOperaciones()
 
-        Dim dvx As New List(Of String)
+        Dim tiposVisibles As New List(Of String)
 
         ' The Tag strings must match banco_operacion.vTipo exactly, or that type's rows never
         ' appear. With no type selected, the list is empty.
-        If lklDepositos.LinkVisited Then dvx.Add(lklDepositos.Tag)
-        If lklExtracciones.LinkVisited Then dvx.Add(lklExtracciones.Tag)
-        If lklTransferencias.LinkVisited Then dvx.Add(lklTransferencias.Tag)
-        If lklCobros.LinkVisited Then dvx.Add(lklCobros.Tag)
-        If lklTransfARendir.LinkVisited Then dvx.Add(lklTransfARendir.Tag)
+        If lklDepositos.LinkVisited Then tiposVisibles.Add(lklDepositos.Tag)
+        If lklExtracciones.LinkVisited Then tiposVisibles.Add(lklExtracciones.Tag)
+        If lklTransferencias.LinkVisited Then tiposVisibles.Add(lklTransferencias.Tag)
+        If lklCobros.LinkVisited Then tiposVisibles.Add(lklCobros.Tag)
+        If lklTransfARendir.LinkVisited Then tiposVisibles.Add(lklTransfARendir.Tag)
 
-        Dim lst = From x As banco_operacion In Cls.lstBancoOperacion Where dvx.Contains(x.vTipo)
+        Dim lst = From x As banco_operacion In Cls.lstBancoOperacion Where tiposVisibles.Contains(x.vTipo)
         Dim lstDs = From x As banco_operacion In lst Order By x.fechahora
 
         ' Rows are shown oldest first.

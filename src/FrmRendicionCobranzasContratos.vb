@@ -67,15 +67,15 @@ Public Class FrmRendicionCobranzasContratos
 
     End Sub
     Private Sub CargarUsuariosCobradores()
-        Dim lstDow As New List(Of usuario)
+        Dim lstCobradores As New List(Of usuario)
         ' A user is listed once even if several of their roles carry "COBRADOR RENDICION",
         ' deduplicated by entidad_id.
-        For Each dow In ClsEnumerados.Instancia.lst_UsuariosActivos
-            For Each ur In dow.lst_UsuarioRol
+        For Each usu In ClsEnumerados.Instancia.lst_UsuariosActivos
+            For Each ur In usu.lst_UsuarioRol
                 If ur.Rol.getAdicional("PERMISOS") IsNot Nothing Then
                     If ur.Rol.getAdicional("PERMISOS").Contains("COBRADOR RENDICION") Then
-                        If Not (lstDow.Exists(Function(x) x.entidad_id = dow.entidad_id)) Then
-                            lstDow.Add(dow)
+                        If Not (lstCobradores.Exists(Function(x) x.entidad_id = usu.entidad_id)) Then
+                            lstCobradores.Add(usu)
                         End If
                     End If
                 End If
@@ -84,7 +84,7 @@ Public Class FrmRendicionCobranzasContratos
         With cbxCobrador
             .ValueMember = "id"
             .DisplayMember = "ApeyNom"
-            .DataSource = lstDow
+            .DataSource = lstCobradores
         End With
 
     End Sub
@@ -637,11 +637,11 @@ Public Class FrmRendicionCobranzasContratos
             ' The report uses the first receipt's collector and the distinct clients of the loaded
             ' receipts.
             lstUsr.Add(ClsCob.lstRecibos.First.usuario_id)
-            Dim lstCano As New List(Of Integer)
-            lstCano = ClsCob.lstRecibos.Select(Function(r) r.cliente_id).Distinct.Distinct.ToList
+            Dim lstClienteIds As New List(Of Integer)
+            lstClienteIds = ClsCob.lstRecibos.Select(Function(r) r.cliente_id).Distinct.Distinct.ToList
             Dim ofrmCons As New FrmConsultaReports
             Dim orptListado = New rptListadoRecibosPendientes
-            orptListado.CargarDatos(Nothing, Nothing, lstUsr, lstCano)
+            orptListado.CargarDatos(Nothing, Nothing, lstUsr, lstClienteIds)
             ofrmCons.ReportViewer1.Report = orptListado
             ofrmCons.ReportViewer1.RefreshReport()
             ofrmCons.Show()

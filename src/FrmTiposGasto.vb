@@ -36,12 +36,12 @@ Public Class FrmTiposGasto
             .DataSource = listadoCmb
             ' The longest name is picked by character count, not by drawn width, so a shorter but
             ' wider name can still be clipped.
-            Dim AnchuraMaxima = CType(.DataSource, List(Of centro_costo)).Select(Function(i) i.nombre).OrderByDescending(Function(nombre) nombre.Length)
+            Dim nombresPorLargo = CType(.DataSource, List(Of centro_costo)).Select(Function(i) i.nombre).OrderByDescending(Function(nombre) nombre.Length)
             ' The placeholder is always in the list, so this always holds.
-            If AnchuraMaxima.Count > 0 Then
-                Dim obtenerEl As String = AnchuraMaxima.First
+            If nombresPorLargo.Count > 0 Then
+                Dim nombreMasLargo As String = nombresPorLargo.First
                 Using bmp As New Bitmap(1, 1), gs As Graphics = Graphics.FromImage(bmp)
-                    Dim m = gs.MeasureString(obtenerEl, .Font)
+                    Dim m = gs.MeasureString(nombreMasLargo, .Font)
                     ' Adds a 30 px margin to the measured text, so a name measuring 250 px gives a
                     ' width of 280.
                     .DropDownWidth = m.Width + 30

@@ -48,12 +48,12 @@ Public Class frmCredDeb
 
     End Sub
     Private Sub Filtrar()
-        Dim etn = txtBuscar.Text
+        Dim filtro = txtBuscar.Text
         bgsCredDeb.Position = 0
         If (txtBuscar.TextLength > 0) Then
             ' The match is case-insensitive on description or applicability. For example, "ven"
             ' matches "Venta". Empty text shows the whole list.
-            bgsCredDeb.DataSource = ClsEnumerados.Instancia.lst_credDebTipo.Where(Function(s) s.descripcion.ToLower.Contains(etn.ToLower) Or s.aplicable.ToLower.Contains(etn.ToLower)).ToList
+            bgsCredDeb.DataSource = ClsEnumerados.Instancia.lst_credDebTipo.Where(Function(s) s.descripcion.ToLower.Contains(filtro.ToLower) Or s.aplicable.ToLower.Contains(filtro.ToLower)).ToList
         Else
             bgsCredDeb.DataSource = ClsEnumerados.Instancia.lst_credDebTipo
         End If
