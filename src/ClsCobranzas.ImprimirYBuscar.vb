@@ -212,9 +212,8 @@ Partial Public Class ClsCobranzas
 
     Public Function BuscarRecibosPendientes(ByVal usuario As usuario, ByVal nroRecibo As String, cualquierCobrador As Boolean) As List(Of modEntities.recibo)
 
-        Dim lstIdsExcluir As New List(Of Integer)
         ' The ids of receipts already loaded in lstRecibos are passed to the query.
-        lstIdsExcluir = (From r In Me.lstRecibos Select r.id).Distinct.Distinct.ToList
+        Dim lstIdsExcluir = (From r In Me.lstRecibos Select r.id).Distinct.ToList
 
         Dim lstCobradorId As New List(Of Integer)
         If cualquierCobrador Then

@@ -380,20 +380,16 @@ Partial Public Class ClsCobranzas
         ' For example, "Rec 0001-00054687.pdf".
         Dim nombreArchivo As String = String.Format("Rec {0}.pdf", nroComprobante)
         Dim elFoto As New foto
-        Dim nFoto = elFoto
-        nFoto.EstadoFila = "N"c
+        elFoto.EstadoFila = "N"c
 
-        nFoto.setAdicional("NOMBRE", nombreArchivo)
-        nFoto.setAdicional("PATH", ClsImagenFoto.PathAUtilizar)
+        elFoto.setAdicional("NOMBRE", nombreArchivo)
+        elFoto.setAdicional("PATH", ClsImagenFoto.PathAUtilizar)
 
 
-        nFoto.vArchivoAGuardar = modReportes.ClsReportes.ReporteToPDFBytes(nReporte, nombreArchivo, False)
-        nFoto.foto = nFoto.vArchivoAGuardar
+        elFoto.vArchivoAGuardar = modReportes.ClsReportes.ReporteToPDFBytes(nReporte, nombreArchivo, False)
+        elFoto.foto = elFoto.vArchivoAGuardar
 
-        nFoto.recibo_id = Recibo.id
-
-        ' Only the alias is cleared; elFoto still holds the filled object.
-        nFoto = Nothing
+        elFoto.recibo_id = Recibo.id
 
 
         Dim clsFoto As New ClsImagenFoto()

@@ -209,12 +209,12 @@ Public Class ClsDevengamientos : Inherits ClsMain
         objSeleccionarDevengamientos.Dispose()
 
         ' Ids are deduplicated, so the run added again by the pick is queried only once.
-        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstDevengamientoProceso = .ToList
         End With
         ' A process can belong to several runs. Deduplicating its id keeps its vouchers from being
         ' fetched once per run.
-        With factura.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With factura.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstFacturas = .ToList
         End With
         ' The sort reads Cliente.ApeyNom on every factura, so each one needs its Cliente by this
@@ -239,10 +239,10 @@ Public Class ClsDevengamientos : Inherits ClsMain
         End If
         objSeleccionarDevengamientos.Dispose()
 
-        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstDevengamientoProceso = .ToList
         End With
-        With recibo.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With recibo.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstRecibos = .ToList
         End With
         ' Sorted by customer name. Any recibo without a Cliente would fail here.
@@ -264,10 +264,10 @@ Public Class ClsDevengamientos : Inherits ClsMain
         End If
         objSeleccionarDevengamientos.Dispose()
 
-        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstDevengamientoProceso = .ToList
         End With
-        With recibo.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With recibo.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstRecibos = .ToList
         End With
         lstRecibos = lstRecibos.OrderBy(Function(x) x.Cliente.ApeyNom).ToList
@@ -288,10 +288,10 @@ Public Class ClsDevengamientos : Inherits ClsMain
         End If
         objSeleccionarDevengamientos.Dispose()
 
-        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstDevengamientoProceso = .ToList
         End With
-        With orden_pago.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With orden_pago.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstOrdenPago = .ToList
         End With
         ' Payment orders sort by supplier name, reached through Proveedor.Entidad.
@@ -312,10 +312,10 @@ Public Class ClsDevengamientos : Inherits ClsMain
         End If
         objSeleccionarDevengamientos.Dispose()
 
-        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With devengamiento_proceso.FillListByDevengamientoIds(lstDevengamiento.Select(Function(d) d.id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstDevengamientoProceso = .ToList
         End With
-        With factura.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
+        With factura.FillListByProcesoIds(lstDevengamientoProceso.Select(Function(p) p.proceso_id).Distinct.ToList, ClsVariablesSesion.Instancia.getConn)
             lstFacturas = .ToList
         End With
         lstFacturas = lstFacturas.OrderBy(Function(x) x.Cliente.ApeyNom).ToList

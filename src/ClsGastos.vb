@@ -219,8 +219,7 @@ Public Class ClsGastos
         lstGastos.Add(g)
 
         For Each x In g.lst_GastoLinea
-            Dim y As New gasto_linea
-            y = x.Clone
+            Dim y As gasto_linea = x.Clone
             y.id = 0
             Gasto.lst_GastoLinea.Add(y)
         Next

@@ -114,8 +114,7 @@ Public Class ClsPrestamos
                 ' is inserted later with the same ledger entry as the original.
                 If .tipo = "OTORGADO" And .v_Interno And l.Forma_pago.tipo = "CHEQUE PROPIO" Then
                     'CARGO CHEQUE COMO DE TERCEROS
-                    Dim ll As New prestamo_linea
-                    ll = l.Clone
+                    Dim ll As prestamo_linea = l.Clone
                     ll.importe = 0
                     ll.v_ChequeMovimiento = Nothing
                     ll.v_ChequeMovimiento.Cheque = l.v_ChequeMovimiento.Cheque.Clone

@@ -373,8 +373,7 @@ Public Class ClsProcesosContables
                     ' leaves the line whole and marks it reconciled; a sufficient balance leaves
                     ' it whole and unreconciled.
                     If saldo >= 0 AndAlso saldo < Tr_linea.importe Then
-                        Dim nuevaLinea As New transferencia_linea
-                        nuevaLinea = Tr_linea.Clone()
+                        Dim nuevaLinea As transferencia_linea = Tr_linea.Clone()
                         Tr_linea.importe = saldo
                         If Tr_linea.importe = 0 Then nuevaLinea.CajaFormaPago = Tr_linea.CajaFormaPago
                         nuevaLinea.importe = nuevaLinea.importe - Tr_linea.importe

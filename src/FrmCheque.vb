@@ -152,8 +152,7 @@ Public Class FrmCheque
 
     Private Sub cbxCuenta_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbxCuenta.SelectedIndexChanged
         If Me.cbxCuenta.SelectedItem IsNot Nothing Then
-            Dim c As New banco_sucursal_cuenta
-            c = Me.cbxCuenta.SelectedItem
+            Dim c As banco_sucursal_cuenta = Me.cbxCuenta.SelectedItem
 
             Me.txtNroCheque.Text = cheque.ReturnLastNro(c.id)
         Else

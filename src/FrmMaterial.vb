@@ -30,7 +30,6 @@ Public Class FrmMaterial
         mts.material = "SIN DEPENDENCIA"
         lstMaterial.Add(mts)
         For Each m In modEntities.ClsEnumerados.Instancia.lstMaterial
-            mts = New modEntities.material
             mts = m.Clone
             lstMaterial.Add(mts)
         Next

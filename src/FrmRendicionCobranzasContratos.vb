@@ -158,8 +158,7 @@ Public Class FrmRendicionCobranzasContratos
     ''' </summary>
     Private Sub BuscarRecibosPendientes(Optional cualquierCobrador As Boolean = False)
         Dim oCobrador As usuario = CType(cbxCobrador.SelectedItem, usuario)
-        Dim cargarBarra As New Form
-        cargarBarra = FuncUtiles.CargarBarraDeProgreso
+        Dim cargarBarra As Form = FuncUtiles.CargarBarraDeProgreso
         cargarBarra.TopMost = True
         Try
             ' The search runs on a worker task while DoEvents keeps the form responsive. The loop
@@ -611,12 +610,11 @@ Public Class FrmRendicionCobranzasContratos
     End Sub
 
     Private Function ObtenerPDFRecibo(cfi As Integer) As foto
-        Dim fid = cfi
         ' Only positive ids are looked up. A missing id returns Nothing, which the caller reports
         ' as file not found.
-        If IsNumeric(fid) AndAlso fid > 0 Then
+        If IsNumeric(cfi) AndAlso cfi > 0 Then
             Dim foto = New foto
-            foto.FillByfoto(fid, ClsVariablesSesion.Instancia.getConn)
+            foto.FillByfoto(cfi, ClsVariablesSesion.Instancia.getConn)
             If foto.id > 0 Then
                 ClsFoto.GetWsFotoReal(foto)
                 Return foto
@@ -637,8 +635,7 @@ Public Class FrmRendicionCobranzasContratos
             ' The report uses the first receipt's collector and the distinct clients of the loaded
             ' receipts.
             lstUsr.Add(ClsCob.lstRecibos.First.usuario_id)
-            Dim lstClienteIds As New List(Of Integer)
-            lstClienteIds = ClsCob.lstRecibos.Select(Function(r) r.cliente_id).Distinct.Distinct.ToList
+            Dim lstClienteIds = ClsCob.lstRecibos.Select(Function(r) r.cliente_id).Distinct.ToList
             Dim ofrmCons As New FrmConsultaReports
             Dim orptListado = New rptListadoRecibosPendientes
             orptListado.CargarDatos(Nothing, Nothing, lstUsr, lstClienteIds)
