@@ -856,7 +856,7 @@ Public Class ClsGastos
                 .entidad_id = OrdenPago.Proveedor.entidad_id
                 .vencimiento = FechaHoy
 
-                .comprobante = CType(OrdenPago.nro_orden, String)
+                .comprobante = OrdenPago.nro_orden
 
                 ' A line linked to an earlier entry reuses its voucher, instalment and due date,
                 ' so the debit matches the original debt. Otherwise the order number and today are

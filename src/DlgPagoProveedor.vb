@@ -289,7 +289,7 @@ Public Class DlgPagoProveedor
         ' given for own cheques.
         If ValidateChildren Then
             Try
-                If DirectCast(cbxFormaPago.SelectedItem, modEntities.forma_pago).tipo.ToUpper = "ANTICIPO" AndAlso If(IsNumeric(lblSaldo.Tag), CDec(lblSaldo.Tag), 0D) < If(IsNumeric(txtImporte.Text), CDec(txtImporte.Text), CDec(Cls.PagoProv.importe)) Then
+                If DirectCast(cbxFormaPago.SelectedItem, modEntities.forma_pago).tipo.ToUpper = "ANTICIPO" AndAlso If(IsNumeric(lblSaldo.Tag), CDec(lblSaldo.Tag), 0D) < If(IsNumeric(txtImporte.Text), CDec(txtImporte.Text), Cls.PagoProv.importe) Then
                     MessageBox.Show("El importe no puede ser superior al Anticipo", "Atencion", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                     Exit Sub
                 End If

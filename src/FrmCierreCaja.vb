@@ -249,7 +249,7 @@ Public Class FrmCierreCaja
                     ' The parameter is read per branch and defaults to "1". Only "1" blocks the
                     ' close. Any other value shows the same warning icon without adding to
                     ' strError.
-                    If parametro.GetValor("CAJA TRANSFIERE COMPROBANTES", "1", "1=Es obligatorio que se transfieran los comprobantes de caja en esta sucursal. 2=No es obligatorio.", ClsVariablesSesion.Instancia.Sucursal.id, CType(2, ClsEnumerados.Acceso), "CAJA") = "1" Then
+                    If parametro.GetValor("CAJA TRANSFIERE COMPROBANTES", "1", "1=Es obligatorio que se transfieran los comprobantes de caja en esta sucursal. 2=No es obligatorio.", ClsVariablesSesion.Instancia.Sucursal.id, ClsEnumerados.Acceso.PUBLICO, "CAJA") = "1" Then
                         pbxHechoTransfCompr.Image = My.Resources.notificaciones
                         Dim msj = "Hay comprobantes pendientes de transferir."
                         ttp.SetToolTip(pbxHechoTransfCompr, msj)

@@ -190,10 +190,10 @@ Partial Public Class FrmPagos
         ' When the selected plan matches the stored installment count and the stored due date lies
         ' beyond the cap, the cap is widened to that date. Otherwise the picker would pull an
         ' existing payment's date back inside the range.
-        If cuotaActual = Me.Cls.Pago.PagoCtaCte.cuotas And Me.Cls.Pago.PagoCtaCte.vencimiento > CType(FechaHoy.AddMonths(CInt(vTopeVto)), Date) Then
+        If cuotaActual = Me.Cls.Pago.PagoCtaCte.cuotas And Me.Cls.Pago.PagoCtaCte.vencimiento > FechaHoy.AddMonths(CInt(vTopeVto)) Then
             Me.dtpPrimerVencimiento.MaxDate = Me.Cls.Pago.PagoCtaCte.vencimiento
         Else
-            Me.dtpPrimerVencimiento.MaxDate = CType(FechaHoy.AddMonths(CInt(vTopeVto)), Date)
+            Me.dtpPrimerVencimiento.MaxDate = FechaHoy.AddMonths(CInt(vTopeVto))
         End If
 
         ' Every call re-locks the cap. The "BLOQUEADO" tag is what the click handler checks to
@@ -490,7 +490,7 @@ Partial Public Class FrmPagos
             ' method's shortcut.
             Dim forma_pago_selecionada = fps.Find(Function(fp) CBool(fp.adicionales AndAlso 'verifica que tenga adicionales
                                                                     fp.adicionales.hasKey("acceso_fp_acceso") AndAlso 'Tenga el key para acceder por teclado
-                                                                    fp.adicionales.vToPropAcceso.acceso_fp_acceso.ToUpper = CStr(e.KeyCode.ToString.ToUpper))) ' Que la tecla presionada se encuentre entre los atributos del objeto adicionales
+                                                                    fp.adicionales.vToPropAcceso.acceso_fp_acceso.ToUpper = e.KeyCode.ToString.ToUpper)) ' Que la tecla presionada se encuentre entre los atributos del objeto adicionales
             If forma_pago_selecionada IsNot Nothing Then
                 Me.cbxFormaPago.SelectedValue = forma_pago_selecionada.id
             Else

@@ -64,9 +64,7 @@ Partial Public Class FrmPagos
             Dim lstTabVisibles As List(Of Object)
             If lstSoloFPId.Count > 0 Then
                 lstFP = lstFP.Where(Function(x) lstSoloFPId.Contains(x.id)).ToList
-                lstTabVisibles = (From TabPage As TabPage In Me.tbcPagos.TabPages
-                                  Select CType(TabPage, TabPage)
-                                  ).Select(Function(tbp) tbp.Tag).ToList
+                lstTabVisibles = (From tbp As TabPage In Me.tbcPagos.TabPages Select tbp.Tag).ToList
                 ' If the restriction leaves a single method whose tipo matches a tab's Tag, the
                 ' selection panel is hidden and only that tab is used.
                 If lstFP.Count = 1 _
@@ -260,7 +258,7 @@ Partial Public Class FrmPagos
 
         ' Remaining = importeMax minus every recorded payment, not only the restricted methods.
         ' Example: 1000 - 250.555 = 749.445, rounded to 749.45.
-        Dim aux = CType(importeMax - Cls.lstPagos.Select(Function(x) x.ImportePesos).Sum, Decimal)
+        Dim aux = importeMax - Cls.lstPagos.Select(Function(x) x.ImportePesos).Sum
         aux = Math.Round(aux, 2, MidpointRounding.AwayFromZero)
         If Me.txtImporte.Visible Then
             ' For sales, debit notes and receipts the prefill never goes negative: importeMax 500
