@@ -99,6 +99,22 @@ Public Class DlgGastosTests
     End Sub
 
     <Fact>
+    Public Sub GastoPagadoEnElActoEnDolares()
+        ' An expense of 10 dollars (10000 pesos at 1000) paid at once with the dollar cash form pays 10 dollars.
+        Dim prov = Proveedor()
+        Dim cls As New ClsGastos With {.Proveedor = prov}
+        With cls.Gasto
+            .proveedor_id = prov.id : .Proveedor = prov : .conciliado = True : .EstadoFila = "N"c
+            .tipo = "A" : .comprobante = "0003-00000001" : .descripcion = "FLETE" : .fecha = ClsMain.FechaHoy : .vencimiento = ClsMain.FechaHoy
+            .lst_GastoLinea.Add(New gasto_linea With {.cantidad = 1, .importe = 10, .moneda_id = 2, .Moneda = New moneda(2), .sucursal_id = 1, .gasto_tipo_id = 2, .EstadoFila = "N"c})
+        End With
+        cls.IniciarTrn()
+        cls.PersistirGasto(forma_pago.FillById(2, ClsMain.Conexion()))
+        cls.gettrn.Commit()
+        Assert.Equal(CDec(10), CDec(Valor("SELECT pp.importe FROM pago_prov pp JOIN orden_pago op ON op.id = pp.orden_pago_id WHERE op.proveedor_id = @p0 AND pp.forma_pago_id = 2", prov.id)))
+    End Sub
+
+    <Fact>
     Public Sub ElegirUnGastoDelProveedorPorTexto()
         Dim prov = Proveedor()
         Using New Dialogos(CargarGasto("0002-00000001"))

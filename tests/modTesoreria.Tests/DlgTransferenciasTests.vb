@@ -141,8 +141,9 @@ Public Class DlgTransferenciasTests
     Public Sub EliminarUnaPendienteDevuelveElCheque()
         FrmTransferenciaTests.IngresarEfectivo(1, 500)
         Dim chq = FrmTransferenciaTests.ChequeEnCartera("T-8201", 300)
-        Dim t = FrmTransferenciaTests.Enviar(Sesion, "250", "T-8201")
+        Dim t = FrmTransferenciaTests.Enviar(Sesion, "250", "T-8201", billete:=Unico("US").Replace(" ", ""))
         Dim caja = FrmTransferenciaTests.Saldo(11101, 1)
+        Assert.Equal(CLng(1), Valor("SELECT COUNT(*) FROM billete_movimiento WHERE proceso_id = @p0", t.proceso_id))
 
         Dim dlg = Dialogos.Abrir(New DlgTransferencias(Sesion))
         Elegir(dlg, t)
@@ -156,6 +157,7 @@ Public Class DlgTransferenciasTests
         Assert.Equal(CLng(0), Valor("SELECT COUNT(*) FROM transferencia WHERE id = @p0", t.id))
         Assert.Equal(CLng(0), Valor("SELECT COUNT(*) FROM transferencia_linea WHERE transferencia_id = @p0", t.id))
         Assert.Equal(CLng(0), Valor("SELECT COUNT(*) FROM libro_diario WHERE proceso_id = @p0", t.proceso_id))
+        Assert.Equal(CLng(0), Valor("SELECT COUNT(*) FROM billete_movimiento WHERE proceso_id = @p0", t.proceso_id))
         Assert.Equal(CLng(1), Valor("SELECT COUNT(*) FROM log WHERE accion = 'ELIMINAR TRANSFERENCIA' AND observacion = @p0", "Transferencia: " & t.v_nro_transferencia))
         Assert.Equal(caja + 250, FrmTransferenciaTests.Saldo(11101, 1))
         chq.lstChequeMovimiento = Nothing

@@ -162,11 +162,14 @@ Public Class FrmBancoGastosTests
         Dim antes = CInt(Valor("SELECT COUNT(*) FROM banco_gasto"))
         Dim frm = Dialogos.Abrir(New FrmBancoGastos(Sesion, False))
         Elegir(frm, cuenta)
+        ' A type with its own centre locks the combo on it; a type without one frees it with no centre chosen.
+        frm.cbxTipoGasto.SelectedValue = CInt(Valor("SELECT id FROM gasto_tipo WHERE descripcion = 'GASTOS DE CHEQUERA'"))
+        Assert.False(frm.cbxCentroCostos.Enabled)
         frm.cbxTipoGasto.SelectedValue = tipo.id
-        frm.cbxCentroCostos.SelectedIndex = 0
         frm.txtImporte.Text = "50"
         frm.btnAgregar.PerformClick()
         Assert.Equal("Indique el centro de costos", frm.ErrorProvider1.GetError(frm.cbxCentroCostos))
+        Assert.True(frm.cbxCentroCostos.Enabled)
         Assert.Equal(0, frm.dgvGastoCompraLinea.Rows.Count)
 
         CType(Control(frm, "btnAceptar"), Button).PerformClick()

@@ -261,4 +261,34 @@ Public Class FrmBancoOperacionTests
         ' The cheques left the cartera.
         Assert.False(cheque.FillById(ch1.id, Sesion.getConn).vEnCartera)
     End Sub
+
+    <Fact>
+    Public Sub ExtraccionConChequePropioGuardaSoloElUltimoElegido()
+        Dim bsc = CuentaBancaria(1, 5000)
+        Dim frm = Dialogos.Abrir(New FrmBancoOperacion(Sesion))
+        Clic(frm.lklExtraccion)
+        Clic(frm.lklOrigen)
+        frm.cbxBancoCuentaOrigen.SelectedValue = bsc.id
+        ElegirId(frm.cbxCuentaDestino, 11101)
+        ' The user writes a cheque of 700, then clicks the link again and writes one of 300 instead.
+        For Each importe In {"700", "300"}
+            Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                       Dim fc = CType(f, FrmCheque)
+                                                       fc.cbxCuenta.SelectedValue = bsc.id
+                                                       fc.txtImporte.Text = importe
+                                                       fc.btnAceptar.PerformClick()
+                                                   End Sub))
+                Clic(frm.lklChequePropio)
+            End Using
+        Next
+        Using d As New Dialogos(DialogResult.Yes, DialogResult.OK)
+            frm.btnAceptar.PerformClick()
+            Assert.Contains("éxito", d.Mensajes.Last())
+        End Using
+        CerrarReportes()
+        Dim bo = UltimaOperacion()
+        Assert.Equal(bsc.id, bo.banco_sucursal_cuenta_origen_id)
+        Assert.Equal(300D, bo.importe)
+        Assert.Equal(300D, CDec(Valor("SELECT SUM(c.importe) FROM banco_operacion_cheque boc JOIN cheque c ON c.id = boc.cheque_id WHERE boc.banco_operacion_id = @p0", bo.id)))
+    End Sub
 End Class

@@ -23,7 +23,9 @@ Public Class FrmChequeTereceroTests
         Assert.True(Balanceado(ld.proceso_id))
         Assert.Equal("REGISTRACION MANUAL CHEQUE TERCERO", Valor("SELECT c.nombre FROM proceso p JOIN proceso_cat c ON c.id = p.proceso_cat_id WHERE p.id = @p0", ld.proceso_id))
 
-        ' Editing rewrites the number on the cheque and on its entry.
+        ' Editing rewrites the number on the cheque and on its entry, and keeps the cheque an e-cheq.
+        Valor("UPDATE cheque SET e_cheq = 1 WHERE id = @p0", ch.id)
+        ch = cheque.FillById(ch.id, Sesion.getConn)
         Dim nuevo = CStr(CLng(nro) + 1)
         Dim edit = Dialogos.Abrir(New FrmChequeTerecero(ch, Sesion))
         Assert.False(edit.txtImporte.Enabled)
@@ -31,6 +33,7 @@ Public Class FrmChequeTereceroTests
         edit.btnAceptar.PerformClick()
         Assert.Equal(nuevo, Valor("SELECT nro_cheque FROM cheque WHERE id = @p0", ch.id))
         Assert.Equal(nuevo, Valor("SELECT comprobante FROM libro_diario WHERE id = @p0", ld.id))
+        Assert.True(CBool(Valor("SELECT e_cheq FROM cheque WHERE id = @p0", ch.id)))
     End Sub
 
     <Fact>

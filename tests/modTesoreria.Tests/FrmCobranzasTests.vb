@@ -20,6 +20,13 @@ Public Class FrmCobranzasTests
                End Sub
     End Function
 
+    Private Shared Function Ingresar(texto As String) As Action(Of Form)
+        Return Sub(f)
+                   Buscar(Of TextBox)(f).Text = texto
+                   Buscar(Of Button)(f, "Aceptar").PerformClick()
+               End Sub
+    End Function
+
     <Fact>
     Public Sub NuevoReciboConCuotaYAnticipoAsientaBalanceado()
         Dim cli = ClienteConFactura(6000, credito:=8000)
@@ -86,5 +93,46 @@ Public Class FrmCobranzasTests
             frm.btnCancelar.PerformClick()
         Next
         Valor("UPDATE parametro SET valor = '' WHERE nombre = 'SALDO CTA CTE EN RECIBO'")
+    End Sub
+
+    ''' <summary>Paid by QR into a bank account, on a number another receipt took meanwhile: saved renumbered, with one account payment.</summary>
+    <Fact>
+    Public Sub UnReciboPorQrAUnaCuentaConNumeroYaUsadoSeGuarda()
+        Dim cli = ClienteConFactura(1800)
+        Valor("INSERT INTO forma_pago (nombre, tipo, aplicable, operacion_conciliada, moneda_id, cuenta_id) VALUES ('MERCADOPAGO QR', 'MERCADOPAGO QR', 'CLIENTE', 'AMBOS', 1, 11102)")
+        Dim qr = forma_pago.FillById(CInt(Valor("SELECT LAST_INSERT_ID()")), ClsMain.Conexion())
+        Dim bsc = CInt(Valor("SELECT id FROM banco_sucursal_cuenta WHERE numero = '0010-123456/7'"))
+        Dim cls As New ClsCobranzas(Sesion) With {.Cliente = cli}
+        cls.CargarCuotas(False, Nothing, Nothing, False)
+        cls.Recibo = New recibo With {.cliente_id = cli.id, .Cliente = cli, .sucursal_id = 1, .usuario_id = 1, .pto_vta_id = 1101, .tipo = "X", .tipo_recibo = "COBRANZA",
+                                      .conciliado = True, .fechahora = ClsMain.FechaHora, .lst_ReciboLinea = New List(Of recibo_linea), .lst_Pago = New List(Of pago)}
+        ' The number offered is taken by another receipt before this one is saved.
+        cls.Recibo.nro_recibo = ReciboNuevo(ClienteConFactura(100)).nro_recibo
+        cls.AgregarCuotaARecibo(cls.lst_LibroDiario.First(Function(l) l.cuota = 1))
+        cls.Recibo.lst_Pago.Add(New pago With {.Forma_pago = qr, .forma_pago_id = qr.id, .importe = 1800,
+                                               .PagoCuenta = New pago_cuenta With {.banco_sucursal_cuenta_id = bsc, .nro_referencia = "QR-" & cli.id, .fechahora = Date.Today}})
+        cls.IniciarTrn()
+        cls.PersistirCobranza()
+        cls.gettrn.Commit()
+
+        Dim r = recibo.FillById(cls.Recibo.id, Sesion.getConn)
+        Assert.Equal(r.nro_recibo, Valor("SELECT comprobante FROM proceso WHERE id = @p0", r.proceso_id))
+        Assert.Equal(CLng(1), Valor("SELECT COUNT(*) FROM pago_cuenta pc JOIN pago p ON p.id = pc.pago_id WHERE p.recibo_id = @p0 AND pc.banco_sucursal_cuenta_id = @p1", r.id, bsc))
+        Assert.True(AsientoCobranzaBalanceado(r.proceso_id))
+        Assert.Equal(0D, DeudaCuota(cli, 1))
+    End Sub
+
+    ''' <summary>Nothing may be discounted without authorisation: refused, the amount entered again is refused again.</summary>
+    <Fact>
+    Public Sub SinQuitaPermitidaLaQuitaRechazadaNoSeAplicaAlReingresarla()
+        Dim cls As New ClsCobranzas(Sesion)
+        Dim punitorio = CInt(parametro.GetValor("CUENTA INTERES PUNITORIO", 11410004, "Cuenta contable para el devengamiento de intereses punitorios"))
+        cls.Recibo.lst_ReciboLinea = New List(Of recibo_linea) From {New recibo_linea With {.cuenta_id = punitorio, .moneda_id = 1, .importe = 300, .vencimiento = Date.Today.AddDays(-10)}}
+        ' Amount, notice, authorisation refused (FrmAutorizar), the amount again: asked once more, then cancelled.
+        Using d As New Dialogos(Ingresar("100"), DialogResult.OK, DialogResult.Cancel, Ingresar("100"), DialogResult.OK, DialogResult.Cancel, DialogResult.Cancel)
+            cls.AgregarQuitaInteres()
+            Assert.Equal({300D}, cls.Recibo.lst_ReciboLinea.Select(Function(l) l.importe))
+            Assert.Equal(2, d.Mensajes.FindAll(Function(m) m.StartsWith("Para cargar una quita superior a 0 se requiere")).Count)
+        End Using
     End Sub
 End Class

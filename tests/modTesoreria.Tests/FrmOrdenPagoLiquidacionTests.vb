@@ -56,6 +56,12 @@ Public Class FrmOrdenPagoLiquidacionTests
         Assert.Equal(1, frm.dgvComprobantes.Rows.Count)
         DobleClic(frm.dgvComprobantes, frm.colSeleccionado.Index, 0)
         Assert.False(frm.btnAceptar.Enabled)
+        ' F10 saves only when Aceptar is enabled: with no payment yet it does nothing.
+        Using d As New Dialogos(DialogResult.Yes, DialogResult.OK)
+            GetType(Form).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {New KeyEventArgs(Keys.F10)})
+            Assert.Empty(d.Mensajes)
+        End Using
+        Assert.Null(Valor("SELECT id FROM orden_pago WHERE proveedor_id = @p0", prov.id))
         ' Double-clicking another column shows the voucher's detail: the expense's lines.
         DobleClic(frm.dgvComprobantes, frm.comprobanteDataGridView.Index, 0)
         Dim detalle = Application.OpenForms.OfType(Of FrmDetalleOrdenPago).Single()
@@ -180,7 +186,7 @@ Public Class FrmOrdenPagoLiquidacionTests
         Guardar(frm)
         Assert.Equal(CDec(3000), libro_diario.FillSaldosProvEnFechaCuentas(prov, "11401").First.v_Importe)
 
-        ' The next order pays the 12100 with the advance (asked on opening, at most its 3000) and cash.
+        ' The next order pays the 12100 with the advance in two parts (asked on opening, at most what is left of its 3000) and cash.
         frm = AbrirYMarcar(prov)
         Dim mensajes As List(Of String) = Nothing
         Using New Dialogos(DialogResult.Yes, New Action(Of Form)(Sub(f)
@@ -191,11 +197,28 @@ Public Class FrmOrdenPagoLiquidacionTests
                                                      dlg.btnAceptar.PerformClick()
                                                      mensajes = d.Mensajes
                                                  End Using
-                                                 dlg.txtImporte.Text = "3000"
+                                                 dlg.txtImporte.Text = "1000"
                                                  dlg.btnAceptar.PerformClick()
                                              End Sub))
             frm.btnAgregarPago.PerformClick()
         End Using
+        Assert.Equal("El importe no puede ser superior al Anticipo", mensajes.Single())
+        ' A second advance payment offers only the 2000 left, and takes no more.
+        Dim ofrecido As String = Nothing
+        Using New Dialogos(DialogResult.Yes, New Action(Of Form)(Sub(f)
+                                                 Dim dlg = CType(f, DlgPagoProveedor)
+                                                 ofrecido = dlg.txtImporte.Text
+                                                 dlg.txtImporte.Text = "2500"
+                                                 Using d As New Dialogos(DialogResult.OK)
+                                                     dlg.btnAceptar.PerformClick()
+                                                     mensajes = d.Mensajes
+                                                 End Using
+                                                 dlg.txtImporte.Text = "2000"
+                                                 dlg.btnAceptar.PerformClick()
+                                             End Sub))
+            frm.btnAgregarPago.PerformClick()
+        End Using
+        Assert.Equal(CDec(2000), CDec(ofrecido))
         Assert.Equal("El importe no puede ser superior al Anticipo", mensajes.Single())
         Assert.False(frm.btnAceptar.Enabled)
         Using New Dialogos(Pagar(1, "9100"))
@@ -203,7 +226,7 @@ Public Class FrmOrdenPagoLiquidacionTests
         End Using
         Guardar(frm)
         Dim proceso = ProcesoDeLaOrden(prov)
-        Assert.Equal(CDec(3000), CDec(Valor("SELECT haber FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11401", proceso)))
+        Assert.Equal(CDec(3000), CDec(Valor("SELECT SUM(haber) FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11401", proceso)))
         Assert.Equal(SumaAsiento(proceso, "debe"), SumaAsiento(proceso, "haber"))
         Assert.Equal(CDec(0), libro_diario.FillSaldosProvEnFechaCuentas(prov, "11401").First.v_Importe)
         Assert.Empty(libro_diario.FillDeudaProvEnFechaCuentas(prov, ClsMain.FechaHoy, "21101"))

@@ -103,10 +103,23 @@ Public Class FrmTransferenciaTests
     End Function
 
     ''' <summary>Sends cash and a cheque from branch 1 to branch 2; gives the transfer.</summary>
-    Friend Shared Function Enviar(sesion As ClsVariablesSesion, efectivo As String, nroCheque As String, Optional cupon As Integer = 0) As transferencia
+    Friend Shared Function Enviar(sesion As ClsVariablesSesion, efectivo As String, nroCheque As String, Optional cupon As Integer = 0, Optional billete As String = "") As transferencia
         Dim frm = Abrir(sesion)
         frm.cbxDestino.SelectedValue = 2
         Transferir(frm, 11101, efectivo)
+        If billete <> "" Then
+            ' A 100 dollar note, typed in FrmBilletes from the line's Billetes cell.
+            Transferir(frm, 11103, "100")
+            Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                       Dim fb = CType(f, FrmBilletes)
+                                                       fb.txtDenominacion.Text = "100"
+                                                       fb.txtNroSerie.Text = billete
+                                                       fb.btnAgregarBill.PerformClick()
+                                                       fb.btnAceptar.PerformClick()
+                                                   End Sub))
+                FrmCierreCajaTests.Clic(frm.dgvEfectivo, frm.colEfBilletes.Index, frm.dgvEfectivo.CurrentRow.Index)
+            End Using
+        End If
         If nroCheque <> "" Then
             Using dlg As New Dialogos(ElegirCheque(nroCheque))
                 frm.btnBuscarCheques.PerformClick()

@@ -44,6 +44,8 @@ Public Class FrmTransferenciaTodoTests
         End Using
         Dim t = transferencia.FillById(CInt(Valor("SELECT MAX(id) FROM transferencia WHERE sucursal_origen = 1 AND sucursal_destino = 2 AND caja_destino_id = 703")), Sesion.getConn)
         Assert.Equal(4000D, t.lst_TransferenciaLinea.Where(Function(l) l.cuenta_id = 11101).Sum(Function(l) l.importe))
+        ' The register's unreconciled cash covers it: the line stays unreconciled.
+        Assert.False(t.lst_TransferenciaLinea.Single(Function(l) l.cuenta_id = 11101).conciliado)
         Assert.True(AsientosBalanceados({t.proceso_id}))
         Assert.Equal(6000D, SaldoCaja(op))
         Assert.Equal(4000D, CDec(Valor("SELECT importe FROM caja_forma_pago WHERE caja_operacion_id = @p0 AND tipo = 'TRANSFERENCIA'", op.id)))
