@@ -12,7 +12,7 @@ Public Class FrmAdmCobranzasTests
         Return frm
     End Function
 
-    Private Shared Function Ingresar(texto As String) As Action(Of Form)
+    Friend Shared Function Ingresar(texto As String) As Action(Of Form)
         Return Sub(f)
                    Buscar(Of TextBox)(f).Text = texto
                    Buscar(Of Button)(f, "Aceptar").PerformClick()

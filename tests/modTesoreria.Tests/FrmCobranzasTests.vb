@@ -20,13 +20,6 @@ Public Class FrmCobranzasTests
                End Sub
     End Function
 
-    Private Shared Function Ingresar(texto As String) As Action(Of Form)
-        Return Sub(f)
-                   Buscar(Of TextBox)(f).Text = texto
-                   Buscar(Of Button)(f, "Aceptar").PerformClick()
-               End Sub
-    End Function
-
     <Fact>
     Public Sub NuevoReciboConCuotaYAnticipoAsientaBalanceado()
         Dim cli = ClienteConFactura(6000, credito:=8000)
@@ -129,7 +122,7 @@ Public Class FrmCobranzasTests
         Dim punitorio = CInt(parametro.GetValor("CUENTA INTERES PUNITORIO", 11410004, "Cuenta contable para el devengamiento de intereses punitorios"))
         cls.Recibo.lst_ReciboLinea = New List(Of recibo_linea) From {New recibo_linea With {.cuenta_id = punitorio, .moneda_id = 1, .importe = 300, .vencimiento = Date.Today.AddDays(-10)}}
         ' Amount, notice, authorisation refused (FrmAutorizar), the amount again: asked once more, then cancelled.
-        Using d As New Dialogos(Ingresar("100"), DialogResult.OK, DialogResult.Cancel, Ingresar("100"), DialogResult.OK, DialogResult.Cancel, DialogResult.Cancel)
+        Using d As New Dialogos(FrmAdmCobranzasTests.Ingresar("100"), DialogResult.OK, DialogResult.Cancel, FrmAdmCobranzasTests.Ingresar("100"), DialogResult.OK, DialogResult.Cancel, DialogResult.Cancel)
             cls.AgregarQuitaInteres()
             Assert.Equal({300D}, cls.Recibo.lst_ReciboLinea.Select(Function(l) l.importe))
             Assert.Equal(2, d.Mensajes.FindAll(Function(m) m.StartsWith("Para cargar una quita superior a 0 se requiere")).Count)
