@@ -137,7 +137,15 @@ Public Class FrmCierreCajaTests
     <Fact>
     Public Sub UnFaltanteDesdeLaToleranciaEsUnAnticipoDelUsuario()
         Dim mensajes As List(Of String) = Nothing
-        Dim op = CerrarCon(13000, mensajes)
+        Dim op As caja_operacion
+        ' With communications on, the order carries a communication line.
+        parametro.GetValor("USA COMUNICACIONES", "0", "")
+        Valor("UPDATE parametro SET valor = '1' WHERE nombre = 'USA COMUNICACIONES'")
+        Try
+            op = CerrarCon(13000, mensajes)
+        Finally
+            Valor("UPDATE parametro SET valor = '0' WHERE nombre = 'USA COMUNICACIONES'")
+        End Try
         Assert.True(CDate(Valor("SELECT cierre FROM caja_operacion WHERE id = @p0", op.id)).Year > 1900)
         ' The order of the user's supplier (proveedor 701 of entidad 1) advances the 2000 short.
         Dim opId = CInt(Valor("SELECT MAX(id) FROM orden_pago WHERE proveedor_id = 701"))
@@ -147,6 +155,37 @@ Public Class FrmCierreCajaTests
         Assert.True(AsientosBalanceados({procOp}))
         Assert.Equal(2000D, CDec(Valor("SELECT SUM(debe) FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11401", procOp)))
         Assert.True(CDate(Valor("SELECT confirmado FROM orden_pago WHERE id = @p0", opId)).Year > 1900)
+        ' Its process bears the order's number; its communication line, the register's branch and the over-tolerance text.
+        Assert.Equal(CStr(Valor("SELECT nro_orden FROM orden_pago WHERE id = @p0", opId)), CStr(Valor("SELECT comprobante FROM proceso WHERE id = @p0", procOp)))
+        Assert.Equal("1 Orden de Pago por Faltante de Caja Mayor a la Tolerancia", CStr(Valor("SELECT CONCAT(cl.sucursal_id, ' ', cl.observaciones) FROM orden_pago o JOIN comunicacion_linea cl ON cl.id = o.comunicacion_linea_id WHERE o.id = @p0", opId)))
+    End Sub
+
+    <Fact>
+    Public Sub CerrarTarjetasCierraTodosLosLotesDePosnetAbiertos()
+        ' Two open lots of a new posnet of the branch, closed straight from the form; the branch's other open lots close too, and are reopened after.
+        Dim otros = CStr(Valor("SELECT GROUP_CONCAT(l.id) FROM lote l JOIN posnet p ON p.id = l.posnet_id WHERE p.sucursal_id = 1 AND l.fecha_cierre <= '1900-01-01'"))
+        Dim p As New posnet With {.descripcion = "POSNET " & Guid.NewGuid.ToString("N").Substring(0, 6), .sucursal_id = 1}
+        p.Insert(Sesion.getConn, Nothing)
+        ClsEnumerados.Instancia.lst_PosnetSucursal = Nothing
+        Call New lote With {.posnet_id = p.id, .nro_lote = 1}.Insert(Sesion.getConn, Nothing)
+        Call New lote With {.posnet_id = p.id, .nro_lote = 2}.Insert(Sesion.getConn, Nothing)
+        Dim json = CStr(Valor("SELECT json FROM formulario_configuracion WHERE nombre_form = 'FrmCierreCaja'"))
+        Valor("UPDATE formulario_configuracion SET json = JSON_SET(json, '$.cierre_lote_posnet_directo', true) WHERE nombre_form = 'FrmCierreCaja'")
+        ClsEnumerados.Instancia.lstFormularioConfiguracion = Nothing
+        Try
+            AbrirTurno()
+            Dim frm = Dialogos.Abrir(New FrmCierreCaja())
+            Using New Dialogos(DialogResult.Yes)
+                frm.btnCerrarTarjetas.PerformClick()
+            End Using
+            frm.Close()
+        Finally
+            Valor("UPDATE formulario_configuracion SET json = @p0 WHERE nombre_form = 'FrmCierreCaja'", json)
+            ClsEnumerados.Instancia.lstFormularioConfiguracion = Nothing
+            CerrarTurnosAbiertos()
+            Valor("UPDATE lote SET fecha_cierre = '1900-01-01' WHERE FIND_IN_SET(id, @p0)", otros)
+        End Try
+        Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM lote WHERE posnet_id = @p0 AND fecha_cierre > '1900-01-01'", p.id)))
     End Sub
 
     <Fact>
