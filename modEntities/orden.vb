@@ -25,4 +25,8 @@ Public Class orden
             Return If(taller_id > 0, costo_taller, 0D)
         End Get
     End Property
+
+    Public Shared Function FillListByRecibo(recibo_id As Integer, conn As MySql.Data.MySqlClient.MySqlConnection) As List(Of orden)
+        Return FillListByColumna("recibo_id", New List(Of Integer) From {recibo_id}, conn)
+    End Function
 End Class

@@ -65,7 +65,7 @@ Partial Public Class ClsCobranzas
         Next
 
         'SI ES DESDE UNA ORDEN
-        Dim vOrden As modEntities.orden = modEntities.orden.FillList(getConn).Find(Function(o) o.recibo_id = reciboAEliminar.id)
+        Dim vOrden As modEntities.orden = modEntities.orden.FillListByRecibo(reciboAEliminar.id, getConn).FirstOrDefault()
         If vOrden IsNot Nothing Then
             vOrden.recibo_id = 0
             vOrden.Update(getConn, gettrn)
