@@ -78,20 +78,21 @@ Public Class DlgPagoProveedor
             'Si el proveedor tiene saldos
             If sldProveedor.Count > 0 Then
                 'Si el saldo es mayor al selecionado consultar si desea tomar el selecionado o el generado
-                If (sldProveedor.First.v_Importe - AnticiposSeleccionados) > 0 Then
+                Dim saldoLibre As Decimal = sldProveedor.First.v_Importe - AnticiposSeleccionados
+                If saldoLibre > 0 Then
                     ' The prompt appears only when the balance exceeds the advance already chosen.
                     ' For example, a balance of 1000 with 400 chosen gives 600 > 0, so it asks,
                     ' and the message and the amount use the remaining 600.
-                    If MessageBox.Show("El proveedor tiene un saldo en anticipo por " & String.Format("{0:c}", sldProveedor.First.v_Importe - AnticiposSeleccionados) & Chr(13) & Chr(10) & "Desea tomarlo para el pago?", "Saldo en Anticipos", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = System.Windows.Forms.DialogResult.Yes Then
+                    If MessageBox.Show("El proveedor tiene un saldo en anticipo por " & String.Format("{0:c}", saldoLibre) & Chr(13) & Chr(10) & "Desea tomarlo para el pago?", "Saldo en Anticipos", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = System.Windows.Forms.DialogResult.Yes Then
                         lblSaldo.Visible = True
-                        lblSaldo.Text = String.Format("Saldo {0:c}", sldProveedor.First.v_Importe - AnticiposSeleccionados)
+                        lblSaldo.Text = String.Format("Saldo {0:c}", saldoLibre)
                         ' btnAceptar reads this value as the upper limit for an advance payment.
-                        lblSaldo.Tag = sldProveedor.First.v_Importe - AnticiposSeleccionados
+                        lblSaldo.Tag = saldoLibre
                         ' Changing the selection runs SeleccionarFormaPago, which hides lblSaldo
                         ' and, in the ANTICIPO case, fills it again from a new balance lookup. The
                         ' match here uses Contains, while the count above uses equality.
                         cbxFormaPago.SelectedValue = ClsEnumerados.Instancia.Formas_Pago.Where(Function(f) f.aplicable.ToUpper.Contains("PROVEEDOR") And f.tipo.ToUpper.Contains("ANTICIPO")).ToList.First.id
-                        txtImporte.Text = sldProveedor.First.v_Importe - AnticiposSeleccionados
+                        txtImporte.Text = saldoLibre
                     End If
 
                 End If
