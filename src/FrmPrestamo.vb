@@ -187,8 +187,8 @@ Public Class FrmPrestamo
             With Cls.FormaPago
                 If .tipo = "CHEQUE PROPIO" Then
                     ' When editing, the line's current cheque movement is kept so the form opens
-                    ' with that cheque.
-                    If Not modificando Then Cls.PrestamoLinea.v_ChequeMovimiento = Nothing
+                    ' with that cheque. A new line starts from a line of its own, not the selected one.
+                    If Not modificando Then Cls.PrestamoLinea = Nothing
                     CrearChequePropio()
 
                 ElseIf .tipo = "CHEQUE TERCERO" Then
