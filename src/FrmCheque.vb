@@ -42,10 +42,9 @@ Public Class FrmCheque
 
         CargarCheque()
 
-        ' This runs after CargarCheque, so both pickers always open on today's date, even when a
-        ' cheque with its own dates was passed in.
-        Me.dtpEmision.Value = ClsMain.FechaHoy
-        Me.dtpVencimiento.Value = ClsMain.FechaHoy
+        ' This runs after CargarCheque, so a date the cheque does not have yet opens on today.
+        If Cls.Cheque.fecha_emision = #1/1/1900# Then Me.dtpEmision.Value = ClsMain.FechaHoy
+        If Cls.Cheque.vencimiento = #1/1/1900# Then Me.dtpVencimiento.Value = ClsMain.FechaHoy
 
     End Sub
 
