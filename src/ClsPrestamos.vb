@@ -312,7 +312,8 @@ Public Class ClsPrestamos
         For Each l In Prestamo.lst_PrestamoLinea.FindAll(Function(lin) lin.Forma_pago.tipo.ToUpper.Contains("CHEQUE"))
             With l.v_ChequeMovimiento
                 .libro_diario_id = .LibroDiario.id
-                .Insert(Me.getConn, Me.gettrn)
+                ' Each currency pass links the movement again; it is inserted once.
+                .InsertUpdate(Me.getConn, Me.gettrn)
             End With
         Next
     End Sub
@@ -404,14 +405,15 @@ Public Class ClsPrestamos
         For Each l In Prestamo.lst_PrestamoLinea.FindAll(Function(lin) lin.Forma_pago.tipo.ToUpper.Contains("CHEQUE"))
             With l.v_ChequeMovimiento
                 .libro_diario_id = .LibroDiario.id
-                .Insert(Me.getConn, Me.gettrn)
+                ' Each currency pass links the movement again; it is inserted once.
+                .InsertUpdate(Me.getConn, Me.gettrn)
                 ' Copies in lstLin are clones of the source line and keep its id, so this finds
                 ' the third-party copy made in PersistirPrestamo and links it to the same ledger
                 ' entry.
                 Dim lt = lstLin.Find(Function(x) x.id = l.id)
                 If lt IsNot Nothing Then
                     lt.v_ChequeMovimiento.libro_diario_id = .libro_diario_id
-                    lt.v_ChequeMovimiento.Insert(Me.getConn, Me.gettrn)
+                    lt.v_ChequeMovimiento.InsertUpdate(Me.getConn, Me.gettrn)
                 End If
             End With
         Next
