@@ -123,10 +123,15 @@ Public Class FrmAdministrarPrestamosTests
                     frm.dtpVencimiento.Value = ClsMain.FechaHoy.AddMonths(2)
                     frm.nudCuotas.Value = 2
                     AgregarLinea(frm, "EFECTIVO", "300")
+                    ' a line in dollars makes a second currency pass
+                    frm.cbxFormaPago.SelectedItem = frm.cbxFormaPago.Items.Cast(Of forma_pago).First(Function(x) x.nombre = "DOLARES")
+                    frm.txtImporte.Text = "10"
+                    frm.btnAgregarLinea.PerformClick()
                     ' choosing CHEQUE TERCERO opens the entry of a new cheque, and its amount makes the line
                     frm.cbxFormaPago.SelectedItem = frm.cbxFormaPago.Items.Cast(Of forma_pago).First(Function(x) x.tipo = "CHEQUE TERCERO")
-                    Assert.Equal(2, frm.dgvLineas.Rows.Count)
+                    Assert.Equal(3, frm.dgvLineas.Rows.Count)
                     frm.btnConfirmar.PerformClick()
+                    Assert.Contains("El préstamo se ha guardado con éxito.", dlg2.Mensajes)
                 End Using
             End Sub))
             adm.btnSolicitarPrestamo.PerformClick()
@@ -236,6 +241,40 @@ Public Class FrmAdministrarPrestamosTests
         Assert.Equal({"INGRESO", "TRASLADO", "INGRESO"}, chq.lstChequeMovimiento.OrderBy(Function(m) m.id).Select(Function(m) m.Movimiento_estado.nombre).ToArray())
         Assert.Equal(suc.id, chq.vUltimoMovimiento.sucursal_id)
         Assert.Equal(p.proceso_recibido_id, chq.vUltimoMovimiento.LibroDiario.proceso_id)
+    End Sub
+
+    ''' <summary>Two own-cheque lines, the first one looked at before the second: each keeps its cheque, and editing one reopens it on its dates.</summary>
+    <Fact>
+    Public Sub CadaLineaDeChequePropioConservaSuCheque()
+        Dim frm = Dialogos.Abrir(New FrmPrestamo("OTORGADO", True))
+        Dim vence = ClsMain.FechaHoy.AddDays(20)
+        Dim propio = frm.cbxFormaPago.Items.Cast(Of forma_pago).First(Function(x) x.tipo = "CHEQUE PROPIO")
+        For Each importe In {"300", "450"}
+            Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                       Dim fc = CType(f, FrmCheque)
+                                                       fc.txtImporte.Text = importe
+                                                       fc.dtpVencimiento.Value = vence
+                                                       fc.btnAceptar.PerformClick()
+                                                   End Sub))
+                frm.cbxFormaPago.SelectedItem = propio
+            End Using
+            frm.dgvLineas.CurrentCell = frm.dgvLineas.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        Next
+        Dim cheques = frm.dgvLineas.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, prestamo_linea).v_ChequeMovimiento.Cheque).ToList()
+        Assert.Equal({300D, 450D}, cheques.Select(Function(c) c.importe).ToArray())
+
+        frm.cmsLineas.Show(frm.dgvLineas, New Point(5, 5))
+        frm.cmsLineas.Close()
+        Dim abierto As Date
+        Using New Dialogos(New Action(Of Form)(Sub(f)
+                                                   abierto = CType(f, FrmCheque).dtpVencimiento.Value
+                                                   CType(f, FrmCheque).btnAceptar.PerformClick()
+                                               End Sub))
+            frm.btnModificarLinea.PerformClick()
+        End Using
+        Assert.Equal(vence, abierto.Date)
+        Assert.Equal(vence, cheques(0).vencimiento.Date)
+        frm.Dispose()
     End Sub
 
     <Fact>
