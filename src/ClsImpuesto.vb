@@ -38,9 +38,9 @@ Public Class ClsImpuesto
 #Region "Metodos"
     ''' <summary>
     ''' Saves the current impuesto in one transaction, chosen by EstadoFila: N inserts, U updates, D
-    ''' deletes, and any other value only commits.
+    ''' deletes, and any other value only commits. False when it failed and was rolled back.
     ''' </summary>
-    Public Sub persistirImpuesto()
+    Public Function persistirImpuesto() As Boolean
         IniciarTrn()
         Try
             With impuesto
@@ -58,15 +58,17 @@ Public Class ClsImpuesto
                 End Select
             End With
             gettrn.Commit()
+            Return True
         Catch ex As Exception
             Try
                 gettrn.Rollback()
             Catch
             End Try
-            ' Errors stop here: the message is shown and the caller receives no exception.
+            ' Errors stop here: the message is shown and the caller receives False.
             MessageBox.Show(ex.Message)
+            Return False
         End Try
-    End Sub
+    End Function
 
 #End Region
 

@@ -197,8 +197,8 @@ Public Class FrmImpuesto
             ElseIf txtValor.TextLength = 0 Then
                 errorP.SetError(txtValor, "Indique le valor")
             Else
-                ' The form leaves edit mode before the copy and the save, so it stays in browse
-                ' mode even if persistirImpuesto throws.
+                ' The form leaves edit mode before the copy and the save, and goes back to it
+                ' when the save fails.
                 Habilitar(False)
                 Cls.impuesto.nombre = txtNombre.Text
                 Cls.impuesto.tipo = cbxTipo.Text
@@ -206,8 +206,7 @@ Public Class FrmImpuesto
                 Cls.impuesto.base_calculo = cbxBase.Text
                 Cls.impuesto.valor = txtValor.Text
                 Cls.impuesto.orden = nudOrden.Value
-                Cls.persistirImpuesto()
-                busquedaImpuestos(Nothing, Nothing)
+                If Cls.persistirImpuesto() Then busquedaImpuestos(Nothing, Nothing) Else Habilitar(True)
             End If
         End If
     End Sub

@@ -26,6 +26,15 @@ Public Class FrmImpuestoTests
         Assert.Equal("IVA CREDITO FISCAL", frm.dgvImpuesto.Rows(0).Cells("TotalLinea").FormattedValue)
 
         frm.btnModificar.PerformClick()
+        ' a name longer than its column is refused: the form stays in edit mode
+        frm.txtNombre.Text = New String("X"c, 101)
+        Using d As New Dialogos(DialogResult.OK)
+            frm.btnGuardar.PerformClick()
+            Assert.Single(d.Mensajes)
+        End Using
+        Assert.True(frm.btnGuardar.Enabled)
+        Assert.Equal("PERCEPCION IIBB", Valor("SELECT nombre FROM impuesto WHERE id = @p0", id))
+        frm.txtNombre.Text = "PERCEPCION IIBB"
         frm.txtValor.Text = "4"
         frm.btnGuardar.PerformClick()
         Assert.Equal(CDec(4), CDec(Valor("SELECT valor FROM impuesto WHERE id = @p0", id)))
