@@ -227,6 +227,9 @@ Public Class FrmRetencion
     End Sub
 
     Private Sub btnCancelar_Click(sender As Object, e As EventArgs) Handles btnCancelar.Click
+        ' The account dialog and the remove button set Cuenta on the row itself, so a row being
+        ' modified gets its stored account back.
+        If Cls.Retencion.EstadoFila = "U"c Then Cls.Retencion.Cuenta = retencion.FillById(Cls.Retencion.id, Cls.getConn).Cuenta
         Cls.Retencion = Nothing
         ' Reloads the current grid row into Cls.Retencion and the fields, discarding any unsaved
         ' edits.

@@ -39,6 +39,11 @@ Public Class FrmRetencionTests
         Assert.Equal(2, retencion.FillById(id, Sesion.getConn).vidImpuestoAdic)
 
         Assert.True(Seleccionar(frm, "iibb serv"))
+        ' removing the account and cancelling leaves it on the record
+        frm.btnModificar.PerformClick()
+        frm.btnQuitarCuenta.PerformClick()
+        frm.btnCancelar.PerformClick()
+        Assert.Equal("RETENCIONES A DEPOSITAR", frm.lblCuentaDesc.Text)
         frm.btnModificar.PerformClick()
         frm.txtPorc_inscripto.Text = "3.5"
         frm.btnQuitarCuenta.PerformClick()
