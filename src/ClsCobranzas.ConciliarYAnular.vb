@@ -140,9 +140,9 @@ Partial Public Class ClsCobranzas
                 .entidad_id = Recibo.cliente_id
                 .moneda_id = M.id
                 .conciliado = Recibo.conciliado
-                ' This overrides any due date set above. Only the card, cheque, instalment and
-                ' withholding branches below set their own.
-                .vencimiento = FechaHoy
+                ' Without the bank record's date above, the due date is today. The card, cheque,
+                ' instalment and withholding branches below set their own.
+                If .vencimiento = #1/1/1900# Then .vencimiento = FechaHoy
                 .comprobante = Recibo.nro_recibo
 
                 If p.Forma_pago.tipo.ToLower.Contains("tarjeta") Then

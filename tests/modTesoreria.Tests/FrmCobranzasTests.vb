@@ -103,7 +103,7 @@ Public Class FrmCobranzasTests
         cls.Recibo.nro_recibo = ReciboNuevo(ClienteConFactura(100)).nro_recibo
         cls.AgregarCuotaARecibo(cls.lst_LibroDiario.First(Function(l) l.cuota = 1))
         cls.Recibo.lst_Pago.Add(New pago With {.Forma_pago = qr, .forma_pago_id = qr.id, .importe = 1800,
-                                               .PagoCuenta = New pago_cuenta With {.banco_sucursal_cuenta_id = bsc, .nro_referencia = "QR-" & cli.id, .fechahora = Date.Today}})
+                                               .PagoCuenta = New pago_cuenta With {.banco_sucursal_cuenta_id = bsc, .nro_referencia = "QR-" & cli.id, .fechahora = ClsMain.FechaHoy.AddDays(3)}})
         cls.IniciarTrn()
         cls.PersistirCobranza()
         cls.gettrn.Commit()
@@ -113,6 +113,8 @@ Public Class FrmCobranzasTests
         Assert.Equal(CLng(1), Valor("SELECT COUNT(*) FROM pago_cuenta pc JOIN pago p ON p.id = pc.pago_id WHERE p.recibo_id = @p0 AND pc.banco_sucursal_cuenta_id = @p1", r.id, bsc))
         Assert.True(AsientoCobranzaBalanceado(r.proceso_id))
         Assert.Equal(0D, DeudaCuota(cli, 1))
+        ' the bank line falls due on the transfer's date
+        Assert.Equal(ClsMain.FechaHoy.AddDays(3), CDate(Valor("SELECT vencimiento FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 11102", r.proceso_id)).Date)
     End Sub
 
     ''' <summary>Nothing may be discounted without authorisation: refused, the amount entered again is refused again.</summary>
