@@ -328,12 +328,12 @@ Public Class ClsBancoGastos
                     Dim nuevo_importe = IIf(ld.moneda_id = .Banco_gasto.Banco_sucursal_cuenta.Cuenta.moneda_id, .importe,
                     IIf(ld.moneda_id = 1, .vImportePesosAdic, ld.Moneda.CotizarDePeso(.vImportePesosAdic)))
 
-                    ' Only a side already holding a positive amount is rewritten. Rows with both
-                    ' sides zero or negative keep their old amounts.
-                    If ld.debe > 0 Then
-                        ld.debe = nuevo_importe
-                    ElseIf ld.haber > 0 Then
-                        ld.haber = nuevo_importe
+                    ' Only a side already holding an amount is rewritten, keeping its sign (a credit's
+                    ' entries are negative). Rows with both sides zero keep them.
+                    If ld.debe <> 0 Then
+                        ld.debe = nuevo_importe * Math.Sign(ld.debe)
+                    ElseIf ld.haber <> 0 Then
+                        ld.haber = nuevo_importe * Math.Sign(ld.haber)
                     End If
 
                     ' Only entries on the line's old account are re-pointed. The bank-side entry

@@ -311,9 +311,11 @@ Public Class FrmBancoConciliacionTests
         frm.Close()
     End Sub
 
-    ''' <summary>A saved bank expense line of importe on the account, with its own process and entry.</summary>
-    Private Function GastoBancario(bsc As banco_sucursal_cuenta, tipo As gasto_tipo, importe As Decimal, fecha As Date, comprobante As String) As banco_gasto_linea
-        Dim p = Asiento(bsc, -importe, tipo.cuenta_id, fecha, "GASTOS BANCARIOS", comprobante)
+    ''' <summary>A saved bank expense line of importe on the account, with its own process and entry (a credit's entry on the same sides, negated).</summary>
+    Private Function GastoBancario(bsc As banco_sucursal_cuenta, tipo As gasto_tipo, importe As Decimal, fecha As Date, comprobante As String,
+                                   Optional credito As Boolean = False) As banco_gasto_linea
+        Dim p = Asiento(bsc, -importe, tipo.cuenta_id, fecha, If(credito, "CREDITO BANCARIOS", "GASTOS BANCARIOS"), comprobante)
+        If credito Then Valor("UPDATE libro_diario SET debe = -debe, haber = -haber WHERE proceso_id = @p0", p.id)
         Dim bg As New banco_gasto With {.fechahora = fecha, .banco_sucursal_cuenta_id = bsc.id}
         bg.Insert(Sesion.getConn, Nothing)
         Dim l As New banco_gasto_linea With {.banco_gasto_id = bg.id, .proceso_id = p.id, .gasto_tipo_id = tipo.id, .centro_costo_id = 101,
@@ -330,6 +332,7 @@ Public Class FrmBancoConciliacionTests
         tipo.Insert(Sesion.getConn, Nothing)
         Dim modificado = GastoBancario(bsc, tipo, 50, desde.AddDays(1), "G-1")
         Dim eliminado = GastoBancario(bsc, tipo, 20, desde.AddDays(2), "G-2")
+        Dim credito = GastoBancario(bsc, tipo, 30, desde.AddDays(3), "C-3", credito:=True)
 
         Dim frm = Abrir(bsc, desde)
         frm.btnIniciar.PerformClick()
@@ -347,6 +350,10 @@ Public Class FrmBancoConciliacionTests
             frm.btnModificarGastoImporte.PerformClick()
         End Using
         Assert.Equal(60D, CDec(Fila(frm, "G-1").Cells(frm.DebitoDataGridView.Index).Value))
+        Seleccionar(frm, "C-3")
+        Using New Dialogos(Aceptar(Sub(f) Buscar(Of TextBox)(f).Text = "40"))
+            frm.btnModificarGastoImporte.PerformClick()
+        End Using
         Seleccionar(frm, "G-2")
         Using New Dialogos(DialogResult.Yes)
             frm.btnEliminarGasto.PerformClick()
@@ -357,10 +364,13 @@ Public Class FrmBancoConciliacionTests
         Assert.Equal(60D, CDec(Valor("SELECT importe FROM banco_gasto_linea WHERE id = @p0", modificado.id)))
         Assert.Equal(60D, CDec(Valor("SELECT haber FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = @p1", modificado.proceso_id, bsc.cuenta_id)))
         Assert.True(Balanceado(modificado.proceso_id))
+        ' the credit's entries keep their sides and sign
+        Assert.Equal(-40D, CDec(Valor("SELECT haber FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = @p1", credito.proceso_id, bsc.cuenta_id)))
+        Assert.Equal(-40D, CDec(Valor("SELECT debe FROM libro_diario WHERE proceso_id = @p0 AND cuenta_id = 52101", credito.proceso_id)))
         Assert.Null(Valor("SELECT id FROM banco_gasto_linea WHERE id = @p0", eliminado.id))
         Assert.Null(Valor("SELECT id FROM libro_diario WHERE proceso_id = @p0", eliminado.proceso_id))
         Assert.Null(Valor("SELECT id FROM banco_gasto WHERE id = @p0", eliminado.banco_gasto_id))
-        Assert.Equal(1, frm.dgvMovimientos.Rows.Count)
+        Assert.Equal(2, frm.dgvMovimientos.Rows.Count)
         frm.Close()
     End Sub
 
