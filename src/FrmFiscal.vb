@@ -331,10 +331,10 @@ Public Class FrmFiscal
 
         Dim PuertoSerieNumerico As Integer = 0
 
-        ' Reads only the one character after "COM": "COM3" gives 3, and "EMPTY" gives 0 because
-        ' its fourth character, "T", is not numeric.
-        If PuertoSerie.Length > 3 AndAlso IsNumeric(PuertoSerie.Substring(3, 1)) Then
-            PuertoSerieNumerico = PuertoSerie.Substring(3, 1)
+        ' Reads what follows "COM": "COM12" gives 12, and "EMPTY" gives 0 because "TY" is not
+        ' numeric.
+        If PuertoSerie.Length > 3 AndAlso IsNumeric(PuertoSerie.Substring(3)) Then
+            PuertoSerieNumerico = PuertoSerie.Substring(3)
         End If
 
         Return PuertoSerieNumerico
