@@ -208,6 +208,11 @@ Partial Public Class ClsCobranzas
     ''' Adds a single loan expense entry for the amount entered, dated today.
     ''' </summary>
     Public Sub AgregarGasto()
+        Dim cuentaGastos = parametro.GetValor("CUENTA GASTOS POR PRESTAMOS", "", "")
+        If Not IsNumeric(cuentaGastos) Then
+            MessageBox.Show("Falta configurar el parametro CUENTA GASTOS POR PRESTAMOS", "Atencion", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Dim frm As New FrmIngresar("Ingrese el monto del gasto", "Monto", 0, "D"c, 0D, True, True)
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim ld = New libro_diario
@@ -215,8 +220,7 @@ Partial Public Class ClsCobranzas
             ld.debe = frm.Tag
             ld.vencimiento = FechaHoy
             ld.comprobante = "Gasto"
-            ' The expense account comes from a parameter whose default is empty.
-            ld.cuenta_id = parametro.GetValor("CUENTA GASTOS POR PRESTAMOS", "", "")
+            ld.cuenta_id = cuentaGastos
             ld.moneda_id = ld.Cuenta.moneda_id
             Me.AgregarCuotaARecibo(ld)
         End If
