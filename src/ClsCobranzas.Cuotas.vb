@@ -136,8 +136,8 @@ Partial Public Class ClsCobranzas
             For Each l In lstCuotasVencidas
                 Dim dias As Long = DateDiff(DateInterval.Day, l.vencimiento, ClsVariablesSesion.Instancia.FechaHoy)
                 ' porcentaje is a monthly percent spread over 30-day months. At 3% and 15 days the
-                ' factor is 15 * 3 / 30 / 100 = 0.015.
-                saldo += saldo * dias * porcentaje / 30 / 100
+                ' factor is 15 * 3 / 30 / 100 = 0.015 of the instalment.
+                saldo += l.v_Importe * dias * porcentaje / 30 / 100
             Next
         End If
     End Sub
