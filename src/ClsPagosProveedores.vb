@@ -278,8 +278,8 @@ Public Class ClsPagosProveedores
     End Sub
 
     ''' <summary>
-    ''' Posts workshop order entries in currency M. Each order gets a new ORDEN TRABAJO process, and
-    ''' every entry goes out in one AsientoContable call at the end.
+    ''' Posts workshop order entries in currency M. Each order gets a new ORDEN TRABAJO process in
+    ''' the pesos pass, and every entry goes out in one AsientoContable call at the end.
     ''' </summary>
     Public Sub ContableOrdenTaller(M As moneda, LstOrdenes As List(Of orden), Prov As proveedor)
 
@@ -287,11 +287,14 @@ Public Class ClsPagosProveedores
         Dim LstAsientos As New List(Of libro_diario)
 
         For Each o In LstOrdenes
-            Dim P As New proceso("ORDEN TRABAJO", "", Date.MinValue, "")
-            P.fecha_operacion = o.fecha_hora
-            P.Insert(getConn, gettrn)
-            o.proceso_id = P.id
-            o.Update(getConn, gettrn)
+            ' Pesos are posted first; the other currencies post into the process made then.
+            If M.id = 1 Then
+                Dim P As New proceso("ORDEN TRABAJO", "", Date.MinValue, "")
+                P.fecha_operacion = o.fecha_hora
+                P.Insert(getConn, gettrn)
+                o.proceso_id = P.id
+                o.Update(getConn, gettrn)
+            End If
             'asiento
             '0) GASTOS POR TRANSFORMACION
             l = New libro_diario
